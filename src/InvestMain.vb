@@ -1,0 +1,795 @@
+Imports System.Text.RegularExpressions
+
+Module InvestMain
+    ''----------------------------------------------------------------------------------------------------
+    '' For Program Validation and Registration
+    Public gIsRegistered As Boolean
+    Public gArrValidation() As String
+    Public gTransactionLimit As Integer
+    Public gTransactionRecCnts As Integer
+    ''For initial setup or create new accounts only
+    Public gNewAcctMenuEnabled As Boolean
+    Public gArrLoginToken(0, 5) As String
+    Public gFieldSeparator As String = "¶"
+    Public gRecSeparator As String = "§"
+    Public gDBLocation As String = My.Computer.FileSystem.CurrentDirectory & "\"
+    Public CanUserDeleteStockProfile As Boolean = True
+    Public dbName As String = "MyInvestments.mdb"
+    Public sQuotePriceUpdtStat As String
+    Public needToRefreshAccountDataDisplay As Boolean = False
+    Public gInitialAcctSetupSucceed As Boolean = False
+    '--------------------------------------------------------------
+
+    Public Function pSearch4Record(ByVal strTblName As String, ByVal strSQL As String, ByVal strSearchField As String, _
+                                   ByVal strSearchMe As String, ByVal strMyID As String) As String
+        '---------------------------------------------------------------------------------------------------------------------------
+        Dim rtXValue As String
+        rtXValue = ""
+        Dim i As Integer
+        Dim sExtractFields As String = ""
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+            Dim strSQLstatement1 As String
+            strConn = ""
+            If strSQL = "" Then
+                strSQLstatement1 = "Select * From " & strTblName
+            Else
+                strSQLstatement1 = strSQL
+            End If
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            cnn.Open(strConn)
+            rst.Open(strSQLstatement1, cnn, 3, 1)
+            If strMyID = "RecordCntOnly" Then
+                rtXValue = rst.RecordCount
+                Return rtXValue
+            Else
+                If rst.RecordCount <> 0 Then rst.MoveFirst()
+                rst.Find(strSearchField & "=" & "'" & strSearchMe & "'", , 1, 1)
+                If rst.EOF Then
+                    rtXValue = ""
+                    Return rtXValue
+                End If
+                For i = 0 To rst.Fields.Count - 1
+                    sExtractFields = sExtractFields & rst.Fields(i).Value & gFieldSeparator
+                Next i
+                If sExtractFields.EndsWith(gFieldSeparator) Then sExtractFields = sExtractFields.TrimEnd(gFieldSeparator)
+            End If
+        Catch ex As Exception
+            MsgBox("pSearch4Record-" & strMyID & ": " & ex.Message)
+        End Try
+        Return sExtractFields
+    End Function
+    '---------------------------------------------------------------------------
+    Public Function pLoopthroughTblReturnsSglField(ByVal strTblName As String, ByVal strSQL As String, ByVal strFieldToReturn As String, ByVal strMyID As String) As String
+        '---------------------------------------------------------------------------------------------------------
+        Dim rtXValue, sLoopFieldValue As String    '''use to collect data from 'strFieldToReturn'
+        sLoopFieldValue = ""
+        rtXValue = "|"
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+            Dim strSQLstatement1 As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            If strSQL = "" Then
+                strSQLstatement1 = "Select * From " & strTblName
+            Else
+                strSQLstatement1 = strSQL
+            End If
+            cnn.Open(strConn)
+            rst.Open(strSQLstatement1, cnn, 3, 1)
+            If rst.RecordCount = 0 Then Return ""
+            rst.MoveFirst()
+            While Not rst.EOF
+                sLoopFieldValue = rst.Fields(strFieldToReturn).Value
+                If Not rtXValue.ToUpper.Contains("|" & sLoopFieldValue.ToUpper & "|") Then
+                    rtXValue = rtXValue & sLoopFieldValue & "|"
+                End If
+                rst.MoveNext()
+            End While
+            If rtXValue.EndsWith("|") Then rtXValue = rtXValue.TrimEnd("|")
+            If rtXValue.StartsWith("|") Then rtXValue = rtXValue.TrimStart("|")
+        Catch ex As Exception
+            MsgBox("pLoopthroughTblReturnsSglField: " & ex.Message)
+        End Try
+        Return rtXValue
+    End Function
+    '-----------------------------------------------------------------------------------------------------------
+    Public Function pLoopthroughTblReturnsSumOfFields(ByVal strTblName As String, ByVal strSQL As String, _
+                                                      ByRef arrFieldsToSum As Array, ByVal strMyID As String) As Array
+        '''' Loop through the entire table and summing fields values. '''''
+        Dim i As Integer
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+            Dim strSQLstatement1 As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            If strSQL = "" Then
+                strSQLstatement1 = "Select * From " & strTblName
+            Else
+                strSQLstatement1 = strSQL
+            End If
+            cnn.Open(strConn)
+            rst.Open(strSQLstatement1, cnn, 3, 1)
+            If rst.RecordCount = 0 Then Return arrFieldsToSum
+            rst.MoveFirst()
+            While Not rst.EOF
+                For i = 0 To arrFieldsToSum.GetUpperBound(0)
+                    arrFieldsToSum(i, 1) = arrFieldsToSum(i, 1) + rst.Fields(arrFieldsToSum(i, 0)).Value
+                Next
+                rst.MoveNext()
+            End While  '''End of Loop --------------------------------------------------------------------------
+            rst.Clone()
+            cnn.Close()
+        Catch ex As Exception
+            MsgBox("pLoopthroughTblReturnsSumOfFields: " & ex.Message)
+        End Try
+        Return arrFieldsToSum
+    End Function
+    '''----------------------------------------------------------------------------------------------------------
+    Public Function pLoopthroughTblAndReplaceFieldsValue(ByVal strTblName As String, ByVal strSQL As String, _
+                                                      ByRef arrFieldsToChange As Array, ByVal strMyID As String) As String
+        '''' Loop through the entire table and apply the arithmetic operation to numeric field values. '''''
+        Dim sFdValue, sOpr, sReplaceWithValue, sRTMsg, sSQLstatement1, sTemp, sResultValue As String
+        sFdValue = ""
+        sOpr = ""
+        sReplaceWithValue = ""
+        Dim sResult As Double = 0.0
+        sResultValue = ""
+        sTemp = ""
+        Dim bToUpdate As Boolean = False
+
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            If strSQL = "" Then
+                sSQLstatement1 = "Select * From " & strTblName
+            Else
+                sSQLstatement1 = strSQL
+            End If
+            cnn.Open(strConn)
+            rst.Open(sSQLstatement1, cnn, 2, 3)
+            If rst.RecordCount = 0 Then
+                Return "No record in table to change."
+            End If
+            rst.MoveFirst()
+            While Not rst.EOF
+                For i As Integer = 0 To arrFieldsToChange.getupperbound(0)
+                    sFdValue = rst.Fields(arrFieldsToChange(i, 0)).Value
+                    sOpr = arrFieldsToChange(i, 1)   ''string
+                    sReplaceWithValue = arrFieldsToChange(i, 2)
+                    If (IsNumeric(sFdValue) And IsNumeric(sReplaceWithValue)) Then '' only act on fields that are numeric
+                        Select Case sOpr
+                            Case "+"
+                                sResult = 0 + CDbl(sFdValue) + CDbl(sReplaceWithValue)
+                            Case "-"
+                                sResult = CDbl(sFdValue) - CDbl(sReplaceWithValue) - 0
+                            Case "*"
+                                sResult = CDbl(sFdValue) * CDbl(sReplaceWithValue)
+                            Case "/"
+                                sResult = CDbl(sFdValue) / CDbl(sReplaceWithValue)
+                            Case "="
+                                sResult = CDbl(sReplaceWithValue)
+                        End Select
+                        sResultValue = Format(CDbl(sResult), "0.00")
+                        rst.Fields(arrFieldsToChange(i, 0)).Value = sResultValue
+                        bToUpdate = True
+                        sFdValue = ""
+                        sOpr = ""
+                        sReplaceWithValue = ""
+                        sResult = 0.0
+                        sResultValue = ""
+                    End If
+                Next
+                If bToUpdate = True Then
+                    rst.Update()
+                    bToUpdate = False
+                End If
+                If Not rst.EOF Then rst.MoveNext()
+            End While
+            sTemp = "Talbe " & strTblName & " is updated."
+        Catch ex As Exception
+            sTemp = "Talbe " & strTblName & " update failed."
+            MsgBox("pLoopthroughTblAndReplaceFieldsValue: " & ex.Message)
+        End Try
+        Return sTemp
+    End Function
+    '-----x----strFieldValue With ReplaceValue------------------------strFieldName----sOpr---ReplaceWithStr----------------------
+    Public Function pLoopthroughTblAndModifyStringFields(ByVal strTblName As String, ByVal strSQL As String, _
+                                                      ByRef arrFieldsToChange As Array, ByVal strMyID As String) As String
+        '''' Modify string 'strfieldName' with the value of 'ReplaceValue in the 'strOpr' token
+        Dim sFdValue, sOpr, sReplaceWithValue, sRTMsg, sSQLstatement1, sTemp, sResultValue As String
+        sFdValue = ""
+        sOpr = ""
+        sReplaceWithValue = ""
+        sResultValue = ""
+        sTemp = ""
+        Dim bToUpdate, bUpdateSuceeded As Boolean
+        bToUpdate = False
+        bUpdateSuceeded = False
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            If strSQL = "" Then
+                sSQLstatement1 = "Select * From " & strTblName
+            Else
+                sSQLstatement1 = strSQL
+            End If
+            cnn.Open(strConn)
+            rst.Open(sSQLstatement1, cnn, 2, 3)
+            If rst.RecordCount = 0 Then
+                pLoopthroughTblAndModifyStringFields = "No record in table to change."
+            Else
+                rst.MoveFirst()
+                While Not rst.EOF
+                    For i As Integer = 0 To arrFieldsToChange.getupperbound(0)
+                        sFdValue = rst.Fields(arrFieldsToChange(i, 0)).Value
+                        sOpr = arrFieldsToChange(i, 1)   ''string
+                        sReplaceWithValue = arrFieldsToChange(i, 2)
+                        Select Case sOpr
+                            Case "b&"    ''''''''prepend the new value
+                                sResultValue = sReplaceWithValue & sFdValue
+                                bUpdateSuceeded = True
+                            Case "&e"    ''''''''append the new value
+                                sResultValue = sFdValue & sReplaceWithValue
+                                bUpdateSuceeded = True
+                            Case "=="  ''''''''adopt the new value
+                                sResultValue = sReplaceWithValue
+                                bUpdateSuceeded = True
+                            Case "Fx=Fy"  ''copy value of field(y) [sReplaceWithValue] to field(x)
+                                sResultValue = rst.Fields(arrFieldsToChange(i, 2)).Value
+                                bUpdateSuceeded = True
+                            Case Else
+                                bUpdateSuceeded = False
+                        End Select
+                        If bUpdateSuceeded = True Then
+                            rst.Fields(arrFieldsToChange(i, 0)).Value = sResultValue
+                            bToUpdate = True
+                        End If
+                        sFdValue = ""
+                        sOpr = ""
+                        sReplaceWithValue = ""
+                        sResultValue = ""
+                    Next
+                    If bToUpdate = True Then
+                        rst.Update()
+                        bToUpdate = False
+                    End If
+                    bUpdateSuceeded = False
+                    If Not rst.EOF Then rst.MoveNext()
+                End While
+                pLoopthroughTblAndModifyStringFields = "Talbe " & strTblName & " is updated."
+            End If
+        Catch ex As Exception
+            pLoopthroughTblAndModifyStringFields = "Talbe " & strTblName & " update failed. " & ex.Message
+        End Try
+    End Function
+    Public Function pArchiveOrDeleteRecords(ByVal strSQL As String) As String
+        pArchiveOrDeleteRecords = ""
+        Try
+            Dim strConn As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            Dim cnn As New ADODB.Connection
+            cnn.Open(strConn)
+            Dim rst As New ADODB.Recordset
+            rst.Open(strSQL, cnn, 2, 3)
+            pArchiveOrDeleteRecords = "The operation competed successfully."
+
+        Catch ex As Exception
+            pArchiveOrDeleteRecords = "pArchiveRecords: " & ex.Message
+        End Try
+
+    End Function
+    Public Function pUpdateTabl(ByVal strSQL As String, ByVal strTheRecord As String, ByVal strDelimiter As String, _
+                                ByVal strMode As String, ByVal strCaller As String, ByVal isSilent As Boolean) As String
+        pUpdateTabl = ""
+        Dim strReturn As String = ""
+        If Not gIsRegistered Then
+            If gTransactionRecCnts >= gTransactionLimit Then
+                strReturn = "Update Denied. Please See <Help:About>"
+                Return strReturn
+            End If
+        End If
+
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim strConn As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            Dim rst As New ADODB.Recordset
+            Dim fSplitStrFields() As String    'field values of data rec strTheRecord
+            cnn.Open(strConn)
+            rst.Open(strSQL, cnn, 2, 3)
+            If strTheRecord = "" Then
+                pUpdateTabl = "No record to update."
+                Exit Function
+            End If
+            Dim UpdtFldVal As String
+            UpdtFldVal = ""
+            fSplitStrFields = Split(strTheRecord, strDelimiter)
+            If strMode = "Add" Then rst.AddNew()
+            For i As Integer = 0 To UBound(fSplitStrFields)
+                UpdtFldVal = Trim(fSplitStrFields(i))
+                If UpdtFldVal <> "skip" Then rst.Fields(i).Value = UpdtFldVal
+            Next
+            rst.Update()
+            pUpdateTabl = "Record(s) Successfully Updated"
+        Catch er As Exception
+            pUpdateTabl = er.Message
+            Exit Function
+        End Try
+
+    End Function
+    Public Function pDeleteRecOrReturnDataSet(ByVal strSQL As String, ByVal strTblName As String, ByVal strOpMode As String) As DataSet
+        pDeleteRecOrReturnDataSet = Nothing
+        If strOpMode = "Delete" Then
+            If Not gIsRegistered Then
+                If gTransactionRecCnts >= gTransactionLimit Then
+                    Return Nothing
+                End If
+            End If
+        End If
+        Try
+            Dim oDs As New DataSet
+            Dim cnnInvest As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OleDB.4.0; Data Source = " & gDBLocation & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD")
+            Dim adpInvest = New OleDb.OleDbDataAdapter(strSQL, cnnInvest)
+            Dim tblaccts As New DataTable
+            adpInvest.Fill(oDs, strTblName)
+            If strOpMode = "FillDGV" Then
+                tblaccts.Load(oDs.Tables(strTblName).CreateDataReader)
+            End If
+            pDeleteRecOrReturnDataSet = oDs
+        Catch e As Exception
+            Return Nothing
+        End Try
+    End Function
+    Public Function pUpdateRecordUsingStringFieldName(ByVal TblName As String, ByVal strFieldType As String, ByVal StrFieldHdrs As String, _
+                                              ByVal strDataRows As String, ByVal Rowterminater As String, ByVal FieldDelim As String, _
+                                              ByVal strOpMode As String) As String
+        pUpdateRecordUsingStringFieldName = ""
+        Dim fdsFieldType() As String
+        Dim fldArr() As String
+        Dim fieldName() As String
+        Dim fldValueArr() As String
+        '--------------------------------------------------------------------------------------------
+        Dim strFHead, strFValue As String
+        Dim sSQLstatement1 As String = "Update " & TblName & " Set "
+        Dim sSQLstatSetFlds As String = ""
+        Dim sSQLstatConditn As String = ""
+        Dim strDRows As String = strDataRows
+        Dim sSQLstatementToRun As String = ""
+        strFHead = ""
+        strFValue = ""
+        fdsFieldType = Split(strFieldType, FieldDelim)
+        fieldName = Split(StrFieldHdrs, FieldDelim)
+        Try
+            Dim oDs As New DataSet
+            Dim cnnInvest As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OleDB.4.0; Data Source = " & gDBLocation & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD")
+            Dim lstParamValues As New List(Of Object)
+            If strOpMode = "SingleRow" Then
+                fldValueArr = Split(strDRows, FieldDelim)
+                For iFields As Integer = 1 To fieldName.GetUpperBound(0)
+                    strFHead = fieldName(iFields)
+                    strFValue = fldValueArr(iFields)
+                    sSQLstatSetFlds = sSQLstatSetFlds & "[" & strFHead & "]=?, "
+                    lstParamValues.Add(pFieldParamValue(fdsFieldType(iFields), strFValue))  ''Numeric fields or other types of fields
+                Next
+                sSQLstatSetFlds = sSQLstatSetFlds.Trim  ''trim the string
+                If sSQLstatSetFlds.EndsWith(",") Then sSQLstatSetFlds = sSQLstatSetFlds.TrimEnd(",")  ''remove trailing comma
+                sSQLstatementToRun = sSQLstatement1 & sSQLstatSetFlds   ''from the replacement fields declared above
+
+                Dim adpInvest = New OleDb.OleDbDataAdapter(pCreateParamCommand(sSQLstatementToRun, cnnInvest, lstParamValues))
+                adpInvest.Fill(oDs, TblName)
+                lstParamValues.Clear()
+                strFHead = ""
+                strFValue = ""
+                strDRows = ""
+                sSQLstatSetFlds = ""  ''reset
+            Else
+                fldArr = Split(strDataRows, Rowterminater)   ''''''define the row terminater
+                For irow As Integer = 0 To fldArr.GetUpperBound(0)
+                    strDRows = fldArr(irow)
+                    fldValueArr = Split(strDRows, FieldDelim)
+                    For iFields As Integer = 1 To fieldName.GetUpperBound(0)
+                        strFHead = fieldName(iFields)
+                        strFValue = fldValueArr(iFields)
+                        sSQLstatSetFlds = sSQLstatSetFlds & "[" & strFHead & "]=?, "
+                        lstParamValues.Add(pFieldParamValue(fdsFieldType(iFields), strFValue))
+                    Next
+                    sSQLstatSetFlds = sSQLstatSetFlds.Trim  ''trim the string
+                    If sSQLstatSetFlds.EndsWith(",") Then sSQLstatSetFlds = sSQLstatSetFlds.TrimEnd(",")  ''remove trailing comma
+                    sSQLstatConditn = " Where [" & fieldName(0) & "]=?"
+                    lstParamValues.Add(pFieldParamValue(fdsFieldType(0), fldValueArr(0)))
+                    sSQLstatementToRun = sSQLstatement1 & sSQLstatSetFlds & sSQLstatConditn   ''from the replacement fields declared above
+
+                    Dim adpInvest = New OleDb.OleDbDataAdapter(pCreateParamCommand(sSQLstatementToRun, cnnInvest, lstParamValues))
+                    adpInvest.Fill(oDs, TblName)
+                    lstParamValues.Clear()
+                    strFHead = ""
+                    strFValue = ""
+                    strDRows = ""
+                    sSQLstatSetFlds = ""  ''reset
+                    sSQLstatConditn = ""
+                Next
+            End If
+            pUpdateRecordUsingStringFieldName = "The " & TblName & " Data Table Is Updated"
+        Catch ex As Exception
+            pUpdateRecordUsingStringFieldName = ex.Message
+        End Try
+    End Function
+    Private Function pFieldParamValue(ByVal sFieldType As String, ByVal sValue As String) As Object
+        If sFieldType = "n" Then
+            Return Double.Parse(sValue, System.Globalization.CultureInfo.InvariantCulture)
+        End If
+        Return sValue
+    End Function
+    Private Function pCreateParamCommand(ByVal sSQL As String, ByVal cnn As OleDb.OleDbConnection, ByVal lstValues As List(Of Object)) As OleDb.OleDbCommand
+        Dim cmd As New OleDb.OleDbCommand(sSQL, cnn)
+        For Each oValue As Object In lstValues
+            cmd.Parameters.AddWithValue("?", oValue)
+        Next
+        Return cmd
+    End Function
+    '''--------------------------------------------------------------------------------------------------------------------
+    Public Function pGetPCSn() As String
+
+        Dim connection As New System.Management.ConnectionOptions()
+        Dim scope As System.Management.ManagementScope
+        Dim query As System.Management.ObjectQuery
+        Dim searcher As System.Management.ManagementObjectSearcher
+        Dim m As System.Management.ManagementObject
+        Dim computer As String = "."
+        Dim wmiPath As String = "\\" + computer + "\root\cimv2"
+        scope = New System.Management.ManagementScope(wmiPath, Nothing)
+        Dim wmiQuery As String = "Select * from Win32_ComputerSystemProduct"
+        query = New System.Management.WqlObjectQuery(wmiQuery)
+        searcher = New System.Management.ManagementObjectSearcher(scope, query)
+        Dim sData As String
+        sData = ""
+        Try
+            scope.Connect()
+        Catch er As Exception
+            Return ""
+        End Try
+        Try
+            For Each m In searcher.Get()
+                sData = m.Item("IdentifyingNumber").ToString
+            Next
+        Catch ex As Exception
+
+        End Try
+        Return sData
+    End Function
+    Public Function pGenerateValidationCode(ByVal PCsn As String) As String
+        ''-----Pseudo Code.
+        'String PCsn = function return value
+        'get the length of the PC sn
+        'a for loop
+        'get the ascii code of each char while looping through PCsn
+        'Inflate rtValue with ascii value (as string)
+        Dim charAt As Char
+        Dim lenPCSn As Integer
+        Dim sValidationCode As String = ""
+        lenPCSn = 0
+        If PCsn <> "" Then
+            lenPCSn = Len(Trim(PCsn))
+            For i As Integer = 1 To lenPCSn
+                charAt = Mid(PCsn, i, 1)
+                sValidationCode = sValidationCode & Asc(charAt)
+            Next
+        End If
+        sValidationCode = Right(sValidationCode, (Len(sValidationCode) - 1))  ''drop the first digit
+        sValidationCode = Left(sValidationCode, (Len(sValidationCode) - 1))  ''drop the last digit
+        sValidationCode = lenPCSn & "-" & sValidationCode
+        Return sValidationCode
+    End Function
+    Public Function pCompactDB() As String
+        pCompactDB = ""
+        Try
+            Dim dbInstr As String
+            Dim pccnvDb As String
+            dbInstr = AppDomain.CurrentDomain.BaseDirectory & dbName & ""
+            pccnvDb = AppDomain.CurrentDomain.BaseDirectory & "Temp.mdb"
+            If My.Computer.FileSystem.FileExists(dbInstr) Then  '''file found
+                Dim daoEngine As New DAO.DBEngine
+                daoEngine.CompactDatabase(dbInstr, pccnvDb, , , ";pwd=YOUR_DB_PASSWORD")
+            End If
+            If My.Computer.FileSystem.FileExists(pccnvDb) Then
+                My.Computer.FileSystem.CopyFile(pccnvDb, dbInstr, True)
+                My.Computer.FileSystem.DeleteFile(pccnvDb)
+            End If
+            pCompactDB = "The Database Compacted Successfully."
+        Catch exc As Exception
+            pCompactDB = exc.Message
+        End Try
+
+    End Function
+    Public Function isMatchedRegExPattern(ByVal theTestString As String, ByVal sRegExPattern As String) As Boolean
+        isMatchedRegExPattern = Regex.IsMatch(theTestString, sRegExPattern)
+        Return isMatchedRegExPattern
+    End Function
+    Public Function pLoopRS4MatchedPosition(ByVal strSQL As String, ByRef nShares As Double, ByVal strMyID As String) As String
+        Dim sRTMsg, sCurrentBalance As String
+        Dim cPurPrice, dSoldShares, dBalance As Double
+        Dim dOriStk2Sell As Double = nShares
+        dBalance = 0.0
+        Dim dOriBal As Double = nShares
+        Dim dAccuSharesToSold As Double = nShares
+        Dim dAccuratCostSold As Double = nShares
+        cPurPrice = 0.0
+        dSoldShares = 0.0
+        Dim sResult, sTemp As String
+        Dim iLooper As Integer
+        sResult = ""
+        sTemp = ""
+        iLooper = 0
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+
+            cnn.Open(strConn)
+            rst.Open(strSQL, cnn, 3, 1)
+            If rst.RecordCount = 0 Then
+                sRTMsg = "No match record found"
+                Return sRTMsg
+            End If
+            rst.MoveFirst()
+            While Not rst.EOF
+                cPurPrice = rst.Fields("Balance").Value
+                sCurrentBalance = rst.Fields("ID").Value & "|" & rst.Fields("Balance").Value & "|" & _
+                rst.Fields("Purchase_Price").Value & "|" & rst.Fields("DatePurchased").Value & "|" & _
+                rst.Fields("PositionType").Value & "|" & rst.Fields("U_Price4BuyBack").Value & "|" & rst.Fields("Quote_price").Value
+                If strMyID = "RetrieveSingleRecordOnly" Then
+                    dAccuratCostSold = 0.0 + cPurPrice + nShares
+                    sResult = rst.Fields("Purchased_QTY").Value & "|" & nShares & "|" & dAccuratCostSold & "|" & rst.Fields("Desc").Value & "|" & sCurrentBalance
+                    Return sResult
+                End If
+                If cPurPrice = dOriStk2Sell Then  ' exactly 1 record
+                    sResult = "1|" & cPurPrice & "|0|Delete|" & sCurrentBalance
+                    Return sResult
+                End If
+                '' a position may contain multiple buys whose total is needed to cover the shares to be sold
+                iLooper = iLooper + 1
+                dOriBal = dAccuSharesToSold
+                dAccuSharesToSold = dAccuSharesToSold - cPurPrice
+                Select Case dAccuSharesToSold
+                    Case 0   ''Holdings = shares to sell
+                        If iLooper > 1 Then
+                            sResult = sResult & iLooper & "|" & cPurPrice & "|0|Delete|" & sCurrentBalance
+                            Return sResult
+                        End If
+                    Case Is > 0   ''this position is used up, more shares remain to be sold
+                        If iLooper < rst.RecordCount Then
+                            sResult = sResult & iLooper & "|" & cPurPrice & "|0|Delete|" & sCurrentBalance & gFieldSeparator
+                        Else
+                            sResult = "Insufficient holdings"
+                            Return sResult
+                        End If
+                    Case Is < 0    ''partial sale of this position
+                        dBalance = cPurPrice - dOriBal
+                        sResult = sResult & iLooper & "|" & dOriBal & "|" & dBalance & "|Update|" & sCurrentBalance   ''update last record
+                        Return sResult
+                End Select
+                rst.MoveNext()
+            End While
+        Catch ex As Exception
+            MsgBox("pLoopRS4MatchingPositionSold: " & ex.Message)
+        End Try
+        Return sResult
+    End Function
+    Public Function pSetAndUpdateFieldValue(ByVal TblName As String, ByVal strSQL As String) As Boolean
+        If Not gIsRegistered Then
+            If gTransactionRecCnts >= gTransactionLimit Then
+                MsgBox("Update Denied. Please See <Help:About>", MsgBoxStyle.Information, "Information")
+                Return False
+            End If
+        End If
+        Try
+            Dim oDs As New DataSet
+            Dim cnn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OleDB.4.0; Data Source = " & gDBLocation & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD")
+            Dim adpInvest = New OleDb.OleDbDataAdapter(strSQL, cnn)
+            adpInvest.Fill(oDs, TblName)
+            Return True
+        Catch e As Exception
+            MsgBox("Error Updating Table: " & TblName & " - " & e.Message)
+            Return False
+        End Try
+    End Function
+    Public Function pInsertRecord(ByVal strSQL As String) As Boolean
+        If Not gIsRegistered Then
+            If gTransactionRecCnts >= gTransactionLimit Then
+                MsgBox("Update Denied. Please See <Help:About>", MsgBoxStyle.Information, "Information")
+                Return False
+            End If
+        End If
+        Dim cnn As New ADODB.Connection
+        Dim rst As New ADODB.Recordset
+        Dim strConn As String
+        Dim strMsg As String = ""
+        Try
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                       & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            cnn.Open(strConn)
+            rst = cnn.Execute(strSQL)
+            cnn.Close()
+            Return True
+        Catch Ex As Exception
+            MsgBox(Ex.ToString)
+            Return False
+        End Try
+    End Function
+    Public Function pQueryTbl4ReturnValue(ByVal strSQL As String, ByVal strFields As String) As String
+        '----------------------------------------------------------------------------------------------------------
+        Dim sFdValues, TokenizeFlds() As String
+        TokenizeFlds = Split(strFields, "|")
+        Dim strFieldToReturn As String = ""
+        Dim rtXValue As String = ""
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & dbName & "; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            cnn.Open(strConn)
+            rst.Open(strSQL, cnn, 2, 3)
+            If rst.RecordCount = 0 Then
+                pQueryTbl4ReturnValue = ""
+            Else
+                While Not rst.EOF
+                    For i As Integer = 0 To TokenizeFlds.GetLength(0) - 1
+                        strFieldToReturn = TokenizeFlds(i)
+                        rtXValue = rtXValue & rst.Fields(strFieldToReturn).Value & "|"
+                    Next
+                    If rtXValue.EndsWith("|") Then rtXValue = rtXValue.TrimEnd("|")  ''remove trailing "|"
+                    rtXValue = rtXValue & gRecSeparator
+                    rst.MoveNext()
+                End While
+                If rtXValue.EndsWith(gRecSeparator) Then rtXValue = rtXValue.TrimEnd(gRecSeparator)  ''remove trailing record separator
+                pQueryTbl4ReturnValue = rtXValue
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+        Return rtXValue
+    End Function
+    ''''--------------------------------------------------------------------------------------------------------------------
+    'Call pConstructSQLstr() argument list: tablefields, valuesTypes, valuesToUpdate, Target table, delimiter, mode
+    ''only string parsed will be correctly updated, Dates need format 4/20/1970. time need format 1:01:01
+    '-------------------Construct SQLs-----------------------------------------------------------------
+    Public Function pConstructSQLstr(ByVal sTblField As String, ByVal sValueType As String, ByVal sFldValue As String, ByVal sTbl As String, _
+                                             ByVal ValueFldSeparator As String, ByVal UpdtMode As String) As String
+        ''parameters: Field names, field Types, value to be updated or inserted, Target the data table to be updated, delimiter to tokenize the target value
+        If sFldValue.Contains("'") Then
+            sFldValue = sFldValue.Replace("'", "")   ''get rid of any single quote which wont be able to be posted into the backend.
+        End If
+        Dim iFields(), oFields(), lValues(), iType() As String
+        Dim sConstructedSQL As String = ""
+        iFields = Split(sTblField, ",")   ''tbl field
+        oFields = Split(sValueType, ",")  ''field types
+        iType = Split(sValueType, ",")     ''field types
+        lValues = Split(sFldValue, ValueFldSeparator) ''field values
+        Dim sFields As String = ""
+        Dim sTypes As String = ""
+
+        If UpdtMode = "Insert Record" Then
+            sConstructedSQL = "INSERT INTO " & sTbl & "(["
+            For i As Integer = 0 To iFields.GetUpperBound(0)
+                sFields = sFields & iFields(i) & "],["
+                sTypes = sTypes & oFields(i) & lValues(i) & iType(i) & ","
+            Next
+            If sFields.EndsWith("[") Then sFields = sFields.TrimEnd("[")
+            If sFields.EndsWith(",") Then sFields = sFields.TrimEnd(",")
+            If sTypes.EndsWith(",") Then sTypes = sTypes.TrimEnd(",")
+            sConstructedSQL = sConstructedSQL & sFields & ") Values(" & sTypes & ")"
+
+        Else  ''Update Mode
+
+            sConstructedSQL = "Update " & sTbl & " Set ["
+            For i As Integer = 0 To iFields.GetUpperBound(0)
+                sConstructedSQL = sConstructedSQL & iFields(i) & "]=" & oFields(i) & lValues(i) & iType(i) & ",["
+            Next
+        End If
+        If sConstructedSQL.EndsWith("[") Then sConstructedSQL = sConstructedSQL.TrimEnd("[")
+        If sConstructedSQL.EndsWith(",") Then sConstructedSQL = sConstructedSQL.TrimEnd(",")
+        If sConstructedSQL.Contains("!") Then sConstructedSQL = sConstructedSQL.Replace("!", "")
+        Return sConstructedSQL
+    End Function
+
+    Public Function sDeleteRecOrReturnDataSet(ByVal strSQL As String, ByVal strTblName As String, ByVal strOpMode As String) As DataSet
+        If strOpMode = "Delete" Then
+            If Not gIsRegistered Then
+                If gTransactionRecCnts >= gTransactionLimit Then
+                    Return Nothing
+                End If
+            End If
+        End If
+        Try
+            Dim oDs As New DataSet
+            Dim cnnInvest As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OleDB.4.0; Data Source = " & gDBLocation & "myInvSys.mdb; JET OLEDB:database password = YOUR_DB_PASSWORD")
+            Dim adpInvest = New OleDb.OleDbDataAdapter(strSQL, cnnInvest)
+            Dim tblaccts As New DataTable
+            adpInvest.Fill(oDs, strTblName)
+            If strOpMode = "FillDGV" Then
+                tblaccts.Load(oDs.Tables(strTblName).CreateDataReader)
+            End If
+            sDeleteRecOrReturnDataSet = oDs
+        Catch e As Exception
+            Return Nothing
+        End Try
+    End Function
+    '****************************** S U B    M O D U L E    ####     3    ##########################
+    Public Function sInsertRecord(ByVal strSQL As String) As Boolean
+        If Not gIsRegistered Then
+            If gTransactionRecCnts >= gTransactionLimit Then
+                MsgBox("Update Denied. Please See <Help:About>", MsgBoxStyle.Information, "Information")
+                Return False
+            End If
+        End If
+        Dim cnn As New ADODB.Connection
+        Dim rst As New ADODB.Recordset
+        Dim strConn As String
+        Dim strMsg As String = ""
+        Try
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                       & "myInvSys.mdb; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            cnn.Open(strConn)
+            rst = cnn.Execute(strSQL)
+            cnn.Close()
+            Return True
+        Catch Ex As Exception
+            MsgBox(Ex.ToString)
+            Return False
+        End Try
+    End Function
+    Public Function sQueryTbl4ReturnValue(ByVal strSQL As String, ByVal strFields As String) As String
+        '----------------------------------------------------------------------------------------------------------
+        Dim sFdValues, TokenizeFlds() As String
+        TokenizeFlds = Split(strFields, "|")
+        Dim strFieldToReturn As String = ""
+        Dim rtXValue As String = ""
+        Try
+            Dim cnn As New ADODB.Connection
+            Dim rst As New ADODB.Recordset
+            Dim strConn As String
+            strConn = "Provider=Microsoft.Jet.Oledb.4.0; Data Source=" & gDBLocation _
+                      & "myInvSys.mdb; JET OLEDB:database password = YOUR_DB_PASSWORD"
+            cnn.Open(strConn)
+            rst.Open(strSQL, cnn, 2, 3)
+            If rst.RecordCount = 0 Then
+                sQueryTbl4ReturnValue = ""
+            Else
+                While Not rst.EOF
+                    For i As Integer = 0 To TokenizeFlds.GetLength(0) - 1
+                        strFieldToReturn = TokenizeFlds(i)
+                        rtXValue = rtXValue & rst.Fields(strFieldToReturn).Value & "|"
+                    Next
+                    If rtXValue.EndsWith("|") Then rtXValue = rtXValue.TrimEnd("|")  ''remove trailing "|"
+                    rtXValue = rtXValue & gRecSeparator
+                    rst.MoveNext()
+                End While
+                If rtXValue.EndsWith(gRecSeparator) Then rtXValue = rtXValue.TrimEnd(gRecSeparator)  ''remove trailing record separator
+                sQueryTbl4ReturnValue = rtXValue
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+        Return rtXValue
+    End Function
+End Module

@@ -1,0 +1,389 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class fmAccountJr
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(fmAccountJr))
+        Me.grpAccountInfo = New System.Windows.Forms.GroupBox
+        Me.btnAddBroker = New System.Windows.Forms.Button
+        Me.txtMaturity = New System.Windows.Forms.TextBox
+        Me.dtMaturity = New System.Windows.Forms.DateTimePicker
+        Me.lblMaturity = New System.Windows.Forms.Label
+        Me.txtAccountNum = New System.Windows.Forms.TextBox
+        Me.radOther = New System.Windows.Forms.RadioButton
+        Me.radCD = New System.Windows.Forms.RadioButton
+        Me.radChecking = New System.Windows.Forms.RadioButton
+        Me.radSavings = New System.Windows.Forms.RadioButton
+        Me.chkBankingAcct = New System.Windows.Forms.CheckBox
+        Me.chkItsPensionAcct = New System.Windows.Forms.CheckBox
+        Me.btnAddNew = New System.Windows.Forms.Button
+        Me.txtOpendate = New System.Windows.Forms.TextBox
+        Me.lblRemovingAcctHldr = New System.Windows.Forms.Button
+        Me.btnClose = New System.Windows.Forms.Button
+        Me.lstAcctHolders = New System.Windows.Forms.ListBox
+        Me.btnUpdate = New System.Windows.Forms.Button
+        Me.dtOpendate = New System.Windows.Forms.DateTimePicker
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.cboBrokerID = New System.Windows.Forms.ComboBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.txtAccount = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.txtAcctDesc = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblBroker = New System.Windows.Forms.Label
+        Me.grpAccountInfo.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'grpAccountInfo
+        '
+        Me.grpAccountInfo.Controls.Add(Me.btnAddBroker)
+        Me.grpAccountInfo.Controls.Add(Me.txtMaturity)
+        Me.grpAccountInfo.Controls.Add(Me.dtMaturity)
+        Me.grpAccountInfo.Controls.Add(Me.lblMaturity)
+        Me.grpAccountInfo.Controls.Add(Me.txtAccountNum)
+        Me.grpAccountInfo.Controls.Add(Me.radOther)
+        Me.grpAccountInfo.Controls.Add(Me.radCD)
+        Me.grpAccountInfo.Controls.Add(Me.radChecking)
+        Me.grpAccountInfo.Controls.Add(Me.radSavings)
+        Me.grpAccountInfo.Controls.Add(Me.chkBankingAcct)
+        Me.grpAccountInfo.Controls.Add(Me.chkItsPensionAcct)
+        Me.grpAccountInfo.Controls.Add(Me.btnAddNew)
+        Me.grpAccountInfo.Controls.Add(Me.txtOpendate)
+        Me.grpAccountInfo.Controls.Add(Me.lblRemovingAcctHldr)
+        Me.grpAccountInfo.Controls.Add(Me.btnClose)
+        Me.grpAccountInfo.Controls.Add(Me.lstAcctHolders)
+        Me.grpAccountInfo.Controls.Add(Me.btnUpdate)
+        Me.grpAccountInfo.Controls.Add(Me.dtOpendate)
+        Me.grpAccountInfo.Controls.Add(Me.Label9)
+        Me.grpAccountInfo.Controls.Add(Me.Label8)
+        Me.grpAccountInfo.Controls.Add(Me.cboBrokerID)
+        Me.grpAccountInfo.Controls.Add(Me.Label7)
+        Me.grpAccountInfo.Controls.Add(Me.txtAccount)
+        Me.grpAccountInfo.Controls.Add(Me.Label13)
+        Me.grpAccountInfo.Controls.Add(Me.txtAcctDesc)
+        Me.grpAccountInfo.Controls.Add(Me.Label1)
+        Me.grpAccountInfo.Controls.Add(Me.lblBroker)
+        Me.grpAccountInfo.Location = New System.Drawing.Point(12, 12)
+        Me.grpAccountInfo.Name = "grpAccountInfo"
+        Me.grpAccountInfo.Size = New System.Drawing.Size(492, 219)
+        Me.grpAccountInfo.TabIndex = 0
+        Me.grpAccountInfo.TabStop = False
+        Me.grpAccountInfo.Text = "Account Information"
+        '
+        'btnAddBroker
+        '
+        Me.btnAddBroker.Image = My.Resources.Resources.Go1
+        Me.btnAddBroker.Location = New System.Drawing.Point(251, 95)
+        Me.btnAddBroker.Name = "btnAddBroker"
+        Me.btnAddBroker.Size = New System.Drawing.Size(22, 23)
+        Me.btnAddBroker.TabIndex = 60
+        Me.btnAddBroker.UseVisualStyleBackColor = True
+        '
+        'txtMaturity
+        '
+        Me.txtMaturity.BackColor = System.Drawing.SystemColors.Window
+        Me.txtMaturity.Location = New System.Drawing.Point(357, 122)
+        Me.txtMaturity.Name = "txtMaturity"
+        Me.txtMaturity.Size = New System.Drawing.Size(74, 20)
+        Me.txtMaturity.TabIndex = 57
+        '
+        'dtMaturity
+        '
+        Me.dtMaturity.Location = New System.Drawing.Point(432, 122)
+        Me.dtMaturity.Name = "dtMaturity"
+        Me.dtMaturity.Size = New System.Drawing.Size(18, 20)
+        Me.dtMaturity.TabIndex = 58
+        Me.dtMaturity.TabStop = False
+        '
+        'lblMaturity
+        '
+        Me.lblMaturity.AutoSize = True
+        Me.lblMaturity.Location = New System.Drawing.Point(303, 127)
+        Me.lblMaturity.Name = "lblMaturity"
+        Me.lblMaturity.Size = New System.Drawing.Size(44, 13)
+        Me.lblMaturity.TabIndex = 59
+        Me.lblMaturity.Text = "Maturity"
+        '
+        'txtAccountNum
+        '
+        Me.txtAccountNum.Location = New System.Drawing.Point(97, 20)
+        Me.txtAccountNum.MaxLength = 27
+        Me.txtAccountNum.Name = "txtAccountNum"
+        Me.txtAccountNum.Size = New System.Drawing.Size(176, 20)
+        Me.txtAccountNum.TabIndex = 0
+        '
+        'radOther
+        '
+        Me.radOther.AutoSize = True
+        Me.radOther.Location = New System.Drawing.Point(380, 73)
+        Me.radOther.Name = "radOther"
+        Me.radOther.Size = New System.Drawing.Size(51, 17)
+        Me.radOther.TabIndex = 56
+        Me.radOther.TabStop = True
+        Me.radOther.Text = "Other"
+        Me.radOther.UseVisualStyleBackColor = True
+        '
+        'radCD
+        '
+        Me.radCD.AutoSize = True
+        Me.radCD.Location = New System.Drawing.Point(311, 73)
+        Me.radCD.Name = "radCD"
+        Me.radCD.Size = New System.Drawing.Size(40, 17)
+        Me.radCD.TabIndex = 55
+        Me.radCD.TabStop = True
+        Me.radCD.Text = "CD"
+        Me.radCD.UseVisualStyleBackColor = True
+        '
+        'radChecking
+        '
+        Me.radChecking.AutoSize = True
+        Me.radChecking.Location = New System.Drawing.Point(380, 58)
+        Me.radChecking.Name = "radChecking"
+        Me.radChecking.Size = New System.Drawing.Size(70, 17)
+        Me.radChecking.TabIndex = 54
+        Me.radChecking.TabStop = True
+        Me.radChecking.Text = "Checking"
+        Me.radChecking.UseVisualStyleBackColor = True
+        '
+        'radSavings
+        '
+        Me.radSavings.AutoSize = True
+        Me.radSavings.Location = New System.Drawing.Point(311, 58)
+        Me.radSavings.Name = "radSavings"
+        Me.radSavings.Size = New System.Drawing.Size(63, 17)
+        Me.radSavings.TabIndex = 7
+        Me.radSavings.TabStop = True
+        Me.radSavings.Text = "Savings"
+        Me.radSavings.UseVisualStyleBackColor = True
+        '
+        'chkBankingAcct
+        '
+        Me.chkBankingAcct.AutoSize = True
+        Me.chkBankingAcct.Location = New System.Drawing.Point(296, 44)
+        Me.chkBankingAcct.Name = "chkBankingAcct"
+        Me.chkBankingAcct.Size = New System.Drawing.Size(102, 17)
+        Me.chkBankingAcct.TabIndex = 6
+        Me.chkBankingAcct.Text = "A bank account"
+        Me.chkBankingAcct.UseVisualStyleBackColor = True
+        '
+        'chkItsPensionAcct
+        '
+        Me.chkItsPensionAcct.AutoSize = True
+        Me.chkItsPensionAcct.Location = New System.Drawing.Point(296, 23)
+        Me.chkItsPensionAcct.Name = "chkItsPensionAcct"
+        Me.chkItsPensionAcct.Size = New System.Drawing.Size(149, 17)
+        Me.chkItsPensionAcct.TabIndex = 5
+        Me.chkItsPensionAcct.Text = "A pension or IRA Account"
+        Me.chkItsPensionAcct.UseVisualStyleBackColor = True
+        '
+        'btnAddNew
+        '
+        Me.btnAddNew.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnAddNew.Location = New System.Drawing.Point(37, 162)
+        Me.btnAddNew.Name = "btnAddNew"
+        Me.btnAddNew.Size = New System.Drawing.Size(60, 19)
+        Me.btnAddNew.TabIndex = 4
+        Me.btnAddNew.Text = "Add New"
+        Me.btnAddNew.UseVisualStyleBackColor = True
+        '
+        'txtOpendate
+        '
+        Me.txtOpendate.BackColor = System.Drawing.SystemColors.Window
+        Me.txtOpendate.Location = New System.Drawing.Point(357, 96)
+        Me.txtOpendate.Name = "txtOpendate"
+        Me.txtOpendate.Size = New System.Drawing.Size(74, 20)
+        Me.txtOpendate.TabIndex = 8
+        '
+        'lblRemovingAcctHldr
+        '
+        Me.lblRemovingAcctHldr.Location = New System.Drawing.Point(38, 143)
+        Me.lblRemovingAcctHldr.Name = "lblRemovingAcctHldr"
+        Me.lblRemovingAcctHldr.Size = New System.Drawing.Size(59, 19)
+        Me.lblRemovingAcctHldr.TabIndex = 45
+        Me.lblRemovingAcctHldr.Text = "Remove"
+        Me.lblRemovingAcctHldr.UseVisualStyleBackColor = True
+        '
+        'btnClose
+        '
+        Me.btnClose.Location = New System.Drawing.Point(364, 172)
+        Me.btnClose.Name = "btnClose"
+        Me.btnClose.Size = New System.Drawing.Size(86, 23)
+        Me.btnClose.TabIndex = 10
+        Me.btnClose.Text = "Close"
+        Me.btnClose.UseVisualStyleBackColor = True
+        '
+        'lstAcctHolders
+        '
+        Me.lstAcctHolders.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lstAcctHolders.FormattingEnabled = True
+        Me.lstAcctHolders.Location = New System.Drawing.Point(99, 143)
+        Me.lstAcctHolders.Name = "lstAcctHolders"
+        Me.lstAcctHolders.Size = New System.Drawing.Size(164, 43)
+        Me.lstAcctHolders.TabIndex = 44
+        Me.lstAcctHolders.TabStop = False
+        '
+        'btnUpdate
+        '
+        Me.btnUpdate.Location = New System.Drawing.Point(272, 172)
+        Me.btnUpdate.Name = "btnUpdate"
+        Me.btnUpdate.Size = New System.Drawing.Size(86, 23)
+        Me.btnUpdate.TabIndex = 9
+        Me.btnUpdate.Text = "Save and Exit"
+        Me.btnUpdate.UseVisualStyleBackColor = True
+        '
+        'dtOpendate
+        '
+        Me.dtOpendate.Location = New System.Drawing.Point(357, 96)
+        Me.dtOpendate.Name = "dtOpendate"
+        Me.dtOpendate.Size = New System.Drawing.Size(93, 20)
+        Me.dtOpendate.TabIndex = 43
+        Me.dtOpendate.TabStop = False
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Location = New System.Drawing.Point(96, 127)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(90, 13)
+        Me.Label9.TabIndex = 50
+        Me.Label9.Text = "Account Holders*"
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(288, 100)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(63, 13)
+        Me.Label8.TabIndex = 49
+        Me.Label8.Text = "Open Date*"
+        '
+        'cboBrokerID
+        '
+        Me.cboBrokerID.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.cboBrokerID.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.cboBrokerID.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cboBrokerID.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.cboBrokerID.FormattingEnabled = True
+        Me.cboBrokerID.Location = New System.Drawing.Point(98, 96)
+        Me.cboBrokerID.Name = "cboBrokerID"
+        Me.cboBrokerID.Size = New System.Drawing.Size(150, 21)
+        Me.cboBrokerID.Sorted = True
+        Me.cboBrokerID.TabIndex = 3
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(34, 47)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(58, 13)
+        Me.Label7.TabIndex = 37
+        Me.Label7.Text = "Account#*"
+        '
+        'txtAccount
+        '
+        Me.txtAccount.Location = New System.Drawing.Point(99, 44)
+        Me.txtAccount.MaxLength = 30
+        Me.txtAccount.Name = "txtAccount"
+        Me.txtAccount.Size = New System.Drawing.Size(174, 20)
+        Me.txtAccount.TabIndex = 1
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Location = New System.Drawing.Point(31, 73)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(61, 13)
+        Me.Label13.TabIndex = 39
+        Me.Label13.Text = "Acct Desc*"
+        '
+        'txtAcctDesc
+        '
+        Me.txtAcctDesc.Location = New System.Drawing.Point(98, 70)
+        Me.txtAcctDesc.MaxLength = 60
+        Me.txtAcctDesc.Name = "txtAcctDesc"
+        Me.txtAcctDesc.Size = New System.Drawing.Size(175, 20)
+        Me.txtAcctDesc.TabIndex = 2
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(18, 23)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(74, 13)
+        Me.Label1.TabIndex = 36
+        Me.Label1.Text = "Acct Name*"
+        '
+        'lblBroker
+        '
+        Me.lblBroker.AutoSize = True
+        Me.lblBroker.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Underline, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblBroker.ForeColor = System.Drawing.SystemColors.Highlight
+        Me.lblBroker.Location = New System.Drawing.Point(50, 99)
+        Me.lblBroker.Name = "lblBroker"
+        Me.lblBroker.Size = New System.Drawing.Size(42, 13)
+        Me.lblBroker.TabIndex = 38
+        Me.lblBroker.Text = "Broker*"
+        '
+        'fmAccountJr
+        '
+        Me.AcceptButton = Me.btnUpdate
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(516, 243)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.grpAccountInfo)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "fmAccountJr"
+        Me.Text = "Account Information"
+        Me.grpAccountInfo.ResumeLayout(False)
+        Me.grpAccountInfo.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents grpAccountInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents cboBrokerID As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtAccount As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtAcctDesc As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblBroker As System.Windows.Forms.Label
+    Friend WithEvents btnAddNew As System.Windows.Forms.Button
+    Friend WithEvents txtOpendate As System.Windows.Forms.TextBox
+    Friend WithEvents lblRemovingAcctHldr As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents lstAcctHolders As System.Windows.Forms.ListBox
+    Friend WithEvents btnUpdate As System.Windows.Forms.Button
+    Friend WithEvents dtOpendate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents chkItsPensionAcct As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBankingAcct As System.Windows.Forms.CheckBox
+    Friend WithEvents radChecking As System.Windows.Forms.RadioButton
+    Friend WithEvents radSavings As System.Windows.Forms.RadioButton
+    Friend WithEvents radOther As System.Windows.Forms.RadioButton
+    Friend WithEvents radCD As System.Windows.Forms.RadioButton
+    Friend WithEvents txtAccountNum As System.Windows.Forms.TextBox
+    Friend WithEvents txtMaturity As System.Windows.Forms.TextBox
+    Friend WithEvents dtMaturity As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblMaturity As System.Windows.Forms.Label
+    Friend WithEvents btnAddBroker As System.Windows.Forms.Button
+End Class
