@@ -630,7 +630,4 @@ Partial Public Class fmImportTextToDB
     ''' Doubles single quotes so the value fits inside a quoted SQL literal. Values not passed
     ''' through here, such as dates and formatted numbers, go in unchanged.
     ''' </summary>
-    Private Function SqlText(ByVal sValue As String) As String
-        Return Replace(sValue, "'", "''")
-    End Function
 End Class
