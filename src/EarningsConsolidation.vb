@@ -3,6 +3,34 @@ Option Explicit On
 Module EarningsConsolidation
 
     ''' <summary>
+    ''' Positions of the fields in one row of sYTDData (the order of sFields) and of sEarnings.
+    ''' </summary>
+    Friend Enum EarningsSummaryFld
+        ID = 0
+        Interest_YTD = 1
+        Dividend_YTD = 2
+        CapGain_YTD = 3
+        Other_YTD = 4
+        TL_Earnings_YTD = 5
+        ReInvested = 6
+        UnReInvested = 7
+        Accum_Earnings = 8
+        isAutoReinvested = 9
+        TaxYear = 10
+    End Enum
+
+    ''' <summary>
+    ''' Positions of the fields in sAcctInfo, as FmIncomeReInvest builds it:
+    ''' account|broker|taxable|Yes or No (the reinvest choice).
+    ''' </summary>
+    Friend Enum AccountFld
+        AccountNum = 0
+        BrokerNum = 1
+        isISA = 2
+        isAutoReinvested = 3
+    End Enum
+
+    ''' <summary>
     ''' Merges every EarningsSummary row for the account in sAcctInfo (pipe-delimited, account
     ''' number first) into one new row and returns the row found by myID. With no rows, a
     ''' zero-valued row for the current year is inserted instead.
@@ -156,6 +184,8 @@ Module EarningsConsolidation
         sUnReInvested = aTemp(EarningsSummaryFld.UnReInvested)
         sAccumEarnings = aTemp(EarningsSummaryFld.Accum_Earnings)
         sAutoReinvested = aTemp(EarningsSummaryFld.isAutoReinvested)
+        ' With no row to take it from, the new row gets the reinvest choice the caller passed.
+        If sAutoReinvested = "" Then sAutoReinvested = aAccountInfo(AccountFld.isAutoReinvested)
         sYear = aTemp(EarningsSummaryFld.TaxYear)
 
         sQuery = "INSERT INTO EarningsSummary([Symbol],[MyID],[Desc],[AcctNum],[BrokerNum],[Interest_YTD],[Dividend_YTD],[CapGain_YTD],[Other_YTD],[TL_Earnings_YTD],[ReInvested],[UnReInvested],[Accum_Earnings],[isTaxable],[isAutoReinvested],[TaxYear]) VALUES("

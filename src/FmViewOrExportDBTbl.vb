@@ -14,7 +14,7 @@ Public Class FmViewOrExportDBTbl
         radPosition.Checked = True
         btnExport.Enabled = False
     End Sub
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 

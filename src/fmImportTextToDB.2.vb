@@ -405,6 +405,7 @@ Partial Public Class fmImportTextToDB
                 If Not ProcessDGVrowsAndPerformingDataImport() Then
                     btnNext.Text = "Finish"
                     lstImportLogs.Items.Add("Operation aborted by user or due to error")
+                    SaveImportLog()
                     nJobStep = -1
                 Else
                     lblJobSteps.Text = "Data import is done. Please check the log for the processing status"
@@ -423,6 +424,215 @@ Partial Public Class fmImportTextToDB
 
         End Select
 
+    End Sub
+
+    ''' <summary>
+    ''' Files kept under gDBLocation: the import log (the lines of lstImportLogs, each import
+    ''' appended) and the rows marked Skip by the last import (replaced on every import).
+    ''' </summary>
+    Friend Const kImportLogFile As String = "userFiles\ImportLog.txt"
+    Friend Const kSkippedDataFile As String = "userFiles\SkippedData.csv"
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        If MsgBox("Are you sure to cancel the data import process?", MsgBoxStyle.YesNo, "Cancel confirmation.") = MsgBoxResult.Yes Then
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
+        Help.ShowHelp(Me, myInvHelp.HelpNamespace, HelpNavigator.Find, "")
+    End Sub
+
+    ''' <summary>
+    ''' Bad cells turn red and their rows are marked Skip; Done then leads on to the import.
+    ''' </summary>
+    Private Sub btnValidate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnValidate.Click
+        dgvMain.EndEdit()
+        validateReArangedDataInDGV()
+        btnDone.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Ends the editing (a Skip ticked last is committed) and brings Next back for step 4.
+    ''' </summary>
+    Private Sub btnDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDone.Click
+        dgvMain.EndEdit()
+        btnValidate.Visible = False
+        btnDone.Visible = False
+        btnNext.Visible = True
+        lblJobSteps.Text = "Click Next to import the rows not marked Skip."
+    End Sub
+
+    Private Sub cboAccount_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAccount.Validated
+        ' A typed account must be one of the list; step 0 checks only that there is one.
+        If cboAccount.SelectedIndex = -1 AndAlso cboAccount.Text <> "" Then
+            Dim i As Integer = cboAccount.FindStringExact(cboAccount.Text)
+            If i >= 0 Then
+                cboAccount.SelectedIndex = i
+            Else
+                MsgBox("Please select an item from the drop-down list.", MsgBoxStyle.Information, "Information")
+                cboAccount.Text = ""
+                cboAccount.BackColor = Color.Yellow
+            End If
+        End If
+    End Sub
+
+    Private Sub cboFileType_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFileType.Validated
+        ' Any text but "CSV File" would be read as a QIF file.
+        If cboFileType.SelectedIndex = -1 Then
+            Dim i As Integer = cboFileType.FindStringExact(cboFileType.Text)
+            If i >= 0 Then
+                cboFileType.SelectedIndex = i
+            Else
+                MsgBox("Please select an item from the drop-down list.", MsgBoxStyle.Information, "Information")
+                cboFileType.SelectedItem = "CSV File"
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Clears the yellow or red a box was given when it was found missing or unmatched.
+    ''' </summary>
+    Private Sub MappingBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
+            cboDate.TextChanged, cboSymbol.TextChanged, cboDesc.TextChanged, cboType.TextChanged, cboQty.TextChanged, _
+            cboPrice.TextChanged, cboAmount.TextChanged, cboFee.TextChanged, cboCommission.TextChanged, _
+            txtCSVFile.TextChanged, txtTemplateFile.TextChanged
+        sender.BackColor = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' A typed field name is taken when it is one of the file's columns; otherwise the box turns
+    ''' yellow, and Next refuses the mapping.
+    ''' </summary>
+    Private Sub MappingBox_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
+            cboDate.Validated, cboSymbol.Validated, cboDesc.Validated, cboType.Validated, cboQty.Validated, _
+            cboPrice.Validated, cboAmount.Validated, cboFee.Validated, cboCommission.Validated
+        Dim cbo As ComboBox = sender
+        If cbo.SelectedIndex = -1 Then
+            Dim i As Integer = cbo.FindStringExact(cbo.Text)
+            If i >= 0 Then
+                cbo.SelectedIndex = i
+            Else
+                cbo.BackColor = Color.Yellow
+            End If
+        End If
+    End Sub
+
+    Private Sub cboAmount_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAmount.SelectedValueChanged
+        ' reGroupDGVdata reads the amounts from this column.
+        sAmountFieldNameInCSV = cboAmount.Text
+    End Sub
+
+    ''' <summary>
+    ''' Writes the mapped columns of every grid row to dgvTempFile.csv in the current directory, in
+    ''' the order the import reads them back (grid columns 1 to 9, after Skip), and returns the
+    ''' mapping as the one-line template that fillHdrComboboxesText reads.
+    ''' </summary>
+    Private Function reGroupDGVdata() As String
+        Dim sFile As String = My.Computer.FileSystem.CurrentDirectory & "\dgvTempFile.csv"
+        Dim sText As String = "TrxCode,Date,Symbol,Description,Action,Qty,Price,Amount,Fees" & vbCrLf
+        Dim sTrxCode, sDate, sSymbol, sAction As String
+        Try
+            ' An old copy would let JobSteps go on after a failed write.
+            IO.File.Delete(sFile)
+            For Each r As DataGridViewRow In dgvMain.Rows
+                If r.IsNewRow Then Continue For
+                sAction = CellText(r, cboType.Text).Trim
+                ' Validation asks a positive quantity and price of trades only.
+                Select Case sAction.ToLower
+                    Case "buy", "sell", "sell short", "buy back", "reinvested"
+                        sTrxCode = "Trade"
+                    Case "dividend", "cap gain", "interest", "other income", "foreign tax paid"
+                        sTrxCode = "Earnings"
+                    Case "deposit", "withdrawal", "expenses"
+                        sTrxCode = "Capital"
+                    Case Else
+                        sTrxCode = "Other"
+                End Select
+                sDate = CellText(r, cboDate.Text)
+                If IsDate(sDate) Then sDate = CDate(sDate).ToShortDateString
+                ' A bank account maps no symbol: its rows are cash.
+                sSymbol = CellText(r, cboSymbol.Text).Trim.ToUpper
+                If cboSymbol.Text = "Not Found" Then sSymbol = "CASH"
+                ' Numbers go in without their sign, as the import itself takes buys, withdrawals,
+                ' expenses and foreign tax off; fee and commission are charged together.
+                sText = sText & sTrxCode & "," & sDate & "," & CsvField(sSymbol) & "," & CsvField(CellText(r, cboDesc.Text)) & "," & _
+                    CsvField(sAction) & "," & CellNumber(r, cboQty.Text) & "," & CellNumber(r, cboPrice.Text) & "," & _
+                    CellNumber(r, sAmountFieldNameInCSV) & "," & (CellNumber(r, cboFee.Text) + CellNumber(r, cboCommission.Text)) & vbCrLf
+            Next
+            IO.File.WriteAllText(sFile, sText)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+            Return ""
+        End Try
+        Return cboDate.Text & "," & cboSymbol.Text & "," & cboDesc.Text & "," & cboType.Text & "," & cboQty.Text & "," & _
+            cboPrice.Text & "," & cboAmount.Text & "," & cboFee.Text & "," & cboCommission.Text
+    End Function
+
+    ''' <summary>
+    ''' The text of a row's cell in the named column; "" for DBNull or for a column the file has not
+    ''' ("Not Found").
+    ''' </summary>
+    Private Function CellText(ByVal r As DataGridViewRow, ByVal sColumn As String) As String
+        If Not dgvMain.Columns.Contains(sColumn) Then Return ""
+        If r.Cells(sColumn).Value Is Nothing OrElse IsDBNull(r.Cells(sColumn).Value) Then Return ""
+        Return CStr(r.Cells(sColumn).Value)
+    End Function
+
+    ''' <summary>
+    ''' The size of the number in a row's cell in the named column, 0 when it holds none.
+    ''' </summary>
+    Private Function CellNumber(ByVal r As DataGridViewRow, ByVal sColumn As String) As Double
+        Dim sValue As String = CellText(r, sColumn)
+        If IsNumeric(sValue) Then Return Math.Abs(CDbl(sValue))
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' One value as a CSV field: empty for DBNull, in double quotes (inner ones doubled) when it
+    ''' holds a comma or a quote.
+    ''' </summary>
+    Private Function CsvField(ByVal oValue As Object) As String
+        Dim sValue As String = ""
+        If Not (oValue Is Nothing OrElse IsDBNull(oValue)) Then sValue = CStr(oValue)
+        If sValue.Contains(",") OrElse sValue.Contains("""") Then sValue = """" & sValue.Replace("""", """""") & """"
+        Return sValue
+    End Function
+
+    ''' <summary>
+    ''' Saves the rows marked Skip, under the grid's header, to kSkippedDataFile, replacing the last
+    ''' import's, then keeps the log.
+    ''' </summary>
+    Private Sub SaveSkipDGVrowsToFile()
+        Dim sFile As String = gDBLocation & kSkippedDataFile
+        Dim nSkipped As Integer = 0
+        Try
+            Dim sText As String = String.Join(",", dgvMain.Columns.Cast(Of DataGridViewColumn)().Skip(1).Select(Function(c) CsvField(c.Name))) & vbCrLf
+            For Each r As DataGridViewRow In dgvMain.Rows
+                If Not r.IsNewRow AndAlso CBool(r.Cells(0).Value) Then
+                    sText = sText & String.Join(",", r.Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(c) CsvField(c.Value))) & vbCrLf
+                    nSkipped = nSkipped + 1
+                End If
+            Next
+            IO.Directory.CreateDirectory(gDBLocation & "userFiles")
+            IO.File.WriteAllText(sFile, sText)
+            lstImportLogs.Items.Add(nSkipped & " skipped row(s) saved to " & sFile)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+        End Try
+        SaveImportLog()
+    End Sub
+
+    ''' <summary>
+    ''' Appends the lines shown in lstImportLogs to kImportLogFile.
+    ''' </summary>
+    Private Sub SaveImportLog()
+        Try
+            IO.Directory.CreateDirectory(gDBLocation & "userFiles")
+            IO.File.AppendAllText(gDBLocation & kImportLogFile, String.Join(vbCrLf, lstImportLogs.Items.Cast(Of Object)()) & vbCrLf & vbCrLf)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+        End Try
     End Sub
 
 End Class

@@ -56,7 +56,7 @@ Partial Public Class fmImportTextToDB
         For j = 0 To dgvMain.RowCount - 2 Step 1
             IsEarning = False
             'ok. lets process those with "process" key and perform tasks along the row column indices
-            If dgvMain.Rows(j).Cells(0).Value <> 1 Then
+            If Not CBool(dgvMain.Rows(j).Cells(0).Value) Then
                 sAction = dgvMain.Rows(j).Cells(5).Value.ToString
                 For x = 2 To dgvMain.ColumnCount - 1 Step 1
                     If Not IsDBNull(dgvMain.Rows(j).Cells(x).Value) Then
@@ -180,7 +180,7 @@ Partial Public Class fmImportTextToDB
                                 lstImportLogs.Items.Add("  " & sLotDesc)
                                 ' A failure on a later lot leaves the earlier lots of the same row
                                 ' already applied.
-                                If Not updateTables(SplitPosition, sAction) Then
+                                If Not updateTables(SplitPosition, If(sPosType = "Long", "Sell", "Buy Back")) Then
                                     lstImportLogs.Items.Add("  Skipped: data table update error")
                                     dgvMain.Rows(j).Cells(0).Value = 1
                                     Return False
@@ -193,7 +193,7 @@ Partial Public Class fmImportTextToDB
                                 SplitPosition = Split(strNewEntry & "|" & sEarnings, "|")
                                 sLotDesc = SplitPosition(15) & " " & SplitPosition(9) & " shares @ " & SplitPosition(14)
                                 lstImportLogs.Items.Add("  " & sLotDesc)
-                                If Not updateTables(SplitPosition, sAction) Then
+                                If Not updateTables(SplitPosition, If(sPosType = "Long", "Sell", "Buy Back")) Then
                                     lstImportLogs.Items.Add("  Skipped: data table update error")
                                     dgvMain.Rows(j).Cells(0).Value = 1
                                     Return False
@@ -620,5 +620,18 @@ exitme1:
             Return ""
         End If
         Return sValue.Replace("'", "''")
+    End Function
+    ''' <summary>
+    ''' Builds the INSERT of a new Profiles row from one record in the order
+    ''' Symbol|Description|Category|CapSize|Characteristic|Type|Beg_Yr_Price|Cur_Price (a Russell3000
+    ''' row or the placeholder); the P/E fields start at 0.00.
+    ''' </summary>
+    Private Function GetProfileAddNewString(ByVal sRec As String) As String
+        Dim aRec() As String = Split(sRec, "|")
+        ' The query helper trims empty fields off the end of a record.
+        ReDim Preserve aRec(7)
+        Return "INSERT INTO Profiles([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Beg_Yr_Price],[Cur_Price],[PE_T12],[PE_Next_Yr]) VALUES('" & _
+            SqlText(aRec(0)).ToUpper & "','" & SqlText(aRec(1)) & "','" & SqlText(aRec(2)) & "','" & SqlText(aRec(3)) & "','" & _
+            SqlText(aRec(4)) & "','" & SqlText(aRec(5)) & "','" & SqlText(aRec(6)) & "','" & SqlText(aRec(7)) & "','0.00','0.00')"
     End Function
 End Class

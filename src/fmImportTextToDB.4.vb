@@ -604,6 +604,8 @@ Partial Public Class fmImportTextToDB
                 ' For other file types, CvrtFromQIF.csv is then loaded from the chosen file's
                 ' folder, so that file must be there after this call.
                 Dim strTmp1 As Object = OpenTextFileAndLoopToEOF(Me.txtCSVFile.Text)
+                ' A file that was not converted would load an older CvrtFromQIF.csv.
+                If Not strTmp1 Then Me.btnNext.Enabled = False : Exit Sub
                 ' If the path has no backslash the index is -1, so the folder is empty and the
                 ' bare file name is used.
                 Dim i As Int32 = Me.txtCSVFile.Text.LastIndexOfAny("\")

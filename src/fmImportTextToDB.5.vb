@@ -254,6 +254,18 @@ Partial Public Class fmImportTextToDB
 
     End Sub
 
+    ''' <summary>
+    ''' Lays out the regrouped grid (0 Skip, 1 TrxCode, 2 Date ... 9 Fees). The rows are imported in
+    ''' grid order, and a re-sort of the bound rows would lose the Skip ticks, so sorting is off.
+    ''' </summary>
+    Private Sub FormatDGVMain()
+        For Each col As DataGridViewColumn In dgvMain.Columns
+            col.SortMode = DataGridViewColumnSortMode.NotSortable
+            If col.Index >= 6 Then col.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        Next
+        dgvMain.AutoResizeColumns()
+    End Sub
+
     Private Sub RemoveBadDataDGVRows()
         Dim strDataValue As String = ""
 
@@ -393,12 +405,12 @@ Partial Public Class fmImportTextToDB
                 Select Case Strings.Left(qifLine, 1)
                     Case "D" 'Date
                         If qifLine.Contains("'") Then
-                            ' dcount counts the apostrophe plus the digits after it. For
-                            ' "D1/15'24" it is 3, so year_str is the first 3 digits of the current
-                            ' year followed by the final character "4".
-                            dcount = Trim(Mid(qifLine, (qifLine.LastIndexOfAny("'") + 1))).Length
+                            ' dcount counts the digits after the apostrophe. For "D1/15'24" it is
+                            ' 2, so year_str is the first 2 digits of the current year followed by
+                            ' "24", and the line becomes "D1/15/2024".
+                            dcount = Trim(Mid(qifLine, (qifLine.LastIndexOfAny("'") + 2))).Length
                             year_str = Mid(current_yr, 1, dcount) & Strings.Right(qifLine, 4 - dcount)
-                            qifLine = Mid(qifLine, 2, qifLine.IndexOf("'") - 1) & "/" & year_str
+                            qifLine = "D" & Mid(qifLine, 2, qifLine.IndexOf("'") - 1) & "/" & year_str
                         End If
                         Dte = Mid(qifLine, 2, qifLine.Length - 1)
 
