@@ -1,4 +1,5 @@
--- The system database (myInvSys.mdb): the licence agreement and the Russell3000 list.
+-- The system database (myInvSys.mdb): the licence agreement. The Russell3000 table is made
+-- and filled from userFiles/Russell3000.csv by the first login (FmUsers.fillTblRussell3000).
 -- SQLite text; the build turns it into the .mdb file.
 
 CREATE TABLE TheAgreement (
@@ -6,20 +7,6 @@ CREATE TABLE TheAgreement (
     Agreement MEMO
 );
 
--- As FmUsers.vb creates it when it is missing (ID INT IDENTITY(1,1), varchar(n)).
-CREATE TABLE Russell3000 (
-    ID INTEGER PRIMARY KEY AUTOINCREMENT,
-    Symbol VARCHAR(10) COLLATE NOCASE,
-    Description VARCHAR(60) COLLATE NOCASE,
-    Category VARCHAR(25) COLLATE NOCASE,
-    CapSize VARCHAR(20) COLLATE NOCASE,
-    Characteristic VARCHAR(30) COLLATE NOCASE,
-    [Type] VARCHAR(30) COLLATE NOCASE,
-    Beg_Yr_Price VARCHAR(15) COLLATE NOCASE,
-    Cur_Price VARCHAR(15) COLLATE NOCASE,
-    Sector VARCHAR(60) COLLATE NOCASE,
-    Source VARCHAR(60) COLLATE NOCASE
-);
 
 INSERT INTO TheAgreement (ID, Agreement) VALUES (1, replace(
 'LICENCE AGREEMENT
