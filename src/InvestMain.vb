@@ -502,8 +502,8 @@ Module InvestMain
         Try
             Dim dbInstr As String
             Dim pccnvDb As String
-            dbInstr = AppDomain.CurrentDomain.BaseDirectory & dbName & ""
-            pccnvDb = AppDomain.CurrentDomain.BaseDirectory & "Temp.mdb"
+            dbInstr = gDBLocation & dbName & ""
+            pccnvDb = gDBLocation & "Temp.mdb"
             If My.Computer.FileSystem.FileExists(dbInstr) Then  '''file found
                 Dim daoEngine As New DAO.DBEngine
                 daoEngine.CompactDatabase(dbInstr, pccnvDb, , , ";pwd=YOUR_DB_PASSWORD")

@@ -227,7 +227,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ' Keeps what a write left in table tbl the way Jet stores it: text in Date columns as ISO dates,
-        ' Yes/No as 1/0, text in number columns as numbers ('' is Null in both).
+        ' Yes/No as 1/0, text in number columns as numbers ('' is Null in both, or the column's default).
         Friend Shared Sub Normalise(ByVal cnn As Mono.Data.Sqlite.SqliteConnection, ByVal tbl As String)
             Dim sets As New List(Of String), conds As New List(Of String)
             Using cmd As New Mono.Data.Sqlite.SqliteCommand("PRAGMA table_info([" & tbl & "])", cnn), r = cmd.ExecuteReader()
@@ -241,7 +241,7 @@ Namespace Global.System.Data.OleDb
                 End While
             End Using
             If sets.Count = 0 Then Return
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand("UPDATE [" & tbl & "] SET " & String.Join(",", sets) & " WHERE " & String.Join(" OR ", conds), cnn)
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand("UPDATE OR REPLACE [" & tbl & "] SET " & String.Join(",", sets) & " WHERE " & String.Join(" OR ", conds), cnn)
                 cmd.ExecuteNonQuery()
             End Using
         End Sub
