@@ -66,7 +66,7 @@ Namespace Global.System.Data.OleDb
         Private Const Opts As Text.RegularExpressions.RegexOptions = Text.RegularExpressions.RegexOptions.IgnoreCase
         Private Shared ReadOnly Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
 
-        ' The kinds of Jet column: Date, Boolean (Yes/No), Integer (Long), Double, String; "" for an expression.
+        ' The kinds of Jet column: Date, Boolean (Yes/No), Integer (Long), Double, String; None for an expression.
         Friend Enum Kind
             None
             [Date]
@@ -166,12 +166,12 @@ Namespace Global.System.Data.OleDb
 
         Friend Shared Function KindOf(ByVal t As Type) As Kind
             For Each k As Kind In [Enum].GetValues(GetType(Kind))
-                If k <> Kind.None AndAlso TypeOf_(k) Is t Then Return k
+                If k <> Kind.None AndAlso ClrType(k) Is t Then Return k
             Next
             Return Kind.None
         End Function
 
-        Friend Shared Function TypeOf_(ByVal k As Kind) As Type
+        Friend Shared Function ClrType(ByVal k As Kind) As Type
             Select Case k
                 Case Kind.Date : Return GetType(Date)
                 Case Kind.Boolean : Return GetType(Boolean)
@@ -254,7 +254,7 @@ Namespace Global.System.Data.OleDb
                 kinds(i) = KindOf(r.GetDataTypeName(i))
                 Dim name = r.GetName(i)
                 If t.Columns.Contains(name) Then name = name & i
-                t.Columns.Add(name, TypeOf_(kinds(i)))
+                t.Columns.Add(name, ClrType(kinds(i)))
             Next
             While r.Read()
                 Dim row(r.FieldCount - 1) As Object
@@ -315,7 +315,7 @@ Namespace Global.System.Data.OleDb
                 ElseIf values.Count > 0 AndAlso values.All(Function(x) Not IsDBNull(JetValue(x, Kind.Date))) Then
                     k = Kind.Date
                 End If
-                t.Columns.Add(name, TypeOf_(k))
+                t.Columns.Add(name, ClrType(k))
                 kinds.Add(k)
             Next
             For Each x In rows.Skip(1)
@@ -327,7 +327,7 @@ Namespace Global.System.Data.OleDb
 
     ' jetvalue(x, kind) in SQL: the stored form of a value written into a column of that kind (see Normalise).
     <Mono.Data.Sqlite.SqliteFunction(Name:="jetvalue", Arguments:=2, FuncType:=Mono.Data.Sqlite.FunctionType.Scalar)>
-    Public Class JetValueFunction
+    Friend Class JetValueFunction
         Inherits Mono.Data.Sqlite.SqliteFunction
         Public Overrides Function Invoke(ByVal args() As Object) As Object
             Dim k = CType(CInt(args(1)), JetEngine.Kind)
