@@ -122,7 +122,7 @@ Public Class ImportAndFormsTests
             ' A QIF: a buy of a symbol Russell3000 lacks, dated the Quicken way ('yy), and a
             ' dividend added to the account's EARNINGS row.
             IO.File.WriteAllText(Path.Combine(db.Folder, "userFiles", "Broker2.qif"),
-                "!Type:Invst" & vbCrLf & "D1/15'24" & vbCrLf & "NBuy" & vbCrLf & "YACME" & vbCrLf & "I20.00" & vbCrLf &
+                "!Type:Invst" & vbCrLf & "D12/31'19" & vbCrLf & "NBuy" & vbCrLf & "YACME" & vbCrLf & "I20.00" & vbCrLf &
                 "Q5" & vbCrLf & "T1,001.00" & vbCrLf & "O1.00" & vbCrLf & "MFirst lot" & vbCrLf & "^" & vbCrLf &
                 "D03/20/2024" & vbCrLf & "NDividend" & vbCrLf & "YMSFT" & vbCrLf & "T2.50" & vbCrLf & "MQ1" & vbCrLf & "^" & vbCrLf)
             f = OpenAtMapping(db, "Broker2.qif", "Quicken QIF File")
@@ -131,12 +131,14 @@ Public Class ImportAndFormsTests
 
             Dim acme = db.Query("SELECT Purchased_QTY, Purchase_Price, date(DatePurchased) FROM Positions WHERE Symbol = 'ACME'").Rows(0)
             Assert.Equal(New Object() {5.0, 20.2}, {acme(0), acme(1)})
-            Assert.Equal("2024-01-15", acme(2))
+            Assert.Equal("2019-12-31", acme(2))
             Assert.Equal("ACME", db.Scalar("SELECT [Desc] FROM Profiles WHERE Symbol = 'ACME'"))
             Assert.Equal(10.0, db.Scalar("SELECT Dividend_YTD FROM EarningsSummary WHERE MyID = 'BRK100EARNINGS'"))
             Assert.Equal(-3705 + 7.5 + 1635 - 1001 + 2.5, db.Scalar("SELECT CashBalance FROM Accounts"))
             Assert.Equal(5L, db.Scalar("SELECT COUNT(*) FROM Transactions"))
             Assert.Single(File.ReadAllLines(Path.Combine(db.Folder, "userFiles", "SkippedData.csv")))
+            ' No box but the two open-file dialogs and the two warnings.
+            Assert.Equal(4, db.Seen.Count)
         End Using
     End Sub
 
