@@ -1,5 +1,8 @@
 Imports Mono.Data.Sqlite
 
+' The program keeps its database location and working folder in globals: the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' A fresh copy of the shipped databases in a temporary folder, with the program pointed at it,
 ''' and a timer that answers the modal boxes a job shows, so that no test waits on a user.
