@@ -318,7 +318,7 @@ Partial Public Class FmAccount
     ''' <summary>
     ''' Positions take no date filter, so Not applicable is forced and the group is locked.
     ''' </summary>
-    Private Sub radPosition_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radPosition_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radPosition.CheckedChanged
 
         btnSubmit.Enabled = True
 
@@ -330,7 +330,7 @@ Partial Public Class FmAccount
     ''' Transactions filter by one day or a day range only. Tax year is unchecked before it is
     ''' disabled.
     ''' </summary>
-    Private Sub radTransaction_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radTransaction_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radTransaction.CheckedChanged
 
 
         btnSubmit.Enabled = True
@@ -371,7 +371,7 @@ Partial Public Class FmAccount
     ''' <summary>
     ''' Profits follow the same date rules as Earnings.
     ''' </summary>
-    Private Sub radPL_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radPL_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radPL.CheckedChanged
         btnSubmit.Enabled = True
 
         grpDateSelection.Enabled = True
@@ -386,13 +386,13 @@ Partial Public Class FmAccount
         radNotApplicable.Checked = True
     End Sub
 
-    Private Sub radContains_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radContains_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radContains.CheckedChanged
 
         btnSubmit.Enabled = True
 
     End Sub
 
-    Private Sub radExactMatch_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radExactMatch_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radExactMatch.CheckedChanged
         btnSubmit.Enabled = True
     End Sub
 
@@ -400,7 +400,7 @@ Partial Public Class FmAccount
     ''' Defaults to today. CDate of the short date string drops the time, so 3:45 PM becomes
     ''' midnight of the same day.
     ''' </summary>
-    Private Sub radOneDay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radOneDay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radOneDay.CheckedChanged
 
         btnSubmit.Enabled = True
 
@@ -424,7 +424,7 @@ Partial Public Class FmAccount
     ''' CheckedChanged fires on uncheck too. The Else branch sets the inputs for whichever option is
     ''' checked at that moment.
     ''' </summary>
-    Private Sub radDayRange_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radDayRange_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radDayRange.CheckedChanged
 
         btnSubmit.Enabled = True
 
@@ -460,7 +460,7 @@ Partial Public Class FmAccount
 
     End Sub
 
-    Private Sub radTaxYr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radTaxYr_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radTaxYr.CheckedChanged
 
         btnSubmit.Enabled = True
 
@@ -480,7 +480,7 @@ Partial Public Class FmAccount
     ''' <summary>
     ''' The inputs are only disabled. Their text is kept.
     ''' </summary>
-    Private Sub radNotApplicable_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub radNotApplicable_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radNotApplicable.CheckedChanged
         btnSubmit.Enabled = True
 
         If radNotApplicable.Checked = True Then
@@ -497,7 +497,7 @@ Partial Public Class FmAccount
     ''' <summary>
     ''' Only the position view opens a detail form. The other tables ignore the double-click.
     ''' </summary>
-    Private Sub dgvMain_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub dgvMain_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMain.CellContentDoubleClick
         'goes to position detail
         Select Case gStrTblInDGVDisplay
             Case "EarningsSummary"
@@ -693,7 +693,7 @@ Partial Public Class FmAccount
 
     End Sub
 
-    Private Sub CashDepositOrWithdrawalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CashDepositOrWithdrawalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CashDepositOrWithdrawalToolStripMenuItem.Click
 
         Dim frmCashTransaction As New FmCashTransaction
 
@@ -708,7 +708,7 @@ Partial Public Class FmAccount
 
     End Sub
 
-    Private Sub NewBrokerServiceProviderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NewBrokerServiceProviderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewBrokerServiceProviderToolStripMenuItem.Click
 
 
         gIsNewProviderAdded = True
@@ -730,19 +730,46 @@ Partial Public Class FmAccount
         End If
     End Sub
 
+    Private Sub FillCboBrokerID(ByVal strMyID As String)
+        Dim strIDs As String
+
+        strIDs = pLoopthroughTblReturnsSglField("Providers", "", "ProviderID", strMyID)
+        If strIDs = "" Then Exit Sub
+
+        With cboBrokerID
+            .Items.Clear()
+            .Items.AddRange(Split(strIDs, "|"))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The account list, with "*" for all accounts, as the list's tool tip says.
+    ''' </summary>
+    Private Sub FillCboAcctNum(ByVal strMyID As String)
+        Dim strAcctNums As String
+
+        strAcctNums = pLoopthroughTblReturnsSglField("Accounts", "", "AcctNum", strMyID)
+
+        With cboAcctNum
+            .Items.Clear()
+            .Items.Add("*")
+            If strAcctNums <> "" Then .Items.AddRange(Split(strAcctNums, "|"))
+        End With
+    End Sub
+
     ''' <summary>
     ''' The picker writes the short-date text that GetDateSQLString later reads.
     ''' </summary>
-    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
         txtDate1.Text = DateTimePicker1.Value.ToShortDateString
     End Sub
 
-    Private Sub DateTimePicker2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DateTimePicker2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker2.ValueChanged
         txtDate2.Text = DateTimePicker2.Value.ToShortDateString
     End Sub
 
     '20150411 201504
-    Private Sub cboAcctNum_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboAcctNum_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAcctNum.SelectedValueChanged
         Call AfterCboAcctNumSelectedValueChgeOrValidated()
 
         lblStatus.Text = "Ready"
@@ -753,7 +780,7 @@ Partial Public Class FmAccount
     ''' A blank entry is flagged yellow. A picked list item is left to SelectedValueChanged, so only
     ''' typed text that is not in the list continues here.
     ''' </summary>
-    Private Sub cboAcctNum_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboAcctNum_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAcctNum.Validated
         '20141213
         If cboAcctNum.Text = "" Then
             cboAcctNum.BackColor = Color.Yellow
@@ -878,10 +905,107 @@ Partial Public Class FmAccount
         Call DisplayAndSummarizePositions()
 
     End Sub
+
+    ''' <summary>
+    ''' Clears the account boxes before another account, or all accounts, is shown. cboAcctNum
+    ''' keeps the account being chosen. The broker lock is dropped first, so that clearing the
+    ''' broker box is not put back by cboBrokerID_SelectedValueChanged.
+    ''' </summary>
+    Private Sub BlankMe()
+        IsCboBrokerIDIdxLock = False
+
+        txtID.Text = "9999"
+        txtAccount.Text = ""
+        txtAcctDesc.Text = ""
+        cboBrokerID.SelectedIndex = -1
+        cboBrokerID.Text = ""
+        cboCategory.SelectedIndex = -1
+        cboCategory.Text = ""
+        cboType.SelectedIndex = -1
+        cboType.Text = ""
+        lstAcctHolders.Items.Clear()
+        txtOpendate.Text = ""
+        txtMaturity.Text = ""
+        chkItsPensionAcct.Checked = False
+
+        txtInvestAmt.Text = "0.00"
+        txtAccumEarnings.Text = "0.00"
+        txtCharges.Text = "0.00"
+        txtWithDraw.Text = "0.00"
+        txtCashBal.Text = "0.00"
+    End Sub
+
+    ''' <summary>
+    ''' Only a certificate of deposit has a maturity date; the other accounts keep "9/9/9999".
+    ''' </summary>
+    Private Sub ShowMaturityDate(ByVal bShow As Boolean)
+        txtMaturity.Visible = bShow
+        lblMaturity.Visible = bShow
+        dtMaturity.Visible = bShow
+    End Sub
+
+    Private Sub AddingNewAccount(ByVal strAcctNum As String, ByVal BlankCboText As Boolean)
+        Dim fAddingNewAccount As New fmAccountJr
+
+        'If BlankCboText=True then cboAcctNum' text will be blank, for user to re-enter. Used by
+        '   cboAcctNum_Validated because the account the user entered doesn't exist in the table.
+        fAddingNewAccount.txtAccountNum.Text = strAcctNum
+        fAddingNewAccount.ShowDialog()
+
+        If needToRefreshAccountDataDisplay = True Then
+            FillCboAcctNum("AfterAddingNewAccount")
+            needToRefreshAccountDataDisplay = False
+        Else
+            If BlankCboText = True Then
+                cboAcctNum.Text = ""
+            End If
+            cboAcctNum.Focus()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' strRecord is the Accounts row as pSearch4Record returns it, in table order: 0 ID, 1 AcctNum,
+    ''' 2 Account, 3 AcctDesc, 4 BrokerNum, 5 Category, 6 Type, 7 Investment, 8 Accum_Earnings,
+    ''' 9 Charges, 10 WithDraw, 11 CashBalance, 12 Holders, 13 OpenDate, 14 Maturity and
+    ''' 15 IsTaxableAcct. The account number itself is already in cboAcctNum.
+    ''' </summary>
+    Private Sub FillFmAccountInputBoxes(ByVal strRecord As String, ByVal strDelimiter As String,
+                                        ByVal strOriginatedForm As String)
+        Dim i As Integer
+        Dim arr() As String
+
+        arr = Split(strRecord, strDelimiter)
+
+        For i = 0 To UBound(arr)
+            If i = 0 Then txtID.Text = arr(i)
+            If i = 2 Then txtAccount.Text = arr(i)
+            If i = 3 Then txtAcctDesc.Text = arr(i)
+            If i = 4 Then cboBrokerID.Text = arr(i)
+            If i = 5 Then cboCategory.Text = arr(i)
+            If i = 6 Then cboType.Text = arr(i)
+            If i = 7 Then txtInvestAmt.Text = arr(i)
+            If i = 8 Then txtAccumEarnings.Text = arr(i)
+            If i = 9 Then txtCharges.Text = arr(i)
+            If i = 10 Then txtWithDraw.Text = arr(i)
+            If i = 11 Then txtCashBal.Text = arr(i)
+            ' The holders are saved joined by "|" (fmAccountJr).
+            If i = 12 AndAlso arr(i) <> "" Then lstAcctHolders.Items.AddRange(Split(arr(i), "|"))
+            If i = 13 Then txtOpendate.Text = arr(i)
+            If i = 14 Then txtMaturity.Text = arr(i)
+            ' A retirement account is the one saved as not taxable.
+            If i = 15 Then chkItsPensionAcct.Checked = (arr(i) = "No")
+        Next
+
+        Call ShowMaturityDate(cboType.Text = "Certificate Deposit")
+
+        ' The broker of an account on file stays as it is while the account is shown.
+        cboBrokerIdIdx = cboBrokerID.SelectedIndex
+        IsCboBrokerIDIdxLock = True
+    End Sub
     ''' <summary>
     ''' Any edit clears the yellow flag and resets both guard flags.
     ''' </summary>
-    Private Sub cboAcctNum_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboAcctNum_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboAcctNum.TextChanged
 
         cboAcctNum.BackColor = Nothing
 
@@ -890,7 +1014,7 @@ Partial Public Class FmAccount
         IsExecutedAtSelectedItemChgeSub = False ' executed only at complete selected de
     End Sub
 
-    Private Sub chkMoreOptions_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkMoreOptions_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMoreOptions.CheckedChanged
 
         If chkMoreOptions.Checked = True Then
             grpMoreOptions.Enabled = True
@@ -908,13 +1032,13 @@ Partial Public Class FmAccount
         btnSubmit.Enabled = True
     End Sub
 
-    Private Sub txtSearchMe_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSearchMe_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSearchMe.TextChanged
         txtSearchMe.BackColor = Nothing
         btnSubmit.Enabled = True
 
     End Sub
 
-    Private Sub txtDate1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDate1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDate1.TextChanged
         txtDate1.BackColor = Nothing
 
         btnSubmit.Enabled = True

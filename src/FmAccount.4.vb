@@ -1,23 +1,23 @@
 Partial Public Class FmAccount
     Inherits System.Windows.Forms.Form
 
-    Private Sub txtDate2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDate2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDate2.TextChanged
         ' Nothing becomes Color.Empty, which returns the box to its default background once the
         ' user edits it.
         txtDate2.BackColor = Nothing
         btnSubmit.Enabled = True
     End Sub
 
-    Private Sub SaveToTextFileToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveToTextFileToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveToTextFileToolStripMenuItem.Click
         Dim f As New FmViewOrExportDBTbl
         f.ShowDialog()
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub txtInvestAmt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtInvestAmt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInvestAmt.TextChanged
         If IsNumeric(txtInvestAmt.Text) = True Then
             ' Assigning Text raises TextChanged again. The second pass formats "5.00" to the same
             ' string, so the recursion stops there. For example, typing 5 becomes 5.00. The caret
@@ -26,25 +26,25 @@ Partial Public Class FmAccount
         End If
     End Sub
 
-    Private Sub txtAccumEarnings_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAccumEarnings_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAccumEarnings.TextChanged
         If IsNumeric(txtAccumEarnings.Text) Then
             txtAccumEarnings.Text = Format(CDbl(txtAccumEarnings.Text), "0.00")
         End If
     End Sub
 
-    Private Sub txtCharges_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCharges_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCharges.TextChanged
         If IsNumeric(txtCharges.Text) Then
             txtCharges.Text = Format(CDbl(txtCharges.Text), "0.00")
         End If
     End Sub
 
-    Private Sub txtWithDraw_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtWithDraw_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtWithDraw.TextChanged
         If IsNumeric(txtWithDraw.Text) Then
             txtWithDraw.Text = Format(CDbl(txtWithDraw.Text), "0.00")
         End If
     End Sub
 
-    Private Sub txtCashBal_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCashBal_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCashBal.TextChanged
         If IsNumeric(txtCashBal.Text) Then
             txtCashBal.Text = Format(CDbl(txtCashBal.Text), "0.00")
         End If
@@ -54,11 +54,11 @@ Partial Public Class FmAccount
         txtAccount.BackColor = Nothing
     End Sub
 
-    Private Sub txtAcctDesc_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtAcctDesc_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAcctDesc.TextChanged
         txtAcctDesc.BackColor = Nothing
     End Sub
 
-    Private Sub cboBrokerID_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboBrokerID_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBrokerID.SelectedValueChanged
         ' While the lock is set, any change of selection is put back to cboBrokerIdIdx. This keeps
         ' the broker fixed during that stage.
         If IsCboBrokerIDIdxLock Then
@@ -66,11 +66,11 @@ Partial Public Class FmAccount
         End If
     End Sub
 
-    Private Sub cboBrokerID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboBrokerID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBrokerID.TextChanged
         cboBrokerID.BackColor = Nothing
     End Sub
 
-    Private Sub cboBrokerID_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboBrokerID_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBrokerID.Validated
         'requeres the user change is lock to user input stage.
         If IsCboBrokerIDIdxLock Then
             cboBrokerID.SelectedIndex = cboBrokerIdIdx
@@ -103,11 +103,27 @@ Partial Public Class FmAccount
         GetBrokerName()
     End Sub
 
-    Private Sub lstAcctHolders_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    ''' <summary>
+    ''' Shows the broker's full name (Providers field 2) as the broker box's tool tip; FmAccount has
+    ''' no label for it. When the broker is not found, the tool tip stays as it was.
+    ''' </summary>
+    Private Sub GetBrokerName()
+        Dim AllRecords As String
+        Dim MyArray() As String
+
+        AllRecords = pSearch4Record("Providers", "", "ProviderID", cboBrokerID.Text, "FmAccount-Broker")
+
+        If AllRecords <> "" Then
+            MyArray = Split(AllRecords, gFieldSeparator)
+            ToolTip1.SetToolTip(cboBrokerID, MyArray(2))
+        End If
+    End Sub
+
+    Private Sub lstAcctHolders_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstAcctHolders.TextChanged
         lstAcctHolders.BackColor = Nothing
     End Sub
 
-    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         RefreshAccountDataDisplay()
     End Sub
     ''' <summary>
@@ -122,22 +138,84 @@ Partial Public Class FmAccount
         InvestMain.needToRefreshAccountDataDisplay = False
     End Sub
 
-    Private Sub ContentsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rePositionLblStatus()
+        'keeps the status label, whose width follows its text, at the right end of the window
+        Me.lblStatus.Location = New Point(Me.Width - Me.lblStatus.Width - 15, 9)
+    End Sub
+
+    Private Sub ContentsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContentsToolStripMenuItem.Click
         ' An empty keyword with HelpNavigator.Find opens the help file's search view.
         Help.ShowHelp(Me, MyInvHelp.HelpNamespace, HelpNavigator.Find, "")
     End Sub
 
-    Private Sub txtOpendate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtOpendate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOpendate.TextChanged
         txtOpendate.BackColor = Color.White
     End Sub
 
-    Private Sub txtMaturity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtMaturity_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaturity.TextChanged
         txtMaturity.BackColor = Color.White
     End Sub
 
-    Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
         Dim frmAbout As New fmHelpAbout
         frmAbout.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' The start of the program: the licence agreement until it is accepted, the login, which
+    ''' chooses the database, the registration state, the broker and account lists and the menus,
+    ''' the setup wizard while no broker or account is on file, and the print defaults.
+    ''' </summary>
+    Private Sub FmAccount_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim arrValidation() As String
+
+        'field 15 of the Validation row is isAgreementSigned, which fmAgreement sets when it is accepted
+        arrValidation = Split(pSearch4Record("validation", "", "ID", "1", "getAgreement"), gFieldSeparator)
+        If UBound(arrValidation) < 15 OrElse arrValidation(15) <> "Yes" Then
+            Dim frmAgreement As New fmAgreement
+            frmAgreement.ShowDialog()
+            'on "I Do Not Agree" fmAgreement disposes itself and exits the application
+            If frmAgreement.IsDisposed Then Exit Sub
+        End If
+
+        'the login chooses the database; Cancel, or a third failed login, disposes this form
+        Dim frmLogin As New FmUsers
+        frmLogin.Text = "Login"
+        frmLogin.pnlNewUserLbl.Hide()
+        frmLogin.pnlNewUsertxt.Hide()
+        frmLogin.btnClose.Enabled = False
+        frmLogin.ShowDialog()
+        If Me.IsDisposed Then Exit Sub
+
+        Call fillValidationInfoIntoArray()
+
+        lblStatus.Text = sQuotePriceUpdtStat
+        Call rePositionLblStatus()
+
+        Call FillCboBrokerID("FmAccountLoad")
+        Call FillCboAcctNum("FmAccountLoad")
+        Call EnableOrDisableMenuItems()
+
+        'no broker or no account on file yet: the initial setup wizard
+        If pSearch4Record("Providers", "", "id", "1", "RecordCntOnly") = 0 Or pSearch4Record("Accounts", "", "id", "1", "RecordCntOnly") = 0 Then
+            Dim frmSetupWizard As New fmAcctSetupWizard
+            frmSetupWizard.ShowDialog()
+            If gInitialAcctSetupSucceed = True Then
+                Call FillCboBrokerID("AfterInitialSetup")
+                Call FillCboAcctNum("AfterInitialSetup")
+                Call EnableOrDisableMenuItems()
+            End If
+        End If
+
+        'print defaults: the header lines are joined with the same separator as fmPrintSettings uses
+        fieldDelim = gFieldSeparator
+        nHdrFontSz = 12
+        nColHdrFontSz = 9
+        nBodyFontSz = 8
+        nFtrFontSz = 7
+        PrintDialog1.Document = PrintDocument1
+        PageSetupDialog1.Document = PrintDocument1
+        PrintPreviewDialog1.Document = PrintDocument1
     End Sub
     Private Sub fillValidationInfoIntoArray()
         'ID,ActCode,ActCodeValue,SetupFee,Maint_Fee,Processing_Fee_Rate,Transaction_Charge,Portfolio_Cnt_Max,
@@ -227,7 +305,7 @@ Partial Public Class FmAccount
 
     End Sub
 
-    Private Sub EnterValidationCodeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EnterValidationCodeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EnterValidationCodeToolStripMenuItem.Click
         Dim frmValidationCode As New fmInputValidationCode
         frmValidationCode.ShowDialog()
     End Sub
@@ -316,13 +394,13 @@ Partial Public Class FmAccount
         BackupOrRestoreDB = TmpStr
     End Function
 
-    Private Sub BackupDatabaseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BackupDatabaseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BackupDatabaseToolStripMenuItem.Click
         Dim sTmp As String
         sTmp = BackupOrRestoreDB("Backup")
         MsgBox(sTmp, MsgBoxStyle.Information, "Backup Database")
     End Sub
 
-    Private Sub RestoreDatabaseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestoreDatabaseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RestoreDatabaseToolStripMenuItem.Click
         Dim sTmp As String
         sTmp = BackupOrRestoreDB("Restore")
         ' Success is detected by the word "restored" in the message set at 284. Rewording that
@@ -335,7 +413,7 @@ Partial Public Class FmAccount
         End If
     End Sub
 
-    Private Sub FmAccount_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub FmAccount_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim ans As Long
         ans = MsgBox("Do you want to backup your database before exiting?", MsgBoxStyle.YesNo, "Backup Database?")
         If ans = 6 Then 'yes is clicked
@@ -352,7 +430,7 @@ Partial Public Class FmAccount
 
     End Sub
 
-    Private Sub ResetEarningsYTDBalanceToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetEarningsYTDBalanceToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResetEarningsYTDBalanceToolStripMenuItem.Click
         'reset all Earnings_YTD, Dividend_YTD, Interest_YTD, CapGain_YTD, Other_YTD at the beginning of the year anniversary
         'so that it will not accumulate growing year after year
         'which fields name should be reset to 0.00 in the table earningSummary
@@ -389,7 +467,7 @@ Partial Public Class FmAccount
         End If
     End Sub
 
-    Private Sub PrintDocument1_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
 
         ' The printing variables are reset and the environment set up before the formats are
         ' built. New StringFormat objects are created for every print job.
