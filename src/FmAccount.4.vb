@@ -174,18 +174,28 @@ Partial Public Class FmAccount
         If UBound(arrValidation) < 15 OrElse arrValidation(15) <> "Yes" Then
             Dim frmAgreement As New fmAgreement
             frmAgreement.ShowDialog()
-            'on "I Do Not Agree" fmAgreement disposes itself and exits the application
-            If frmAgreement.IsDisposed Then Exit Sub
+            'on "I Do Not Agree" fmAgreement disposes itself and exits the application; the exit it
+            'asks for in its own dialog ends only that dialog's message loop, so it is asked again
+            If frmAgreement.IsDisposed Then
+                Application.Exit()
+                Exit Sub
+            End If
         End If
 
-        'the login chooses the database; Cancel, or a third failed login, disposes this form
+        'the login chooses the database
         Dim frmLogin As New FmUsers
         frmLogin.Text = "Login"
         frmLogin.pnlNewUserLbl.Hide()
         frmLogin.pnlNewUsertxt.Hide()
         frmLogin.btnClose.Enabled = False
         frmLogin.ShowDialog()
-        If Me.IsDisposed Then Exit Sub
+        'Cancel, or a third failed login, disposes this form to end the program. A disposed main
+        'form takes no message, so the program's message loop is told to end without it.
+        If Me.IsDisposed Then
+            My.Application.ApplicationContext.MainForm = Nothing
+            Application.Exit()
+            Exit Sub
+        End If
 
         Call fillValidationInfoIntoArray()
 

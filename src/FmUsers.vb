@@ -476,7 +476,7 @@ Public Class FmUsers
             End If
             Try
                 My.Computer.FileSystem.WriteAllText(sFileName, sTm, False)
-                My.Computer.FileSystem.WriteAllText(gDBLocation & "UserFiles\DBItems.cbo", sTm, False)
+                My.Computer.FileSystem.WriteAllText(gDBLocation & "userFiles\DBItems.cbo", sTm, False)
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
