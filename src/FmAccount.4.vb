@@ -174,12 +174,8 @@ Partial Public Class FmAccount
         If UBound(arrValidation) < 15 OrElse arrValidation(15) <> "Yes" Then
             Dim frmAgreement As New fmAgreement
             frmAgreement.ShowDialog()
-            'on "I Do Not Agree" fmAgreement disposes itself and exits the application; the exit it
-            'asks for in its own dialog ends only that dialog's message loop, so it is asked again
-            If frmAgreement.IsDisposed Then
-                Application.Exit()
-                Exit Sub
-            End If
+            'on "I Do Not Agree" fmAgreement exits the application, which disposes the forms
+            If frmAgreement.IsDisposed Then Exit Sub
         End If
 
         'the login chooses the database
@@ -189,13 +185,8 @@ Partial Public Class FmAccount
         frmLogin.pnlNewUsertxt.Hide()
         frmLogin.btnClose.Enabled = False
         frmLogin.ShowDialog()
-        'Cancel, or a third failed login, disposes this form to end the program. A disposed main
-        'form takes no message, so the program's message loop is told to end without it.
-        If Me.IsDisposed Then
-            My.Application.ApplicationContext.MainForm = Nothing
-            Application.Exit()
-            Exit Sub
-        End If
+        'Cancel, or a third failed login, disposes this form, which ends the program
+        If Me.IsDisposed Then Exit Sub
 
         Call fillValidationInfoIntoArray()
 
@@ -204,7 +195,6 @@ Partial Public Class FmAccount
 
         Call FillCboBrokerID("FmAccountLoad")
         Call FillCboAcctNum("FmAccountLoad")
-        Call EnableOrDisableMenuItems()
 
         'no broker or no account on file yet: the initial setup wizard
         If pSearch4Record("Providers", "", "id", "1", "RecordCntOnly") = 0 Or pSearch4Record("Accounts", "", "id", "1", "RecordCntOnly") = 0 Then
@@ -213,9 +203,11 @@ Partial Public Class FmAccount
             If gInitialAcctSetupSucceed = True Then
                 Call FillCboBrokerID("AfterInitialSetup")
                 Call FillCboAcctNum("AfterInitialSetup")
-                Call EnableOrDisableMenuItems()
             End If
         End If
+
+        'the menus follow what is on file now; with no broker the status says "No Account On File"
+        Call EnableOrDisableMenuItems()
 
         'print defaults: the header lines are joined with the same separator as fmPrintSettings uses
         fieldDelim = gFieldSeparator

@@ -24,7 +24,7 @@ Public Class fmAgreement
         bOk = False
         If radReject.Checked = True Then
             MsgBox("The agreement is not acepted. Please click 'OK' to close the application.")
-            Me.Dispose()
+            Me.Close()
             Application.Exit()
         Else
             ' When the button reads "Close", nothing is recorded and the form just closes.
