@@ -174,8 +174,8 @@ Partial Public Class FmAccount
         If UBound(arrValidation) < 15 OrElse arrValidation(15) <> "Yes" Then
             Dim frmAgreement As New fmAgreement
             frmAgreement.ShowDialog()
-            'on "I Do Not Agree" fmAgreement exits the application, which disposes the forms
-            If frmAgreement.IsDisposed Then Exit Sub
+            'on "I Do Not Agree" fmAgreement exits the application, which disposes this form
+            If Me.IsDisposed Then Exit Sub
         End If
 
         'the login chooses the database

@@ -1,0 +1,381 @@
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+
+''' <summary>
+''' The start of the program (licence agreement, login, registration state read from Validation)
+''' and the jobs of the main window joined in issue 4, run as the program runs them: FmAccount, its
+''' default instance, as the main form of the program's own application context until the program
+''' ends, on fresh databases from the shipped schema.
+''' </summary>
+Public Class StartupTests
+
+    ''' <summary>
+    ''' Answers the modal boxes as a user would, one a tick: each step waits until its button is
+    ''' enabled on the box on top, types into the box and presses the button; a box with no step
+    ''' left is closed. Seen keeps "title: text" of every box answered. (TestDb's answers press the
+    ''' button inside their timer's tick, and Mono holds that timer until the box the button opens
+    ''' is closed, so boxes within boxes would wait.)
+    ''' </summary>
+    Private Class Boxes
+        Implements IDisposable
+        Public ReadOnly Seen As New List(Of String)
+        Private ReadOnly steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
+        Private WithEvents stepTimer As New Timer With {.Interval = 100}
+        Private busy As Boolean
+
+        Public Sub New()
+            stepTimer.Start()
+        End Sub
+
+        Public Sub Press(ParamArray ByVal buttons() As String)
+            For Each label As String In buttons
+                Type(Of Form)(Nothing, label)
+            Next
+        End Sub
+
+        Public Sub Type(Of TForm As Form)(ByVal typing As Action(Of TForm), ByVal button As String)
+            steps.Enqueue(New KeyValuePair(Of String, Action(Of Form))(button,
+                Sub(w)
+                    Dim typed = TryCast(w, TForm)
+                    If typed Is Nothing Then
+                        Seen.Add("(not a " & GetType(TForm).Name & ")")
+                        w.Close()
+                        Return
+                    End If
+                    If typing IsNot Nothing Then typing(typed)
+                    FindButton(w, button).PerformClick()
+                End Sub))
+        End Sub
+
+        Private Shared Function FindButton(ByVal parent As Control, ByVal text As String) As Button
+            For Each c As Control In parent.Controls
+                Dim b = TryCast(c, Button)
+                If b IsNot Nothing AndAlso b.Text.Replace("&", "") = text Then Return b
+                Dim inner = FindButton(c, text)
+                If inner IsNot Nothing Then Return inner
+            Next
+            Return Nothing
+        End Function
+
+        Private Sub stepTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles stepTimer.Tick
+            If busy Then Return
+            Dim w = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.DialogResult = DialogResult.None)
+            If w Is Nothing Then Return
+            Dim act As Action(Of Form) = Sub(x) x.Close()
+            If steps.Count > 0 Then
+                Dim b = FindButton(w, steps.Peek().Key)
+                If b IsNot Nothing AndAlso Not b.Enabled Then Return
+                If b IsNot Nothing Then act = steps.Dequeue().Value
+            End If
+            Dim msg = w.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Seen.Add(w.Text & ": " & If(msg IsNot Nothing, msg.GetValue(w), String.Join(" ", w.Controls.Cast(Of Control)().Select(Function(c) c.Text))))
+            ' the step runs from the message loop, so that this timer answers the boxes it opens
+            busy = True
+            w.BeginInvoke(Sub()
+                              busy = False
+                              act(w)
+                          End Sub)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            stepTimer.Stop()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Runs the program's main window until the program ends. onMain runs once the window is up;
+    ''' the window is then closed, answering No to the backup question.
+    ''' </summary>
+    Private Shared Sub RunProgram(ByVal boxes As Boxes, ByVal main As myInvestments.FmAccount, Optional ByVal onMain As Action = Nothing)
+        Dim failure As ExceptionDispatchInfo = Nothing
+        Dim onThreadException As Threading.ThreadExceptionEventHandler = Sub(s, e) If failure Is Nothing Then failure = ExceptionDispatchInfo.Capture(e.Exception)
+        AddHandler Application.ThreadException, onThreadException
+        AddHandler main.Shown, Sub()
+                                   Dim later As New Timer With {.Interval = 50}
+                                   AddHandler later.Tick, Sub()
+                                                              later.Stop()
+                                                              Try
+                                                                  If onMain IsNot Nothing Then onMain()
+                                                              Catch ex As Exception
+                                                                  failure = ExceptionDispatchInfo.Capture(ex)
+                                                              End Try
+                                                              If Not main.IsDisposed Then
+                                                                  boxes.Press("No")
+                                                                  main.Close()
+                                                              End If
+                                                          End Sub
+                                   later.Start()
+                               End Sub
+        Dim context = myInvestments.My.MyProject.Application.ApplicationContext
+        ' The program has ended once its main window is disposed and no box is left; Mono's loop may
+        ' miss the quit message meant for a disposed window, so the test then ends the loop itself.
+        ' A program that does not end fails the test instead of hanging it.
+        Dim started = DateTime.Now
+        Dim watch As New Timer With {.Interval = 200}
+        AddHandler watch.Tick, Sub()
+                                   Dim timedOut = DateTime.Now - started > TimeSpan.FromMinutes(1)
+                                   If Not timedOut AndAlso Not (main.IsDisposed AndAlso Not Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Modal AndAlso f.Visible)) Then Return
+                                   watch.Stop()
+                                   If timedOut AndAlso failure Is Nothing Then failure = ExceptionDispatchInfo.Capture(New TimeoutException("the program did not end"))
+                                   Dim quitTo As New Form()
+                                   Dim created = quitTo.Handle
+                                   context.MainForm = quitTo
+                                   Application.ExitThread()
+                               End Sub
+        watch.Start()
+        Try
+            context.MainForm = main
+            Application.Run(context)
+        Finally
+            watch.Stop()
+            RemoveHandler Application.ThreadException, onThreadException
+        End Try
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
+
+    ' The shipped userFiles\Russell3000.csv, from which the first login makes the Russell3000 table.
+    Private Shared Sub ShipUserFiles(ByVal db As TestDb)
+        File.Copy(Path.Combine(TestDb.SourceFolder(), "userFiles", "Russell3000.csv"), Path.Combine(db.Folder, "userFiles", "Russell3000.csv"))
+    End Sub
+
+    Private Shared Sub SignAgreement(ByVal db As TestDb)
+        db.Query("UPDATE Validation SET isAgreementSigned='Yes' WHERE ID=1")
+    End Sub
+
+    Private Shared Sub LogIn(ByVal boxes As Boxes, ByVal password As String)
+        boxes.Type(Of myInvestments.FmUsers)(Sub(f)
+                                                 f.txtUserName.Text = "Admin"
+                                                 f.txtPWD.Text = password
+                                             End Sub, "Submit")
+    End Sub
+
+    ' Rows written the way the forms write them (quoted numbers, dates as M/d/yyyy text), as a trial copy.
+    Private Shared Sub Insert(ParamArray ByVal sqls() As String)
+        myInvestments.InvestMain.gIsRegistered = False
+        myInvestments.InvestMain.gTransactionLimit = 90
+        myInvestments.InvestMain.gTransactionRecCnts = CInt(myInvestments.InvestMain.pSearch4Record("Transactions", "", "id", "1", "RecordCntOnly"))
+        For Each sql As String In sqls
+            Assert.True(myInvestments.InvestMain.pInsertRecord(sql), sql)
+        Next
+    End Sub
+
+    Private Shared Function Trx(ByVal action As String, ByVal amount As String) As String
+        Return "INSERT INTO Transactions([Symbol],[TransactionDesc],[Category],[Type],[Action],[TransactionDate],[Unit],[UnitPrice],[Quantity],[NetAmount],[Fee],[AcctNum],[BrokerNum],[isTaxable]) VALUES('IBM','Trade','Stock','Equity','" &
+            action & "','1/5/2024','Share','10.00','1','" & amount & "','0.00','ACCT1','BRK1','No')"
+    End Function
+
+    ' A broker and a retirement account with two holders, its positions, transactions and earnings.
+    Private Shared Sub SeedAccount()
+        Insert("INSERT INTO Providers([ProviderID],[Provider],[Category]) VALUES('BRK1','Broker One','Investment Broker')",
+               "INSERT INTO Accounts([AcctNum],[Account],[AcctDesc],[BrokerNum],[Category],[Type],[IsTaxableAcct],[Holders],[OpenDate],[Maturity],[Investment],[Accum_Earnings],[Charges],[WithDraw],[CashBalance]) " &
+               "VALUES('ACCT1','12345','Brokerage','BRK1','Broker Account','Retirements Account','No','Jane Doe|John Doe','1/5/2015','9/9/9999',1000.00,0.00,0.00,0.00,200.00)",
+               "INSERT INTO Profiles([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Cur_Price]) VALUES('IBM','IBM','Equity','Big Cap','Value','Stock','120.00')",
+               "INSERT INTO Profiles([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Cur_Price]) VALUES('VFIAX','Index','Balanced','Mid Cap','Growth','Mutual Fund','50.00')",
+               "INSERT INTO Positions([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price],[Purchased_QTY],[Balance],[Quote_Price],[Market_Value],[AcctNum],[BrokerNum],[isTaxable],[PositionType]) VALUES('IBM','IBM','1/5/2024','Share','100.00','10','10','110.00','1100.00','ACCT1','BRK1','No','Long')",
+               "INSERT INTO Positions([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price],[Purchased_QTY],[Balance],[Quote_Price],[Market_Value],[AcctNum],[BrokerNum],[isTaxable],[PositionType]) VALUES('VFIAX','Index','1/6/2024','Share','40.00','4','4','45.00','180.00','ACCT1','BRK1','No','Long')",
+               Trx("Buy", "1000.00"), Trx("Buy", "400.00"), Trx("Sell", "300.00"), Trx("Deposit", "2000.00"),
+               "INSERT INTO EarningsSummary([Symbol],[MyID],[Desc],[AcctNum],[BrokerNum],[Interest_YTD],[Dividend_YTD],[CapGain_YTD],[Other_YTD],[TL_Earnings_YTD],[ReInvested],[UnReInvested],[Accum_Earnings],[isTaxable],[isAutoReinvested],[TaxYear]) " &
+               "VALUES('EARNINGS','ACCT1EARNINGS','Earnings','ACCT1','BRK1','10.00','30.00','0.00','0.00','40.00','0.00','40.00','40.00','No','No','2024')")
+    End Sub
+
+    ' A started program with the agreement signed, ACCT1 on file and Admin logged in.
+    Private Shared Sub ReadyToLogIn(ByVal db As TestDb, ByVal boxes As Boxes)
+        ShipUserFiles(db)
+        SignAgreement(db)
+        SeedAccount()
+        LogIn(boxes, "me123")
+    End Sub
+
+    Private Shared Sub Invoke(ByVal main As myInvestments.FmAccount, ByVal method As String)
+        GetType(myInvestments.FmAccount).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, Nothing)
+    End Sub
+
+    Private Shared Function DataRows(ByVal main As myInvestments.FmAccount) As Integer
+        Return main.dgvMain.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+    End Function
+
+    <Fact>
+    Public Sub FirstStart_TheAcceptedAgreementIsRecordedAndAdminOpensTheMainWindowOnTheTrial()
+        Using db As New TestDb(), boxes As New Boxes()
+            ShipUserFiles(db)
+            ' a 10 day trial with two transactions on file; no broker or account yet
+            db.Query("UPDATE Validation SET TransactionLimit=10 WHERE ID=1")
+            Insert(Trx("Buy", "10.00"), Trx("Sell", "5.00"))
+            myInvestments.InvestMain.gArrLoginToken(0, 3) = ""
+            boxes.Type(Of myInvestments.fmAgreement)(Sub(f) f.radAcept.Checked = True, "Next")
+            LogIn(boxes, "me123")
+            ' the setup wizard, canceled
+            boxes.Press("Cancel", "Yes")
+            Dim main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(boxes, main, Sub()
+                Assert.Equal("Yes", db.Scalar("SELECT isAgreementSigned FROM Validation"))
+                Assert.Equal("Admin", myInvestments.InvestMain.gArrLoginToken(0, 3))
+                Assert.StartsWith("myInvestments -Initial Setup Wizard", boxes.Seen(2))
+                Assert.Equal({"*"}, main.cboAcctNum.Items.Cast(Of String)())
+                Assert.Equal("No Account On File", main.lblStatus.Text)
+                Assert.False(main.NewAccountToolStripMenuItem.Enabled)
+                Assert.False(main.PortfolioToolStripMenuItem.Enabled)
+                ' the trial read from Validation: 3 transactions a day, counted once
+                Assert.False(myInvestments.InvestMain.gIsRegistered)
+                Assert.Equal(30, myInvestments.InvestMain.gTransactionLimit)
+                Assert.Equal(2, myInvestments.InvestMain.gTransactionRecCnts)
+                Assert.True(main.EnterValidationCodeToolStripMenuItem.Enabled)
+                ' print defaults
+                Assert.Same(main.PrintDocument1, main.PrintPreviewDialog1.Document)
+                Assert.Same(main.PrintDocument1, main.PageSetupDialog1.Document)
+                Assert.True(main.nBodyFontSz > 0 AndAlso main.nColHdrFontSz > 0 AndAlso main.nHdrFontSz > 0 AndAlso main.nFtrFontSz > 0)
+            End Sub)
+            Assert.True(main.IsDisposed)
+            ' the login made the system table from the shipped file
+            Assert.True(CLng(db.Scalar("SELECT count(*) FROM Russell3000", "myInvSys.mdb")) > 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FirstStart_RejectingTheAgreementEndsTheProgramBeforeTheLogin()
+        Using db As New TestDb(), boxes As New Boxes()
+            ShipUserFiles(db)
+            ' "I Do Not Agree" is chosen to begin with; the exit asks about a backup
+            boxes.Press("Next", "OK", "No")
+            Dim main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(boxes, main)
+            ' the start stopped before the login and the lists
+            Assert.True(main.IsDisposed)
+            Assert.Empty(main.cboAcctNum.Items)
+            Assert.Contains("The agreement is not acepted", boxes.Seen(1))
+            Assert.DoesNotContain(boxes.Seen, Function(s) s.StartsWith("Login"))
+            Assert.Equal("No", db.Scalar("SELECT isAgreementSigned FROM Validation"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Login_AWrongPasswordIsRefusedAndTheThirdFailureEndsTheProgram()
+        Using db As New TestDb(), boxes As New Boxes()
+            ShipUserFiles(db)
+            SignAgreement(db)
+            LogIn(boxes, "ME123")
+            boxes.Press("OK", "Submit", "OK", "Submit", "OK", "OK")
+            Dim main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(boxes, main)
+            Assert.True(main.IsDisposed)
+            Assert.Empty(main.cboAcctNum.Items)
+            Assert.Equal(3, boxes.Seen.Where(Function(s) s.Contains("Can not login user Admin")).Count())
+            Assert.EndsWith("Login failed", boxes.Seen.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MainWindow_AnAccountsPositionsTransactionsAndEarningsWithTheirSummaries()
+        Using db As New TestDb(), boxes As New Boxes()
+            ReadyToLogIn(db, boxes)
+            Dim main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(boxes, main, Sub()
+                Assert.Equal({"*", "ACCT1"}, main.cboAcctNum.Items.Cast(Of String)())
+                main.cboAcctNum.SelectedItem = "ACCT1"
+                ' the account's boxes
+                Assert.Equal("12345", main.txtAccount.Text)
+                Assert.Equal("Brokerage", main.txtAcctDesc.Text)
+                Assert.Equal("BRK1", main.cboBrokerID.Text)
+                Assert.Equal("Retirements Account", main.cboType.Text)
+                Assert.Equal({"Jane Doe", "John Doe"}, main.lstAcctHolders.Items.Cast(Of String)())
+                Assert.True(main.chkItsPensionAcct.Checked)
+                Assert.False(main.txtMaturity.Visible)
+                Assert.Equal("1000.00", main.txtInvestAmt.Text)
+                Assert.Equal("200.00", main.txtCashBal.Text)
+                ' positions, valued at the profiles' prices: 10 x 120 equity, 4 x 50 balanced
+                Assert.Equal(2, DataRows(main))
+                Assert.Equal("1,400.00", main.txtTLMVAmt.Text)
+                Assert.Equal("1,200.00", main.txtTLEQ.Text)
+                Assert.Equal("200.00", main.txtTLBal.Text)
+                Assert.Equal("1,200.00", main.txtTLBigCap.Text)
+                Assert.Equal("200.00", main.txtTLMidCap.Text)
+                Assert.Equal("200.00", main.txtTLCash.Text)
+                Assert.Equal("1,600.00", main.txtTLValues.Text)
+                Assert.Equal("600.00", main.txtGainOrLoss.Text)
+                ' transactions: buys and sells totalled and counted, the rest apart
+                main.radTransaction.Checked = True
+                Invoke(main, "PrepareToFillDGV")
+                Invoke(main, "SummarizeTransactions")
+                Assert.Equal(4, DataRows(main))
+                Assert.Equal("1,400.00", main.txtTLMVAmt.Text)
+                Assert.Equal("2", main.txtMVpcnt.Text)
+                Assert.Equal("300.00", main.txtTLEQ.Text)
+                Assert.Equal("2,000.00", main.txtOther.Text)
+                ' earnings of the year to date and their shares
+                main.radEarnings.Checked = True
+                Invoke(main, "PrepareToFillDGV")
+                Invoke(main, "SummarizeEarnings")
+                Assert.Equal(1, DataRows(main))
+                Assert.Equal("10.00", main.txtTLMVAmt.Text)
+                Assert.Equal("30.00", main.txtTLEQ.Text)
+                Assert.Equal("40.00", main.txtOther.Text)
+                Assert.Equal("75.00%", main.txtEQpcnt.Text)
+            End Sub)
+            ' no message box of the program's own (title myInvestments) came up on the way
+            Assert.DoesNotContain(boxes.Seen, Function(s) s.StartsWith("myInvestments:"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BackupDatabase_ThenRestoreDatabaseBringsTheBackupBack()
+        ' The main window on ACCT1's database, as the login leaves it for a trial copy; the login
+        ' itself is not run here (it names the database myInvestments.MDB, see the report).
+        Using db As New TestDb(), boxes As New Boxes()
+            SeedAccount()
+            Dim main As New myInvestments.FmAccount()
+            ' nothing to restore yet
+            boxes.Press("OK")
+            main.RestoreDatabaseToolStripMenuItem.PerformClick()
+            Assert.Contains("is not found", boxes.Seen.Last())
+            boxes.Press("OK")
+            main.BackupDatabaseToolStripMenuItem.PerformClick()
+            Assert.EndsWith("The database is backed up.", boxes.Seen.Last())
+            Assert.True(File.Exists(Path.Combine(db.Folder, "DBBackup", "MyInvestments.mdb")))
+            db.Query("DELETE FROM Accounts")
+            ' the restore closes the window, which asks about a backup
+            boxes.Press("Yes", "OK", "No")
+            main.RestoreDatabaseToolStripMenuItem.PerformClick()
+            Assert.True(main.IsDisposed)
+            Assert.Contains(boxes.Seen, Function(s) s.EndsWith("The database is restored. You need to close and re-open the application."))
+            Assert.Equal("ACCT1", db.Scalar("SELECT group_concat(AcctNum) FROM Accounts"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResetEarningsYTDBalance_NoKeepsTheBalancesYesZeroesThem()
+        Using db As New TestDb(), boxes As New Boxes()
+            ReadyToLogIn(db, boxes)
+            Dim ytd = "SELECT sum(Interest_YTD + Dividend_YTD + CapGain_YTD + Other_YTD + TL_Earnings_YTD) FROM EarningsSummary"
+            Dim main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(boxes, main, Sub()
+                boxes.Press("No", "OK")
+                main.ResetEarningsYTDBalanceToolStripMenuItem.PerformClick()
+                Assert.EndsWith("Operation canceled", boxes.Seen.Last())
+                Assert.Equal(80.0, CDbl(db.Scalar(ytd)))
+                boxes.Press("Yes", "OK")
+                main.ResetEarningsYTDBalanceToolStripMenuItem.PerformClick()
+                Assert.EndsWith("The EarningsSummary Data Table Is Updated", boxes.Seen.Last())
+            End Sub)
+            Assert.Equal(0.0, CDbl(db.Scalar(ytd)))
+            ' the rest of the row stays
+            Assert.Equal(40.0, CDbl(db.Scalar("SELECT sum(Accum_Earnings) FROM EarningsSummary")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnterValidationCode_AnEmptyOrAWrongCodeIsRefusedAndNothingIsStored()
+        Using db As New TestDb(), boxes As New Boxes()
+            ReadyToLogIn(db, boxes)
+            Dim main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(boxes, main, Sub()
+                boxes.Press("Submit", "OK")
+                ' a code no serial number gives: the length of a serial is never 0
+                boxes.Type(Of myInvestments.fmInputValidationCode)(Sub(f) f.txtValidationCode.Text = "0-123", "Submit")
+                boxes.Press("OK", "Close")
+                main.EnterValidationCodeToolStripMenuItem.PerformClick()
+            End Sub)
+            Assert.Equal(2, boxes.Seen.Where(Function(s) s.EndsWith("The validation code is not valid for this computer.")).Count())
+            Assert.Equal("|No|", db.Scalar("SELECT PCsn || '|' || Validated || '|' || ValidateDate FROM Validation WHERE ID=1"))
+        End Using
+    End Sub
+End Class
