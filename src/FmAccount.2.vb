@@ -586,4 +586,242 @@ Partial Public Class FmAccount
 
     End Sub
 
+    ''' <summary>
+    ''' Loads the grid for the chosen view, account, dates and search options, then shows that
+    ''' view's summary, as the start-up path does for positions. With More Options on, both the
+    ''' field and the search text are required, as on FmViewOrExportDBTbl.
+    ''' </summary>
+    Private Sub btnSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSubmit.Click
+        If chkMoreOptions.Checked Then
+            Dim intCtr As Integer = 0
+            If cboSearchField.Text = "" Then
+                cboSearchField.BackColor = Color.Yellow
+                intCtr = intCtr + 1
+            End If
+            If txtSearchMe.Text = "" Then
+                txtSearchMe.BackColor = Color.Yellow
+                intCtr = intCtr + 1
+            End If
+            If intCtr <> 0 Then
+                Exit Sub
+            End If
+        End If
+
+        Call PrepareToFillDGV()
+        ' A date that failed its check has been marked and the grid was not loaded.
+        If Not canGo Then Exit Sub
+
+        If radPosition.Checked Then Call DisplayAndSummarizePositions()
+        If radTransaction.Checked Then Call SummarizeTransactions()
+        If radEarnings.Checked Then Call SummarizeEarnings()
+        ' No summary routine exists for profits; the boxes are reset under the Profits captions.
+        If radPL.Checked Then
+            Call ResetTextBoxesInTabControl()
+            Call ReNameTabPage1("Profits")
+        End If
+    End Sub
+
+    Private Sub WatchListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WatchListToolStripMenuItem.Click
+        Dim frmProfile As New FmInvestmentObjectProfile()
+        frmProfile.ShowDialog()
+
+        ' The profile form raises no refresh flag, but its prices value the positions on display,
+        ' so an account on display is refreshed.
+        If cboAcctNum.Text <> "" Then
+            Call RefreshAccountDataDisplay()
+        End If
+    End Sub
+
+    Private Sub NewAccountToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewAccountToolStripMenuItem.Click
+        Call AddingNewAccount("", False)
+    End Sub
+
+    Private Sub lblAddNewAcct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblAddNewAcct.Click
+        Call AddingNewAccount("", False)
+    End Sub
+
+    Private Sub lblAddNewPosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblAddNewPosition.Click
+        Call GoToFmPositions()
+    End Sub
+
+    ''' <summary>
+    ''' The button beside the capital amount opens the cash form as its menu item does.
+    ''' </summary>
+    Private Sub btnAddCash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddCash.Click
+        Call CashDepositOrWithdrawalToolStripMenuItem_Click(sender, e)
+    End Sub
+
+    Private Sub lblAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblAdd.Click
+        Dim myHolder As String = ""
+
+        myHolder = InputBox("Enter Holder Name (First Last): ", "Add Account Holder")
+
+        If myHolder <> "" Then
+            lstAcctHolders.Items.Add(myHolder)
+            lstAcctHolders.BackColor = Color.Empty
+        End If
+    End Sub
+
+    Private Sub lblRemovingAcctHldr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblRemovingAcctHldr.Click
+        If lstAcctHolders.SelectedIndex = -1 Then
+            MsgBox("Please select an item to delete", MsgBoxStyle.Information, "Removing Account Holder...")
+        Else    '> -1, means a existing is selected
+            lstAcctHolders.Items.RemoveAt(lstAcctHolders.SelectedIndex)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves the edits of the account on display once they pass the checks fmAccountJr makes on
+    ''' a new account. The holders are joined with "|" and a maturity is kept only for a CD, as
+    ''' fmAccountJr saves them; the money boxes belong to the transactions and are not written.
+    ''' </summary>
+    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
+        Dim strAcctHolders As String = ""
+        Dim strIsTaxableAcct As String = "Yes"
+        Dim strMaturityDate As String = "9/9/9999"
+        Dim strFieldNames As String
+        Dim strFieldsTypes As String
+        Dim strValues As String
+        Dim strMsg As String
+        Dim sep As String = gFieldSeparator
+
+        If ValidateFmAccounts() = False Then Exit Sub
+
+        For intX As Integer = 0 To lstAcctHolders.Items.Count - 1
+            strAcctHolders = strAcctHolders & lstAcctHolders.Items(intX).ToString & "|"
+        Next
+        If strAcctHolders.EndsWith("|") = True Then
+            strAcctHolders = strAcctHolders.TrimEnd("|"c)
+        End If
+        If chkItsPensionAcct.Checked = True Then strIsTaxableAcct = "No"
+        If cboType.Text = "Certificate Deposit" Then strMaturityDate = txtMaturity.Text
+
+        ' The first field is the key of the Where clause.
+        strFieldNames = "AcctNum" & sep & "Account" & sep & "AcctDesc" & sep & "BrokerNum" & sep & "Category" & sep & "Type" & sep & _
+                        "IsTaxableAcct" & sep & "Holders" & sep & "OpenDate" & sep & "Maturity"
+        strFieldsTypes = "s" & sep & "s" & sep & "s" & sep & "s" & sep & "s" & sep & "s" & sep & "s" & sep & "s" & sep & "s" & sep & "s"
+        strValues = cboAcctNum.Text & sep & txtAccount.Text & sep & txtAcctDesc.Text & sep & cboBrokerID.Text & sep & _
+                    cboCategory.Text & sep & cboType.Text & sep & strIsTaxableAcct & sep & strAcctHolders & sep & _
+                    txtOpendate.Text & sep & strMaturityDate
+        strMsg = pUpdateRecordUsingStringFieldName("Accounts", strFieldsTypes, strFieldNames, strValues, gRecSeparator, sep, "MultiRow")
+
+        If strMsg.Contains("Is Updated") Then
+            MsgBox("Record Saved", MsgBoxStyle.Information, "Saving Account Information")
+            Call RefreshAccountDataDisplay()
+        Else
+            MsgBox("Error. Record not saved! " & strMsg, MsgBoxStyle.Exclamation, "Saving Account Information")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Marks every empty or invalid box yellow, as fmAccountJr.ValidateFmAccounts does; the
+    ''' boxes' TextChanged handlers clear the colour.
+    ''' </summary>
+    Private Function ValidateFmAccounts() As Boolean
+        Dim counterNum As Integer = 0   'starts as no-error
+
+        If txtAccount.Text = "" Then
+            txtAccount.BackColor = Color.Yellow
+            counterNum += 1
+        End If
+        If txtAcctDesc.Text = "" Then
+            txtAcctDesc.BackColor = Color.Yellow
+            counterNum += 1
+        End If
+        If cboBrokerID.SelectedIndex = -1 Then
+            cboBrokerID.BackColor = Color.Yellow
+            counterNum += 1
+        End If
+        If lstAcctHolders.Items.Count = 0 Then
+            lstAcctHolders.BackColor = Color.Yellow
+            counterNum += 1
+        End If
+        If IsDate(txtOpendate.Text) <> True Then
+            txtOpendate.BackColor = Color.Yellow
+            counterNum += 1
+        End If
+        If cboType.Text = "Certificate Deposit" Then
+            If IsDate(txtMaturity.Text) <> True Then
+                txtMaturity.BackColor = Color.Yellow
+                counterNum += 1
+            End If
+        End If
+
+        If counterNum > 0 Then  'if counterNum=0, return True (no-error)
+            Return False
+        Else
+            Return True
+        End If
+    End Function
+
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub ImportDataFromBrToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportDataFromBrToolStripMenuItem.Click
+        Dim frmImport As New fmImportTextToDB()
+        frmImport.ShowDialog()
+
+        If needToRefreshAccountDataDisplay = True Then
+            Call RefreshAccountDataDisplay()
+        End If
+    End Sub
+
+    Private Sub ViewImportLogFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewImportLogFileToolStripMenuItem.Click
+        Call ViewImportFile(gDBLocation & "userFiles\ImportLog.txt", "View Data Import Log File")
+    End Sub
+
+    Private Sub ViewSkippedDataFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewSkippedDataFileToolStripMenuItem.Click
+        Call ViewImportFile(gDBLocation & "userFiles\SkippedData.csv", "View Skipped Data File")
+    End Sub
+
+    ''' <summary>
+    ''' Shows a file that the data import saved in fmWeb4DBImport, or says that there is none
+    ''' yet.
+    ''' </summary>
+    Private Sub ViewImportFile(ByVal strFileName As String, ByVal strTitle As String)
+        If My.Computer.FileSystem.FileExists(strFileName) = False Then
+            MsgBox("The file " & strFileName & " is not found. It is saved when data is imported.", MsgBoxStyle.Information, strTitle)
+            Exit Sub
+        End If
+
+        Dim frmViewFile As New fmWeb4DBImport()
+        frmViewFile.Text = strTitle
+        frmViewFile.TextBox1.Text = strFileName
+        frmViewFile.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' The form archives Transactions into TransactionHist; it removes the archived records from
+    ''' the source table it is given.
+    ''' </summary>
+    Private Sub ArchiveTransactionRecordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArchiveTransactionRecordsToolStripMenuItem.Click
+        Dim frmArchive As New fmArchiveOrDeleteRecords()
+        frmArchive.txtSourceTbl.Text = "Transactions"
+        frmArchive.txtTargetTbl.Text = "TransactionHist"
+        frmArchive.ShowDialog()
+
+        ' The form raises no refresh flag; an account on display is refreshed.
+        If cboAcctNum.Text <> "" Then
+            Call RefreshAccountDataDisplay()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The same form deleting from TransactionHist. Its archive always copies from Transactions,
+    ''' so only Delete Records Only is left to choose.
+    ''' </summary>
+    Private Sub PurgeTransactionHistoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeTransactionHistoryToolStripMenuItem.Click
+        Dim frmPurge As New fmArchiveOrDeleteRecords()
+        frmPurge.txtSourceTbl.Text = "TransactionHist"
+        frmPurge.radDeleteOnly.Checked = True
+        frmPurge.radArchiveOnly.Enabled = False
+        frmPurge.radArchiveAndDelete.Enabled = False
+        frmPurge.ShowDialog()
+    End Sub
+
+    Private Sub CompactDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CompactDatabaseToolStripMenuItem.Click
+        MsgBox(pCompactDB(), MsgBoxStyle.Information, "Compact and Repair Database")
+    End Sub
+
 End Class

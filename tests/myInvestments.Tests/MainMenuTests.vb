@@ -1,0 +1,323 @@
+''' <summary>
+''' The main window's menu items, buttons and links that had no method: each is clicked as the user
+''' would (its Click raised, so the handler its Handles clause joins runs), on databases made from
+''' the shipped schema, and the test looks at what the job leaves in the database or the window.
+''' </summary>
+Public Class MainMenuTests
+
+    Private Shared Sub Click(ByVal item As Object)
+        item.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing) _
+            .Invoke(item, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Broker BRK1 and its account ACC1 (two holders) on file, in a trial copy as
+    ''' fillValidationInfoIntoArray sets one up; ACC1 chosen in the main window when asked.
+    ''' </summary>
+    Private Shared Function MainWindow(ByVal showAcc1 As Boolean) As FmAccount
+        gIsRegistered = False
+        gTransactionLimit = 90
+        gTransactionRecCnts = 0
+        sQuotePriceUpdtStat = "skip"
+        needToRefreshAccountDataDisplay = False
+        pInsertRecord("Insert Into Providers ([ProviderID],[Provider],[Category]) Values ('BRK1','Broker One','Broker')")
+        pInsertRecord("Insert Into Accounts ([AcctNum],[Account],[AcctDesc],[BrokerNum],[Category],[Type],[IsTaxableAcct],[Holders],[OpenDate],[Maturity]," &
+                      "[Investment],[Accum_Earnings],[Charges],[WithDraw],[CashBalance]) Values ('ACC1','111-222','Old desc','BRK1','Broker Account'," &
+                      "'Broker Account','Yes','John Doe|Mary Doe','1/2/2015','9/9/9999',1000.00,0.00,0.00,0.00,500.00)")
+        Dim f As New FmAccount()
+        If showAcc1 Then
+            f.cboBrokerID.Items.Add("BRK1")
+            f.cboAcctNum.Items.AddRange({"*", "ACC1"})
+            f.cboAcctNum.SelectedIndex = 1
+        End If
+        Return f
+    End Function
+
+    Private Shared Function Transaction(ByVal sAction As String, ByVal sDate As String, ByVal sAmount As String) As String
+        Return "Insert Into Transactions ([Symbol],[TransactionDesc],[Category],[Type],[Action],[TransactionDate],[Unit],[UnitPrice],[Quantity]," &
+               "[NetAmount],[Fee],[AcctNum],[BrokerNum],[isTaxable]) Values ('AAPL','Apple','Equity','Stock','" & sAction & "','" & sDate &
+               "','Share','50.00','10.00','" & sAmount & "','0.00','ACC1','BRK1','Yes')"
+    End Function
+
+    Private Shared Function GridRows(ByVal f As FmAccount) As Integer
+        Return CType(f.dgvMain.DataSource, DataView).Count
+    End Function
+
+    <Fact>
+    Public Sub NewAccount_IsSavedAndListed()
+        Using db As New TestDb(), f = MainWindow(False), steps As New Steps(
+                Sub(w)
+                    Dim j = CType(w, fmAccountJr)
+                    j.txtAccountNum.Text = "NEW1"
+                    j.txtAccount.Text = "333-444"
+                    j.txtAcctDesc.Text = "New account"
+                    j.cboBrokerID.SelectedIndex = 0
+                    j.lstAcctHolders.Items.Add("Ann Lee")
+                    j.txtOpendate.Text = "5/6/2016"
+                    Steps.Press("Save and Exit")(w)
+                End Sub,
+                Steps.Press("OK"))
+            Click(f.NewAccountToolStripMenuItem)
+
+            Assert.Contains("Account Information: ", steps.Seen)
+            Assert.Contains("Saving Account Information: Record Saved", steps.Seen)
+            Assert.Equal("333-444|New account|BRK1|Ann Lee", db.Query("Select Account, AcctDesc, BrokerNum, Holders From Accounts Where AcctNum='NEW1'") _
+                         .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).Single())
+            Assert.Contains("NEW1", f.cboAcctNum.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
+        End Using
+
+        ' The "Add New Account" link opens the same form.
+        Using db As New TestDb(), f = MainWindow(False), steps As New Steps(Steps.Press("Close"), Steps.Press("Yes"))
+            Click(f.lblAddNewAcct)
+            Assert.Equal("Account Information: ", steps.Seen.First())
+            Assert.Equal(1L, db.Scalar("Select Count(*) From Accounts"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AccountHolders_AreAddedAndRemovedInTheList()
+        Using db As New TestDb(), f = MainWindow(True), steps As New Steps(
+                Sub(w)
+                    w.Controls.OfType(Of TextBox)().Single().Text = "Ann Lee"
+                    Steps.Press("OK")(w)
+                End Sub,
+                Steps.Press("OK"))
+            Assert.Equal({"John Doe", "Mary Doe"}, f.lstAcctHolders.Items.Cast(Of String)())
+
+            Click(f.lblAdd)
+            Assert.Equal({"John Doe", "Mary Doe", "Ann Lee"}, f.lstAcctHolders.Items.Cast(Of String)())
+
+            ' Nothing chosen: the user is asked to choose.
+            f.lstAcctHolders.SelectedIndex = -1
+            Click(f.lblRemovingAcctHldr)
+            Assert.Contains("Removing Account Holder...: Please select an item to delete", steps.Seen)
+            Assert.Equal(3, f.lstAcctHolders.Items.Count)
+
+            f.lstAcctHolders.SelectedIndex = 0
+            Click(f.lblRemovingAcctHldr)
+            Assert.Equal({"Mary Doe", "Ann Lee"}, f.lstAcctHolders.Items.Cast(Of String)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdateAccount_SavesTheCheckedEdits()
+        Using db As New TestDb(), f = MainWindow(True)
+            ' An empty description and no holder are marked, and nothing is saved.
+            f.txtAcctDesc.Text = ""
+            f.lstAcctHolders.Items.Clear()
+            Click(f.btnUpdate)
+            Assert.Equal(Drawing.Color.Yellow, f.txtAcctDesc.BackColor)
+            Assert.Equal(Drawing.Color.Yellow, f.lstAcctHolders.BackColor)
+            Assert.Equal("Old desc", db.Scalar("Select AcctDesc From Accounts Where AcctNum='ACC1'"))
+
+            f.txtAcctDesc.Text = "Family savings"
+            f.lstAcctHolders.Items.AddRange({"Mary Doe", "Ann Lee"})
+            f.chkItsPensionAcct.Checked = True
+            db.Answer("OK")
+            Click(f.btnUpdate)
+
+            Assert.Equal({"Saving Account Information: Record Saved"}, db.Seen)
+            Assert.Equal("111-222|Family savings|BRK1|Mary Doe|Ann Lee|No", db.Query("Select Account, AcctDesc, BrokerNum, Holders, IsTaxableAcct From Accounts") _
+                         .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).Single())
+            ' The window shows the account as saved.
+            Assert.Equal("Family savings", f.txtAcctDesc.Text)
+            Assert.Equal({"Mary Doe", "Ann Lee"}, f.lstAcctHolders.Items.Cast(Of String)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Submit_LoadsEachViewWithItsSummary()
+        Using db As New TestDb()
+            gIsRegistered = False
+            gTransactionLimit = 90
+            pInsertRecord("Insert Into Positions ([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price],[Purchased_QTY],[Balance],[Quote_Price],[Market_Value]," &
+                          "[AcctNum],[BrokerNum],[isTaxable],[PositionType]) Values ('AAPL','Apple','3/4/2015','Share','50.00','10.00','10.00','55.00','550.00','ACC1','BRK1','Yes','Long')")
+            pInsertRecord("Insert Into Profiles ([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Beg_Yr_Price],[Cur_Price],[PE_T12],[PE_Next_Yr]) " &
+                          "Values ('AAPL','Apple','Equity','Big Cap','Growth','Stock','40.00','60.00','0.00','0.00')")
+            pInsertRecord(Transaction("Buy", "3/4/2015", "500.00"))
+            pInsertRecord(Transaction("Dividend", "6/1/2015", "20.00"))
+            pInsertRecord("Insert Into EarningsSummary ([Symbol],[MyID],[Desc],[AcctNum],[BrokerNum],[Interest_YTD],[Dividend_YTD],[CapGain_YTD],[Other_YTD]," &
+                          "[TL_Earnings_YTD],[ReInvested],[UnReInvested],[Accum_Earnings],[isTaxable],[isAutoReinvested],[TaxYear]) " &
+                          "Values ('AAPL','1','Apple','ACC1','BRK1','0.00','20.00','0.00','0.00','20.00','0.00','20.00','20.00','Yes','No','2015')")
+            pInsertRecord("Insert Into Profits ([Symbol],[Desc],[DtBought],[DtSold],[SalesAmt],[Cost],[PL],[PLpct],[DaysHeld],[AcctNum],[BrokerNum],[isTaxable],[TaxYear],[PositionType]) " &
+                          "Values ('MSFT','Microsoft','1/5/2015','2/5/2015','300.00','250.00','50.00','0.2','31','ACC1','BRK1','Yes','2015','Long')")
+            Using f = MainWindow(True)
+                ' Choosing the account shows its positions, priced from the profile.
+                Assert.Equal(1, GridRows(f))
+                Assert.Equal("600.00", f.txtTLMVAmt.Text)
+
+                f.radTransaction.Checked = True
+                Click(f.btnSubmit)
+                Assert.Equal(2, GridRows(f))
+                Assert.Equal("500.00", f.txtTLMVAmt.Text)   ' buys
+                Assert.Equal("20.00", f.txtTLFix.Text)      ' earned
+                Assert.False(f.btnSubmit.Enabled)
+
+                ' One day: a date that is not one is marked and the grid stays; a real one filters.
+                f.radOneDay.Checked = True
+                f.txtDate1.Text = "13/45/2015"
+                Click(f.btnSubmit)
+                Assert.Equal(Drawing.Color.Coral, f.txtDate1.BackColor)
+                Assert.Equal(2, GridRows(f))
+                f.txtDate1.Text = "6/1/2015"
+                Click(f.btnSubmit)
+                Assert.Equal(1, GridRows(f))
+
+                f.radEarnings.Checked = True
+                Click(f.btnSubmit)
+                Assert.Equal(1, GridRows(f))
+                Assert.Equal("20.00", f.txtOther.Text)     ' TL earnings YTD
+                Assert.Equal("Earnings", f.TabPage1.Text)
+
+                f.radPL.Checked = True
+                Click(f.btnSubmit)
+                Assert.True(f.dgvMain.Columns.Contains("SalesAmt"))
+                Assert.Equal(1, GridRows(f))
+                Assert.Equal("Profits", f.TabPage1.Text)
+
+                f.radPosition.Checked = True
+                Click(f.btnSubmit)
+                Assert.True(f.dgvMain.Columns.Contains("Market_Value"))
+                Assert.Equal("600.00", f.txtTLMVAmt.Text)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ArchiveThenPurgeTransactions()
+        Using db As New TestDb(), f = MainWindow(False)
+            pInsertRecord(Transaction("Buy", "1/15/2014", "500.00"))
+            pInsertRecord(Transaction("Sell", "6/1/2020", "700.00"))
+            Dim olderThan2016 As Action(Of Form) =
+                Sub(w)
+                    Dim a = CType(w, fmArchiveOrDeleteRecords)
+                    a.radOlderThan.Checked = True
+                    a.txtDateOlderThan.Text = "1/1/2016"
+                    Steps.Press("Go")(w)
+                End Sub
+
+            Using steps As New Steps(olderThan2016, Steps.Press("OK"), Steps.Press("Close"))
+                Click(f.ArchiveTransactionRecordsToolStripMenuItem)
+                Assert.Contains(": The operation competed successfully.", steps.Seen)
+            End Using
+            Assert.Equal("Sell", db.Scalar("Select Group_Concat([Action]) From Transactions"))
+            Assert.Equal("Buy", db.Scalar("Select Group_Concat([Action]) From TransactionHist"))
+
+            Dim archiveChoices As Boolean = True
+            Using steps As New Steps(Sub(w)
+                                         Dim a = CType(w, fmArchiveOrDeleteRecords)
+                                         archiveChoices = a.radArchiveOnly.Enabled Or a.radArchiveAndDelete.Enabled Or Not a.radDeleteOnly.Checked
+                                         olderThan2016(w)
+                                     End Sub, Steps.Press("OK"), Steps.Press("Close"))
+                Click(f.PurgeTransactionHistoryToolStripMenuItem)
+            End Using
+            Assert.False(archiveChoices)
+            Assert.Equal(0L, db.Scalar("Select Count(*) From TransactionHist"))
+            Assert.Equal("Sell", db.Scalar("Select Group_Concat([Action]) From Transactions"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompactDatabase_ShrinksTheDatabase()
+        Using db As New TestDb(), f = MainWindow(False)
+            db.Query("Create Table Filler (x Text)")
+            db.Query("With Recursive n(i) As (Select 1 Union All Select i + 1 From n Where i < 2000) Insert Into Filler Select hex(randomblob(500)) From n")
+            db.Query("Drop Table Filler")
+            Dim dbFile = Path.Combine(db.Folder, dbName)
+            Dim before = New FileInfo(dbFile).Length
+
+            db.Answer("OK")
+            Click(f.CompactDatabaseToolStripMenuItem)
+
+            Assert.Equal({"Compact and Repair Database: The Database Compacted Successfully."}, db.Seen)
+            Assert.True(New FileInfo(dbFile).Length < before \ 10)
+            Assert.Equal("Old desc", db.Scalar("Select AcctDesc From Accounts"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ViewImportLog_ShowsTheSavedLog()
+        Using db As New TestDb(), f = MainWindow(False)
+            ' Nothing imported yet.
+            db.Answer("OK")
+            Click(f.ViewSkippedDataFileToolStripMenuItem)
+            Assert.Contains("is not found", db.Seen.Single())
+
+            File.WriteAllText(Path.Combine(db.Folder, "userFiles", "ImportLog.txt"), "Account: ACC1" & vbCrLf & "----- Data import in progress -----" & vbCrLf)
+            db.Seen.Clear()
+            db.Answer()
+            Click(f.ViewImportLogFileToolStripMenuItem)
+            Assert.StartsWith("View Data Import Log File: ", db.Seen.Single())
+            Assert.Contains("Account: ACC1", db.Seen.Single())
+            Assert.Contains("----- Data import in progress -----", db.Seen.Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Openers_ReachTheirForms()
+        Using db As New TestDb(), f = MainWindow(True)
+            db.Answer()
+            Click(f.WatchListToolStripMenuItem)
+            Click(f.lblAddNewPosition)
+            Click(f.btnAddCash)
+            Click(f.ImportDataFromBrToolStripMenuItem)
+            Assert.Equal({"Stock/Fund Profile", "Manage Your Position", "Cash Deposit or Withdrawal", "Import Data From Text File"},
+                         db.Seen.Select(Function(s) s.Substring(0, s.IndexOf(":"))))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Works through modal windows that open one inside another (a form whose button opens a box),
+    ''' the newest first, one step a tick: TestDb answers the oldest open window, from inside its
+    ''' tick, so it can't reach a box that opens behind one of its own clicks. A step runs outside
+    ''' the tick, so the boxes it opens are met in turn; with no step left a window is closed. The
+    ''' caption and message of each window met are kept in Seen.
+    ''' </summary>
+    Private Class Steps
+        Implements IDisposable
+
+        Public ReadOnly Seen As New List(Of String)
+        Private ReadOnly todo As New Queue(Of Action(Of Form))
+        Private WithEvents stepTimer As New Timer With {.Interval = 150}
+        Private busy As Boolean
+
+        Public Sub New(ParamArray ByVal actions() As Action(Of Form))
+            For Each a In actions
+                todo.Enqueue(a)
+            Next
+            stepTimer.Start()
+        End Sub
+
+        Public Shared Function Press(ByVal text As String) As Action(Of Form)
+            Return Sub(w) FindButton(w, text).PerformClick()
+        End Function
+
+        Private Shared Function FindButton(ByVal parent As Control, ByVal text As String) As Button
+            For Each c As Control In parent.Controls
+                Dim b = TryCast(c, Button)
+                If b IsNot Nothing AndAlso b.Text.Replace("&", "") = text Then Return b
+                Dim inner = FindButton(c, text)
+                If inner IsNot Nothing Then Return inner
+            Next
+            Return Nothing
+        End Function
+
+        Private Sub stepTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles stepTimer.Tick
+            If busy Then Exit Sub
+            Dim w = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.DialogResult = DialogResult.None)
+            If w Is Nothing Then Exit Sub
+            Dim msg = w.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Seen.Add(w.Text & ": " & If(msg IsNot Nothing, msg.GetValue(w), ""))
+            Dim act As Action(Of Form) = If(todo.Count > 0, todo.Dequeue(), Sub(x) x.Close())
+            busy = True
+            w.BeginInvoke(Sub()
+                              busy = False
+                              act(w)
+                          End Sub)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            stepTimer.Stop()
+        End Sub
+    End Class
+End Class
