@@ -276,4 +276,218 @@ Partial Public Class FmAccount
     ''' </summary>
     Dim intToggle As Integer
 
+#Region "   Printing   "
+    ''' <summary>
+    ''' Called first in PrintDocument1_BeginPrint: every print run (the preview, then Print) starts
+    ''' again at page 1 with the first row, and the fonts, brushes and formats of the last run are
+    ''' let go before new ones are made.
+    ''' </summary>
+    Private Sub ReSetPrintingVariables()
+        nPageNo = 0
+        TLRowsToPrint = 0
+        TLRowsPrinted = 0
+        isSubFormPrinted = False
+        PrintingSubFormOnly = False
+        arrData = Nothing
+        For Each o As IDisposable In New IDisposable() {HdrFont, ColHdrFont, BodyFont, footerFont, hdrBrush, colHdrBrush, _
+                colhdrDrawBrush, bodyBrush, bodyDrawingBrush, footrBrush, oStringFormat, oStringFormatN}
+            If o IsNot Nothing Then o.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Called second in PrintDocument1_BeginPrint: takes the current view's column layout and title
+    ''' lines (set by PrepareToFillDGV and the view's summary) and the grid's rows as text, and makes
+    ''' the header and footer fonts and the brushes. The body and column-header fonts depend on the
+    ''' page width, so the first page makes them.
+    ''' </summary>
+    Private Sub PrintEnvSetup()
+        arrColHdr = Split(sAllColHdr, ",")
+        arrColWidth = Split(sAllColWidth, ",")
+        arrFieldType = Split(sFieldType, ",")
+        arrHDRs = Split(sHdrLines, fieldDelim)
+
+        ' Print column k is grid column k + 1, because column 0 is the record ID. The grid's
+        ' new-row placeholder is not a data row.
+        TLRowsToPrint = dgvMain.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+        Dim data(TLRowsToPrint - 1)() As String
+        For i As Integer = 0 To TLRowsToPrint - 1
+            ReDim data(i)(UBound(arrColHdr))
+            For k As Integer = 0 To UBound(arrColHdr)
+                data(i)(k) = Convert.ToString(dgvMain.Rows(i).Cells(k + 1).FormattedValue)
+            Next
+        Next
+        arrData = data
+
+        HdrFont = New Font(dgvMain.Font.FontFamily, nHdrFontSz, FontStyle.Bold)
+        footerFont = New Font(dgvMain.Font.FontFamily, nFtrFontSz)
+        hdrBrush = New SolidBrush(Color.Black)
+        colhdrDrawBrush = New SolidBrush(Color.Black)
+        bodyDrawingBrush = New SolidBrush(Color.Black)
+        footrBrush = New SolidBrush(Color.Black)
+        ' Fills of the column-header row and of the odd and even rows, used only when Print
+        ' Options turned them on.
+        colHdrBrush = New SolidBrush(colHdrRowColor)
+        bodyBrush = New SolidBrush(oddDataRowColor)
+    End Sub
+
+    ''' <summary>
+    ''' Prints one page: the header lines, the column headers and as many rows as fit above the
+    ''' footer; after the last row the view's summary blocks (on a page of their own when they do
+    ''' not fit below it); then the footer lines and the page number.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim g As Graphics = e.Graphics
+        Dim mb As Rectangle = e.MarginBounds
+        Dim y As Single = mb.Top
+        Dim rowHi As Single
+        Dim sFtr() As String = Split(sFtrLines, "¶") ' fmPrintSettings joins the footer lines with ¶
+        Dim ftrTop As Single = mb.Bottom - (UBound(sFtr) + 2) * footerFont.GetHeight(g)
+
+        nPageNo += 1
+        If nPageNo = 1 Then
+            ' Column widths count characters of the body font. A table wider than the page is
+            ' shrunk to fit, and its fonts with it.
+            Using f As New Font(dgvMain.Font.FontFamily, nBodyFontSz)
+                cTOpFactor = g.MeasureString("0", f, PointF.Empty, StringFormat.GenericTypographic).Width
+            End Using
+            fitToPgRatial = Math.Min(1, mb.Width / (nTotalWidth * cTOpFactor))
+            fontSize = nBodyFontSz * fitToPgRatial
+            BodyFont = New Font(dgvMain.Font.FontFamily, CSng(fontSize))
+            ColHdrFont = New Font(dgvMain.Font.FontFamily, CSng(nColHdrFontSz * fitToPgRatial), FontStyle.Bold)
+        End If
+
+        For Each sLine As String In arrHDRs
+            PrintAlignedLine(g, sLine, HdrFont, hdrBrush, HdrAlign, mb, y)
+        Next
+        y += HdrFont.GetHeight(g) / 2
+
+        If Not PrintingSubFormOnly Then
+            rowHi = ColHdrFont.GetHeight(g) * 1.4
+            If ToColorColHdrRow Then g.FillRectangle(colHdrBrush, mb.Left, y, nTotalWidth * cTOpFactor * CSng(fitToPgRatial), rowHi)
+            PrintOneRow(g, arrColHdr, ColHdrFont, colhdrDrawBrush, mb.Left, y, rowHi)
+            y += rowHi
+
+            rowHi = BodyFont.GetHeight(g) * 1.3
+            Do While TLRowsPrinted < TLRowsToPrint AndAlso y + rowHi <= ftrTop
+                If ToColorDataGridRow Then
+                    bodyBrush.Color = If(TLRowsPrinted Mod 2 = 0, oddDataRowColor, EvenDataRowColor)
+                    g.FillRectangle(bodyBrush, mb.Left, y, nTotalWidth * cTOpFactor * CSng(fitToPgRatial), rowHi)
+                End If
+                PrintOneRow(g, arrData.GetValue(TLRowsPrinted), BodyFont, bodyDrawingBrush, mb.Left, y, rowHi)
+                TLRowsPrinted += 1
+                y += rowHi
+            Loop
+        End If
+
+        If TLRowsPrinted = TLRowsToPrint Then
+            y += rowHi
+            isSubFormPrinted = PrintSubForms(g, mb, y, ftrTop)
+            PrintingSubFormOnly = Not isSubFormPrinted
+        End If
+
+        y = ftrTop
+        For Each sLine As String In sFtr
+            PrintAlignedLine(g, sLine, footerFont, footrBrush, FtrAlign, mb, y)
+        Next
+        strNumOfPages = "Page " & nPageNo
+        PrintAlignedLine(g, strNumOfPages, footerFont, footrBrush, "Center", mb, y)
+
+        e.HasMorePages = Not isSubFormPrinted
+    End Sub
+
+    ''' <summary>
+    ''' One line across the page, aligned as Print Options chose ("Default" and "Left" are left);
+    ''' y moves down by the line.
+    ''' </summary>
+    Private Sub PrintAlignedLine(ByVal g As Graphics, ByVal sLine As String, ByVal oFont As Font, ByVal oBrush As Brush, _
+                                 ByVal sAlign As String, ByVal mb As Rectangle, ByRef y As Single)
+        Using oFormat As New StringFormat
+            If sAlign = "Center" Then oFormat.Alignment = StringAlignment.Center
+            If sAlign = "Right" Then oFormat.Alignment = StringAlignment.Far
+            g.DrawString(sLine, oFont, oBrush, New RectangleF(mb.Left, y, mb.Width, oFont.GetHeight(g)), oFormat)
+        End Using
+        y += oFont.GetHeight(g)
+    End Sub
+
+    ''' <summary>
+    ''' One table row in the view's columns: text left-aligned, numbers ("n") right-aligned, kept
+    ''' a little off the column's edges so that neighbouring cells do not touch.
+    ''' </summary>
+    Private Sub PrintOneRow(ByVal g As Graphics, ByVal sCells() As String, ByVal oFont As Font, ByVal oBrush As Brush, _
+                            ByVal x As Single, ByVal y As Single, ByVal rowHi As Single)
+        Dim w As Single
+        For k As Integer = 0 To UBound(arrColHdr)
+            w = CSng(arrColWidth(k)) * cTOpFactor * CSng(fitToPgRatial)
+            g.DrawString(sCells(k), oFont, oBrush, New RectangleF(x + 2, y, w - 4, rowHi), If(arrFieldType(k) = "n", oStringFormatN, oStringFormat))
+            x += w
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The view's summary group boxes (the first nSubformsToPrint of Category, Cap Size and Return
+    ''' On Investment) side by side under sSubFormTitle, laid out as on the form. Returns False,
+    ''' drawing nothing, when they do not fit above yMax, unless the page is theirs alone.
+    ''' </summary>
+    Private Function PrintSubForms(ByVal g As Graphics, ByVal mb As Rectangle, ByVal y As Single, ByVal yMax As Single) As Boolean
+        Dim grps() As GroupBox = {grpCategory, grpCapSize, grpReturnOnInvestment}
+        Dim wAll As Single = 0, hMax As Single = 0, s As Single, x As Single = mb.Left
+        For n As Integer = 0 To nSubformsToPrint - 1
+            wAll += grps(n).Width + 10
+            hMax = Math.Max(hMax, grps(n).Height)
+        Next
+        s = Math.Min(1, mb.Width / wAll)
+
+        Using f As New Font(dgvMain.Font.FontFamily, dgvMain.Font.SizeInPoints * s), fb As New Font(f, FontStyle.Bold)
+            nSubFormHi = fb.GetHeight(g) + hMax * s
+            If y + nSubFormHi > yMax AndAlso Not PrintingSubFormOnly Then Return False
+
+            PrintAlignedLine(g, sSubFormTitle, fb, hdrBrush, "Center", mb, y)
+            For n As Integer = 0 To nSubformsToPrint - 1
+                g.DrawRectangle(Pens.Gray, x, y, grps(n).Width * s, grps(n).Height * s)
+                g.DrawString(grps(n).Text, fb, bodyDrawingBrush, x + 6 * s, y)
+                For Each c As Control In grps(n).Controls
+                    g.DrawString(c.Text, f, bodyDrawingBrush, New RectangleF(x + c.Left * s, y + c.Top * s, c.Width * s, c.Height * s), _
+                                 If(TypeOf c Is TextBox, oStringFormatN, oStringFormat))
+                Next
+                x += (grps(n).Width + 10) * s
+            Next
+        End Using
+        Return True
+    End Function
+
+    Private Sub PageSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageSetupToolStripMenuItem.Click
+        PageSetupDialog1.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' fmPrintSettings writes its choices into this window's print fields when it closes.
+    ''' </summary>
+    Private Sub PrintOptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintOptionsToolStripMenuItem.Click
+        Dim frmPrintSettings As New fmPrintSettings
+        frmPrintSettings.Text = "Print Options"
+        frmPrintSettings.ShowDialog()
+    End Sub
+
+    Private Sub PrintPreviewToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewToolStripMenuItem.Click
+        If IsThereDataToPrint() Then PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
+        If IsThereDataToPrint() AndAlso PrintDialog1.ShowDialog() = DialogResult.OK Then PrintDocument1.Print()
+    End Sub
+
+    ''' <summary>
+    ''' The print layout is set by the view's summary only when the grid has rows, and the Profit or
+    ''' Loss view has none, so there is nothing to print then.
+    ''' </summary>
+    Private Function IsThereDataToPrint() As Boolean
+        If dgvMain.RowCount <= 1 Or radPL.Checked Then
+            MsgBox("No item to print under this view")
+            Return False
+        End If
+        Return True
+    End Function
+#End Region
+
 End Class

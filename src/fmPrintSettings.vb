@@ -236,15 +236,15 @@ Public Class fmPrintSettings
                 .nFtrFontSz = Convert.ToInt32(nUpDnFooterFontSize.Value)
             End If
 
-            ' When unchecked, the color flag and colors on FmAccount are not reset and keep any
-            ' earlier values.
+            ' An unchecked box turns the coloring off; the colors on FmAccount keep any earlier
+            ' values.
+            .ToColorColHdrRow = chkColHdr.Checked
             If chkColHdr.Checked Then
-                .ToColorColHdrRow = True
                 .colHdrRowColor = cboColHdrGridColor.SelectedItem
             End If
 
+            .ToColorDataGridRow = chkBody.Checked
             If chkBody.Checked Then
-                .ToColorDataGridRow = True
                 .oddDataRowColor = cboDataGridColorOddRow.SelectedItem
                 .EvenDataRowColor = cboDataGridColorEvenRow.SelectedItem
             End If
