@@ -198,7 +198,7 @@ Public Class MainMenuTests
 
             Using steps As New Steps(olderThan2016, Steps.Press("OK"), Steps.Press("Close"))
                 Click(f.ArchiveTransactionRecordsToolStripMenuItem)
-                Assert.Contains(": The operation competed successfully.", steps.Seen)
+                Assert.Contains("myInvestments: The operation competed successfully.", steps.Seen)
             End Using
             Assert.Equal("Sell", db.Scalar("Select Group_Concat([Action]) From Transactions"))
             Assert.Equal("Buy", db.Scalar("Select Group_Concat([Action]) From TransactionHist"))
@@ -255,14 +255,14 @@ Public Class MainMenuTests
 
     <Fact>
     Public Sub Openers_ReachTheirForms()
-        Using db As New TestDb(), f = MainWindow(True)
-            db.Answer()
+        Using db As New TestDb(), f = MainWindow(True), steps As New Steps()
             Click(f.WatchListToolStripMenuItem)
             Click(f.lblAddNewPosition)
             Click(f.btnAddCash)
             Click(f.ImportDataFromBrToolStripMenuItem)
-            Assert.Equal({"Stock/Fund Profile", "Manage Your Position", "Cash Deposit or Withdrawal", "Import Data From Text File"},
-                         db.Seen.Select(Function(s) s.Substring(0, s.IndexOf(":"))))
+            For Each caption In {"Stock/Fund Profile: ", "Manage Your Position: ", "Cash Deposit or Withdrawal: ", "Import Data From Text File: "}
+                Assert.Contains(caption, steps.Seen)
+            Next
         End Using
     End Sub
 
