@@ -530,7 +530,7 @@ Public Class FmUsers
 
     Private Function createNewDB(ByVal sNewDB As String) As Boolean
         Dim sBlank As String = gDBLocation & "blankDB.mdb"
-        Dim sNew As String = gDBLocation & sNewDB & ".mdb"
+        Dim sNew As String = gDBLocation & sNewDB & ".MDB"
 
         If My.Computer.FileSystem.FileExists(sBlank) Then           'Just in case user accidentally removes this file
             If My.Computer.FileSystem.FileExists(sNew) = False Then

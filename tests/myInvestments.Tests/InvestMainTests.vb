@@ -170,7 +170,7 @@ Public Class InvestMainTests
                 Insert(Trx(New String("X"c, 3000), "1/5/2024"))
             Next
             Assert.NotNull(InvestMain.pDeleteRecOrReturnDataSet("Delete From Transactions", "Transactions", "Delete"))
-            Dim file = Path.Combine(db.Folder, "MyInvestments.mdb")
+            Dim file = Path.Combine(db.Folder, "myInvestments.MDB")
             Dim before = New FileInfo(file).Length
             Assert.Equal("The Database Compacted Successfully.", InvestMain.pCompactDB())
             Assert.True(New FileInfo(file).Length < before)

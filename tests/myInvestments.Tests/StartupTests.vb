@@ -318,8 +318,6 @@ Public Class StartupTests
 
     <Fact>
     Public Sub BackupDatabase_ThenRestoreDatabaseBringsTheBackupBack()
-        ' The main window on ACCT1's database, as the login leaves it for a trial copy; the login
-        ' itself is not run here (it names the database myInvestments.MDB, see the report).
         Using db As New TestDb(), boxes As New Boxes()
             SeedAccount()
             Dim main As New myInvestments.FmAccount()
@@ -330,7 +328,7 @@ Public Class StartupTests
             boxes.Press("OK")
             main.BackupDatabaseToolStripMenuItem.PerformClick()
             Assert.EndsWith("The database is backed up.", boxes.Seen.Last())
-            Assert.True(File.Exists(Path.Combine(db.Folder, "DBBackup", "MyInvestments.mdb")))
+            Assert.True(File.Exists(Path.Combine(db.Folder, "DBBackup", "myInvestments.MDB")))
             db.Query("DELETE FROM Accounts")
             ' the restore closes the window, which asks about a backup
             boxes.Press("Yes", "OK", "No")

@@ -18,11 +18,11 @@ Public Class TestDb
         Folder = Path.Combine(Path.GetTempPath(), "myInvTest" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(Folder, "userFiles"))
         Dim src = SourceFolder()
-        MakeDb(Path.Combine(src, "MyInvestments.sql"), "MyInvestments.mdb")
+        MakeDb(Path.Combine(src, "MyInvestments.sql"), "myInvestments.MDB")
         MakeDb(Path.Combine(src, "MyInvestments.sql"), "blankDB.mdb")
         MakeDb(Path.Combine(src, "myInvSys.sql"), "myInvSys.mdb")
         myInvestments.InvestMain.gDBLocation = Folder & "\"
-        myInvestments.InvestMain.dbName = "MyInvestments.mdb"
+        myInvestments.InvestMain.dbName = "myInvestments.MDB"
         Environment.CurrentDirectory = Folder
     End Sub
 
@@ -45,7 +45,7 @@ Public Class TestDb
     End Sub
 
     ''' <summary>Runs SQL straight on a database of the folder, as a check from outside the program.</summary>
-    Public Function Query(ByVal sql As String, Optional ByVal db As String = "MyInvestments.mdb") As DataTable
+    Public Function Query(ByVal sql As String, Optional ByVal db As String = "myInvestments.MDB") As DataTable
         Using cnn As New SqliteConnection("Data Source=" & Path.Combine(Folder, db))
             cnn.Open()
             Dim t As New DataTable()
@@ -56,7 +56,7 @@ Public Class TestDb
         End Using
     End Function
 
-    Public Function Scalar(ByVal sql As String, Optional ByVal db As String = "MyInvestments.mdb") As Object
+    Public Function Scalar(ByVal sql As String, Optional ByVal db As String = "myInvestments.MDB") As Object
         Using cnn As New SqliteConnection("Data Source=" & Path.Combine(Folder, db))
             cnn.Open()
             Using cmd As New SqliteCommand(sql, cnn)
