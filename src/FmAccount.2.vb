@@ -768,11 +768,11 @@ Partial Public Class FmAccount
     End Sub
 
     Private Sub ViewImportLogFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewImportLogFileToolStripMenuItem.Click
-        Call ViewImportFile(gDBLocation & "userFiles\ImportLog.txt", "View Data Import Log File")
+        Call ViewImportFile(gDBLocation & fmImportTextToDB.kImportLogFile, "View Data Import Log File")
     End Sub
 
     Private Sub ViewSkippedDataFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewSkippedDataFileToolStripMenuItem.Click
-        Call ViewImportFile(gDBLocation & "userFiles\SkippedData.csv", "View Skipped Data File")
+        Call ViewImportFile(gDBLocation & fmImportTextToDB.kSkippedDataFile, "View Skipped Data File")
     End Sub
 
     ''' <summary>

@@ -243,7 +243,7 @@ Public Class MainMenuTests
             Click(f.ViewSkippedDataFileToolStripMenuItem)
             Assert.Contains("is not found", db.Seen.Single())
 
-            File.WriteAllText(Path.Combine(db.Folder, "userFiles", "ImportLog.txt"), "Account: ACC1" & vbCrLf & "----- Data import in progress -----" & vbCrLf)
+            File.WriteAllText(gDBLocation & fmImportTextToDB.kImportLogFile, "Account: ACC1" & vbCrLf & "----- Data import in progress -----" & vbCrLf)
             db.Seen.Clear()
             db.Answer()
             Click(f.ViewImportLogFileToolStripMenuItem)
