@@ -130,8 +130,8 @@ Partial Public Class FmAccount
     ''' The refresh flag is cleared only after the display is rebuilt.
     ''' </summary>
     Private Sub RefreshAccountDataDisplay()
-        '' updates the ValuationDate rerandom. 
-        AfterCboAcctNumSelectedValueChgeOrValidated()
+        '' updates the ValuationDate rerandom. With no account chosen there is nothing to refresh.
+        If cboAcctNum.Text <> "" Then AfterCboAcctNumSelectedValueChgeOrValidated()
         lblStatus.Text = "Ready"
         rePositionLblStatus()
         '' resets internal flag that a reverted tranaction requiring a refresh of the account datadisplay: 
