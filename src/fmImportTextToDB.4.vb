@@ -627,9 +627,4 @@ Partial Public Class fmImportTextToDB
 
 
     End Sub
-
-    ''' <summary>
-    ''' Doubles single quotes so the value fits inside a quoted SQL literal. Values not passed
-    ''' through here, such as dates and formatted numbers, go in unchanged.
-    ''' </summary>
 End Class
