@@ -45,43 +45,44 @@ Public Class MainMenuTests
 
     <Fact>
     Public Sub NewAccount_IsSavedAndListed()
-        Using db As New TestDb(), f = MainWindow(False), steps As New Steps(
-                Sub(w)
-                    Dim j = CType(w, fmAccountJr)
-                    j.txtAccountNum.Text = "NEW1"
-                    j.txtAccount.Text = "333-444"
-                    j.txtAcctDesc.Text = "New account"
-                    j.cboBrokerID.SelectedIndex = 0
-                    j.lstAcctHolders.Items.Add("Ann Lee")
-                    j.txtOpendate.Text = "5/6/2016"
-                    Steps.Press("Save and Exit")(w)
-                End Sub,
-                Steps.Press("OK"))
+        Using db As New TestDb(), f = MainWindow(False)
+            db.Act(Sub(w)
+                       Dim j = CType(w, fmAccountJr)
+                       j.txtAccountNum.Text = "NEW1"
+                       j.txtAccount.Text = "333-444"
+                       j.txtAcctDesc.Text = "New account"
+                       j.cboBrokerID.SelectedIndex = 0
+                       j.lstAcctHolders.Items.Add("Ann Lee")
+                       j.txtOpendate.Text = "5/6/2016"
+                       TestDb.Press("Save and Exit")(w)
+                   End Sub,
+                   TestDb.Press("OK"))
             Click(f.NewAccountToolStripMenuItem)
 
-            Assert.Contains("Account Information: ", steps.Seen)
-            Assert.Contains("Saving Account Information: Record Saved", steps.Seen)
+            Assert.Contains(db.Seen, Function(s) s.StartsWith("Account Information: "))
+            Assert.Contains("Saving Account Information: Record Saved", db.Seen)
             Assert.Equal("333-444|New account|BRK1|Ann Lee", db.Query("Select Account, AcctDesc, BrokerNum, Holders From Accounts Where AcctNum='NEW1'") _
                          .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).Single())
             Assert.Contains("NEW1", f.cboAcctNum.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
         End Using
 
         ' The "Add New Account" link opens the same form.
-        Using db As New TestDb(), f = MainWindow(False), steps As New Steps(Steps.Press("Close"), Steps.Press("Yes"))
+        Using db As New TestDb(), f = MainWindow(False)
+            db.Act(TestDb.Press("Close"), TestDb.Press("Yes"))
             Click(f.lblAddNewAcct)
-            Assert.Equal("Account Information: ", steps.Seen.First())
+            Assert.StartsWith("Account Information: ", db.Seen.First())
             Assert.Equal(1L, db.Scalar("Select Count(*) From Accounts"))
         End Using
     End Sub
 
     <Fact>
     Public Sub AccountHolders_AreAddedAndRemovedInTheList()
-        Using db As New TestDb(), f = MainWindow(True), steps As New Steps(
-                Sub(w)
-                    w.Controls.OfType(Of TextBox)().Single().Text = "Ann Lee"
-                    Steps.Press("OK")(w)
-                End Sub,
-                Steps.Press("OK"))
+        Using db As New TestDb(), f = MainWindow(True)
+            db.Act(Sub(w)
+                       w.Controls.OfType(Of TextBox)().Single().Text = "Ann Lee"
+                       TestDb.Press("OK")(w)
+                   End Sub,
+                   TestDb.Press("OK"))
             Assert.Equal({"John Doe", "Mary Doe"}, f.lstAcctHolders.Items.Cast(Of String)())
 
             Click(f.lblAdd)
@@ -90,7 +91,7 @@ Public Class MainMenuTests
             ' Nothing chosen: the user is asked to choose.
             f.lstAcctHolders.SelectedIndex = -1
             Click(f.lblRemovingAcctHldr)
-            Assert.Contains("Removing Account Holder...: Please select an item to delete", steps.Seen)
+            Assert.Contains("Removing Account Holder...: Please select an item to delete", db.Seen)
             Assert.Equal(3, f.lstAcctHolders.Items.Count)
 
             f.lstAcctHolders.SelectedIndex = 0
@@ -193,24 +194,22 @@ Public Class MainMenuTests
                     Dim a = CType(w, fmArchiveOrDeleteRecords)
                     a.radOlderThan.Checked = True
                     a.txtDateOlderThan.Text = "1/1/2016"
-                    Steps.Press("Go")(w)
+                    TestDb.Press("Go")(w)
                 End Sub
 
-            Using steps As New Steps(olderThan2016, Steps.Press("OK"), Steps.Press("Close"))
-                Click(f.ArchiveTransactionRecordsToolStripMenuItem)
-                Assert.Contains("myInvestments: The operation competed successfully.", steps.Seen)
-            End Using
+            db.Act(olderThan2016, TestDb.Press("OK"), TestDb.Press("Close"))
+            Click(f.ArchiveTransactionRecordsToolStripMenuItem)
+            Assert.Contains("myInvestments: The operation competed successfully.", db.Seen)
             Assert.Equal("Sell", db.Scalar("Select Group_Concat([Action]) From Transactions"))
             Assert.Equal("Buy", db.Scalar("Select Group_Concat([Action]) From TransactionHist"))
 
             Dim archiveChoices As Boolean = True
-            Using steps As New Steps(Sub(w)
-                                         Dim a = CType(w, fmArchiveOrDeleteRecords)
-                                         archiveChoices = a.radArchiveOnly.Enabled Or a.radArchiveAndDelete.Enabled Or Not a.radDeleteOnly.Checked
-                                         olderThan2016(w)
-                                     End Sub, Steps.Press("OK"), Steps.Press("Close"))
-                Click(f.PurgeTransactionHistoryToolStripMenuItem)
-            End Using
+            db.Act(Sub(w)
+                       Dim a = CType(w, fmArchiveOrDeleteRecords)
+                       archiveChoices = a.radArchiveOnly.Enabled Or a.radArchiveAndDelete.Enabled Or Not a.radDeleteOnly.Checked
+                       olderThan2016(w)
+                   End Sub, TestDb.Press("OK"), TestDb.Press("Close"))
+            Click(f.PurgeTransactionHistoryToolStripMenuItem)
             Assert.False(archiveChoices)
             Assert.Equal(0L, db.Scalar("Select Count(*) From TransactionHist"))
             Assert.Equal("Sell", db.Scalar("Select Group_Concat([Action]) From Transactions"))
@@ -255,69 +254,15 @@ Public Class MainMenuTests
 
     <Fact>
     Public Sub Openers_ReachTheirForms()
-        Using db As New TestDb(), f = MainWindow(True), steps As New Steps()
+        Using db As New TestDb(), f = MainWindow(True)
+            db.Answer()
             Click(f.WatchListToolStripMenuItem)
             Click(f.lblAddNewPosition)
             Click(f.btnAddCash)
             Click(f.ImportDataFromBrToolStripMenuItem)
             For Each caption In {"Stock/Fund Profile: ", "Manage Your Position: ", "Cash Deposit or Withdrawal: ", "Import Data From Text File: "}
-                Assert.Contains(caption, steps.Seen)
+                Assert.Contains(db.Seen, Function(s) s.StartsWith(caption))
             Next
         End Using
     End Sub
-
-    ''' <summary>
-    ''' Works through modal windows that open one inside another (a form whose button opens a box),
-    ''' the newest first, one step a tick: TestDb answers the oldest open window, from inside its
-    ''' tick, so it can't reach a box that opens behind one of its own clicks. A step runs outside
-    ''' the tick, so the boxes it opens are met in turn; with no step left a window is closed. The
-    ''' caption and message of each window met are kept in Seen.
-    ''' </summary>
-    Private Class Steps
-        Implements IDisposable
-
-        Public ReadOnly Seen As New List(Of String)
-        Private ReadOnly todo As New Queue(Of Action(Of Form))
-        Private WithEvents stepTimer As New Timer With {.Interval = 150}
-        Private busy As Boolean
-
-        Public Sub New(ParamArray ByVal actions() As Action(Of Form))
-            For Each a In actions
-                todo.Enqueue(a)
-            Next
-            stepTimer.Start()
-        End Sub
-
-        Public Shared Function Press(ByVal text As String) As Action(Of Form)
-            Return Sub(w) FindButton(w, text).PerformClick()
-        End Function
-
-        Private Shared Function FindButton(ByVal parent As Control, ByVal text As String) As Button
-            For Each c As Control In parent.Controls
-                Dim b = TryCast(c, Button)
-                If b IsNot Nothing AndAlso b.Text.Replace("&", "") = text Then Return b
-                Dim inner = FindButton(c, text)
-                If inner IsNot Nothing Then Return inner
-            Next
-            Return Nothing
-        End Function
-
-        Private Sub stepTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles stepTimer.Tick
-            If busy Then Exit Sub
-            Dim w = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.DialogResult = DialogResult.None)
-            If w Is Nothing Then Exit Sub
-            Dim msg = w.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Seen.Add(w.Text & ": " & If(msg IsNot Nothing, msg.GetValue(w), ""))
-            Dim act As Action(Of Form) = If(todo.Count > 0, todo.Dequeue(), Sub(x) x.Close())
-            busy = True
-            w.BeginInvoke(Sub()
-                              busy = False
-                              act(w)
-                          End Sub)
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            stepTimer.Stop()
-        End Sub
-    End Class
 End Class

@@ -10,83 +10,10 @@ Imports System.Runtime.ExceptionServices
 Public Class StartupTests
 
     ''' <summary>
-    ''' Answers the modal boxes as a user would, one a tick: each step waits until its button is
-    ''' enabled on the box on top, types into the box and presses the button; a box with no step
-    ''' left is closed. Seen keeps "title: text" of every box answered. (TestDb's answers press the
-    ''' button inside their timer's tick, and Mono holds that timer until the box the button opens
-    ''' is closed, so boxes within boxes would wait.)
-    ''' </summary>
-    Private Class Boxes
-        Implements IDisposable
-        Public ReadOnly Seen As New List(Of String)
-        Private ReadOnly steps As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
-        Private WithEvents stepTimer As New Timer With {.Interval = 100}
-        Private busy As Boolean
-
-        Public Sub New()
-            stepTimer.Start()
-        End Sub
-
-        Public Sub Press(ParamArray ByVal buttons() As String)
-            For Each label As String In buttons
-                Type(Of Form)(Nothing, label)
-            Next
-        End Sub
-
-        Public Sub Type(Of TForm As Form)(ByVal typing As Action(Of TForm), ByVal button As String)
-            steps.Enqueue(New KeyValuePair(Of String, Action(Of Form))(button,
-                Sub(w)
-                    Dim typed = TryCast(w, TForm)
-                    If typed Is Nothing Then
-                        Seen.Add("(not a " & GetType(TForm).Name & ")")
-                        w.Close()
-                        Return
-                    End If
-                    If typing IsNot Nothing Then typing(typed)
-                    FindButton(w, button).PerformClick()
-                End Sub))
-        End Sub
-
-        Private Shared Function FindButton(ByVal parent As Control, ByVal text As String) As Button
-            For Each c As Control In parent.Controls
-                Dim b = TryCast(c, Button)
-                If b IsNot Nothing AndAlso b.Text.Replace("&", "") = text Then Return b
-                Dim inner = FindButton(c, text)
-                If inner IsNot Nothing Then Return inner
-            Next
-            Return Nothing
-        End Function
-
-        Private Sub stepTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles stepTimer.Tick
-            If busy Then Return
-            Dim w = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.DialogResult = DialogResult.None)
-            If w Is Nothing Then Return
-            Dim act As Action(Of Form) = Sub(x) x.Close()
-            If steps.Count > 0 Then
-                Dim b = FindButton(w, steps.Peek().Key)
-                If b IsNot Nothing AndAlso Not b.Enabled Then Return
-                If b IsNot Nothing Then act = steps.Dequeue().Value
-            End If
-            Dim msg = w.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            Seen.Add(w.Text & ": " & If(msg IsNot Nothing, msg.GetValue(w), String.Join(" ", w.Controls.Cast(Of Control)().Select(Function(c) c.Text))))
-            ' the step runs from the message loop, so that this timer answers the boxes it opens
-            busy = True
-            w.BeginInvoke(Sub()
-                              busy = False
-                              act(w)
-                          End Sub)
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            stepTimer.Stop()
-        End Sub
-    End Class
-
-    ''' <summary>
     ''' Runs the program's main window until the program ends. onMain runs once the window is up;
     ''' the window is then closed, answering No to the backup question.
     ''' </summary>
-    Private Shared Sub RunProgram(ByVal boxes As Boxes, ByVal main As myInvestments.FmAccount, Optional ByVal onMain As Action = Nothing)
+    Private Shared Sub RunProgram(ByVal db As TestDb, ByVal main As myInvestments.FmAccount, Optional ByVal onMain As Action = Nothing)
         Dim failure As ExceptionDispatchInfo = Nothing
         Dim onThreadException As Threading.ThreadExceptionEventHandler = Sub(s, e) If failure Is Nothing Then failure = ExceptionDispatchInfo.Capture(e.Exception)
         AddHandler Application.ThreadException, onThreadException
@@ -100,7 +27,7 @@ Public Class StartupTests
                                                                   failure = ExceptionDispatchInfo.Capture(ex)
                                                               End Try
                                                               If Not main.IsDisposed Then
-                                                                  boxes.Press("No")
+                                                                  db.Answer("No")
                                                                   main.Close()
                                                               End If
                                                           End Sub
@@ -142,8 +69,8 @@ Public Class StartupTests
         db.Query("UPDATE Validation SET isAgreementSigned='Yes' WHERE ID=1")
     End Sub
 
-    Private Shared Sub LogIn(ByVal boxes As Boxes, ByVal password As String)
-        boxes.Type(Of myInvestments.FmUsers)(Sub(f)
+    Private Shared Sub LogIn(ByVal db As TestDb, ByVal password As String)
+        db.Type(Of myInvestments.FmUsers)(Sub(f)
                                                  f.txtUserName.Text = "Admin"
                                                  f.txtPWD.Text = password
                                              End Sub, "Submit")
@@ -179,11 +106,11 @@ Public Class StartupTests
     End Sub
 
     ' A started program with the agreement signed, ACCT1 on file and Admin logged in.
-    Private Shared Sub ReadyToLogIn(ByVal db As TestDb, ByVal boxes As Boxes)
+    Private Shared Sub ReadyToLogIn(ByVal db As TestDb)
         ShipUserFiles(db)
         SignAgreement(db)
         SeedAccount()
-        LogIn(boxes, "me123")
+        LogIn(db, "me123")
     End Sub
 
     Private Shared Sub Invoke(ByVal main As myInvestments.FmAccount, ByVal method As String)
@@ -196,21 +123,21 @@ Public Class StartupTests
 
     <Fact>
     Public Sub FirstStart_TheAcceptedAgreementIsRecordedAndAdminOpensTheMainWindowOnTheTrial()
-        Using db As New TestDb(), boxes As New Boxes()
+        Using db As New TestDb()
             ShipUserFiles(db)
             ' a 10 day trial with two transactions on file; no broker or account yet
             db.Query("UPDATE Validation SET TransactionLimit=10 WHERE ID=1")
             Insert(Trx("Buy", "10.00"), Trx("Sell", "5.00"))
             myInvestments.InvestMain.gArrLoginToken(0, 3) = ""
-            boxes.Type(Of myInvestments.fmAgreement)(Sub(f) f.radAcept.Checked = True, "Next")
-            LogIn(boxes, "me123")
+            db.Type(Of myInvestments.fmAgreement)(Sub(f) f.radAcept.Checked = True, "Next")
+            LogIn(db, "me123")
             ' the setup wizard, canceled
-            boxes.Press("Cancel", "Yes")
+            db.Answer("Cancel", "Yes")
             Dim main = myInvestments.My.MyProject.Forms.FmAccount
-            RunProgram(boxes, main, Sub()
+            RunProgram(db, main, Sub()
                 Assert.Equal("Yes", db.Scalar("SELECT isAgreementSigned FROM Validation"))
                 Assert.Equal("Admin", myInvestments.InvestMain.gArrLoginToken(0, 3))
-                Assert.StartsWith("myInvestments -Initial Setup Wizard", boxes.Seen(2))
+                Assert.StartsWith("myInvestments -Initial Setup Wizard", db.Seen(2))
                 Assert.Equal({"*"}, main.cboAcctNum.Items.Cast(Of String)())
                 Assert.Equal("No Account On File", main.lblStatus.Text)
                 Assert.False(main.NewAccountToolStripMenuItem.Enabled)
@@ -233,43 +160,43 @@ Public Class StartupTests
 
     <Fact>
     Public Sub FirstStart_RejectingTheAgreementEndsTheProgramBeforeTheLogin()
-        Using db As New TestDb(), boxes As New Boxes()
+        Using db As New TestDb()
             ShipUserFiles(db)
             ' "I Do Not Agree" is chosen to begin with; the exit asks about a backup
-            boxes.Press("Next", "OK", "No")
+            db.Answer("Next", "OK", "No")
             Dim main = myInvestments.My.MyProject.Forms.FmAccount
-            RunProgram(boxes, main)
+            RunProgram(db, main)
             ' the start stopped before the login and the lists
             Assert.True(main.IsDisposed)
             Assert.Empty(main.cboAcctNum.Items)
-            Assert.Contains("The agreement is not acepted", boxes.Seen(1))
-            Assert.DoesNotContain(boxes.Seen, Function(s) s.StartsWith("Login"))
+            Assert.Contains("The agreement is not acepted", db.Seen(1))
+            Assert.DoesNotContain(db.Seen, Function(s) s.StartsWith("Login"))
             Assert.Equal("No", db.Scalar("SELECT isAgreementSigned FROM Validation"))
         End Using
     End Sub
 
     <Fact>
     Public Sub Login_AWrongPasswordIsRefusedAndTheThirdFailureEndsTheProgram()
-        Using db As New TestDb(), boxes As New Boxes()
+        Using db As New TestDb()
             ShipUserFiles(db)
             SignAgreement(db)
-            LogIn(boxes, "ME123")
-            boxes.Press("OK", "Submit", "OK", "Submit", "OK", "OK")
+            LogIn(db, "ME123")
+            db.Answer("OK", "Submit", "OK", "Submit", "OK", "OK")
             Dim main = myInvestments.My.MyProject.Forms.FmAccount
-            RunProgram(boxes, main)
+            RunProgram(db, main)
             Assert.True(main.IsDisposed)
             Assert.Empty(main.cboAcctNum.Items)
-            Assert.Equal(3, boxes.Seen.Where(Function(s) s.Contains("Can not login user Admin")).Count())
-            Assert.EndsWith("Login failed", boxes.Seen.Last())
+            Assert.Equal(3, db.Seen.Where(Function(s) s.Contains("Can not login user Admin")).Count())
+            Assert.EndsWith("Login failed", db.Seen.Last())
         End Using
     End Sub
 
     <Fact>
     Public Sub MainWindow_AnAccountsPositionsTransactionsAndEarningsWithTheirSummaries()
-        Using db As New TestDb(), boxes As New Boxes()
-            ReadyToLogIn(db, boxes)
+        Using db As New TestDb()
+            ReadyToLogIn(db)
             Dim main = myInvestments.My.MyProject.Forms.FmAccount
-            RunProgram(boxes, main, Sub()
+            RunProgram(db, main, Sub()
                 Assert.Equal({"*", "ACCT1"}, main.cboAcctNum.Items.Cast(Of String)())
                 main.cboAcctNum.SelectedItem = "ACCT1"
                 ' the account's boxes
@@ -312,47 +239,47 @@ Public Class StartupTests
                 Assert.Equal("75.00%", main.txtEQpcnt.Text)
             End Sub)
             ' no message box of the program's own (title myInvestments) came up on the way
-            Assert.DoesNotContain(boxes.Seen, Function(s) s.StartsWith("myInvestments:"))
+            Assert.DoesNotContain(db.Seen, Function(s) s.StartsWith("myInvestments:"))
         End Using
     End Sub
 
     <Fact>
     Public Sub BackupDatabase_ThenRestoreDatabaseBringsTheBackupBack()
-        Using db As New TestDb(), boxes As New Boxes()
+        Using db As New TestDb()
             SeedAccount()
             Dim main As New myInvestments.FmAccount()
             ' nothing to restore yet
-            boxes.Press("OK")
+            db.Answer("OK")
             main.RestoreDatabaseToolStripMenuItem.PerformClick()
-            Assert.Contains("is not found", boxes.Seen.Last())
-            boxes.Press("OK")
+            Assert.Contains("is not found", db.Seen.Last())
+            db.Answer("OK")
             main.BackupDatabaseToolStripMenuItem.PerformClick()
-            Assert.EndsWith("The database is backed up.", boxes.Seen.Last())
+            Assert.EndsWith("The database is backed up.", db.Seen.Last())
             Assert.True(File.Exists(Path.Combine(db.Folder, "DBBackup", "myInvestments.MDB")))
             db.Query("DELETE FROM Accounts")
             ' the restore closes the window, which asks about a backup
-            boxes.Press("Yes", "OK", "No")
+            db.Answer("Yes", "OK", "No")
             main.RestoreDatabaseToolStripMenuItem.PerformClick()
             Assert.True(main.IsDisposed)
-            Assert.Contains(boxes.Seen, Function(s) s.EndsWith("The database is restored. You need to close and re-open the application."))
+            Assert.Contains(db.Seen, Function(s) s.EndsWith("The database is restored. You need to close and re-open the application."))
             Assert.Equal("ACCT1", db.Scalar("SELECT group_concat(AcctNum) FROM Accounts"))
         End Using
     End Sub
 
     <Fact>
     Public Sub ResetEarningsYTDBalance_NoKeepsTheBalancesYesZeroesThem()
-        Using db As New TestDb(), boxes As New Boxes()
-            ReadyToLogIn(db, boxes)
+        Using db As New TestDb()
+            ReadyToLogIn(db)
             Dim ytd = "SELECT sum(Interest_YTD + Dividend_YTD + CapGain_YTD + Other_YTD + TL_Earnings_YTD) FROM EarningsSummary"
             Dim main = myInvestments.My.MyProject.Forms.FmAccount
-            RunProgram(boxes, main, Sub()
-                boxes.Press("No", "OK")
+            RunProgram(db, main, Sub()
+                db.Answer("No", "OK")
                 main.ResetEarningsYTDBalanceToolStripMenuItem.PerformClick()
-                Assert.EndsWith("Operation canceled", boxes.Seen.Last())
+                Assert.EndsWith("Operation canceled", db.Seen.Last())
                 Assert.Equal(80.0, CDbl(db.Scalar(ytd)))
-                boxes.Press("Yes", "OK")
+                db.Answer("Yes", "OK")
                 main.ResetEarningsYTDBalanceToolStripMenuItem.PerformClick()
-                Assert.EndsWith("The EarningsSummary Data Table Is Updated", boxes.Seen.Last())
+                Assert.EndsWith("The EarningsSummary Data Table Is Updated", db.Seen.Last())
             End Sub)
             Assert.Equal(0.0, CDbl(db.Scalar(ytd)))
             ' the rest of the row stays
@@ -362,17 +289,17 @@ Public Class StartupTests
 
     <Fact>
     Public Sub EnterValidationCode_AnEmptyOrAWrongCodeIsRefusedAndNothingIsStored()
-        Using db As New TestDb(), boxes As New Boxes()
-            ReadyToLogIn(db, boxes)
+        Using db As New TestDb()
+            ReadyToLogIn(db)
             Dim main = myInvestments.My.MyProject.Forms.FmAccount
-            RunProgram(boxes, main, Sub()
-                boxes.Press("Submit", "OK")
+            RunProgram(db, main, Sub()
+                db.Answer("Submit", "OK")
                 ' a code no serial number gives: the length of a serial is never 0
-                boxes.Type(Of myInvestments.fmInputValidationCode)(Sub(f) f.txtValidationCode.Text = "0-123", "Submit")
-                boxes.Press("OK", "Close")
+                db.Type(Of myInvestments.fmInputValidationCode)(Sub(f) f.txtValidationCode.Text = "0-123", "Submit")
+                db.Answer("OK", "Close")
                 main.EnterValidationCodeToolStripMenuItem.PerformClick()
             End Sub)
-            Assert.Equal(2, boxes.Seen.Where(Function(s) s.EndsWith("The validation code is not valid for this computer.")).Count())
+            Assert.Equal(2, db.Seen.Where(Function(s) s.EndsWith("The validation code is not valid for this computer.")).Count())
             Assert.Equal("|No|", db.Scalar("SELECT PCsn || '|' || Validated || '|' || ValidateDate FROM Validation WHERE ID=1"))
         End Using
     End Sub

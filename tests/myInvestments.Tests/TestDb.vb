@@ -11,8 +11,9 @@ Public Class TestDb
     Implements IDisposable
 
     Public ReadOnly Folder As String
-    Private ReadOnly answers As New List(Of String)
+    Private ReadOnly answers As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
     Private WithEvents answerTimer As New Timer With {.Interval = 150}
+    Private busy As Boolean
 
     Public Sub New()
         Folder = Path.Combine(Path.GetTempPath(), "myInvTest" & Guid.NewGuid().ToString("N"))
@@ -66,26 +67,66 @@ Public Class TestDb
     End Function
 
     ''' <summary>
-    ''' Answers the modal boxes that open from now on, one a tick: each answer is the text of the
-    ''' button to press ("OK", "Yes", "No", "Cancel"...); with no answer left, the box is closed.
-    ''' The texts of the boxes answered are kept in Seen.
+    ''' Answers the modal windows that open from now on as a user would, the newest first, one step a
+    ''' tick: each answer is the text of the button to press ("OK", "Yes", "No", "Cancel"...), pressed
+    ''' once it is enabled on the window on top; a window without it, or with no step left, is closed.
+    ''' "caption: message" of every window answered is kept in Seen. A step runs from the message loop,
+    ''' not inside the tick (Mono holds a timer while its tick runs), so the boxes it opens are met in turn.
     ''' </summary>
     Public ReadOnly Seen As New List(Of String)
     Public Sub Answer(ParamArray ByVal buttons() As String)
-        answers.AddRange(buttons)
+        For Each button As String In buttons
+            Type(Of Form)(Nothing, button)
+        Next
         answerTimer.Start()
     End Sub
 
-    Private Sub answerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerTimer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Modal Then Continue For
-            Dim msg = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Seen.Add(f.Text & ": " & If(msg IsNot Nothing, msg.GetValue(f), String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text))))
-            Dim btn = If(answers.Count > 0, FindButton(f, answers(0)), Nothing)
-            If answers.Count > 0 Then answers.RemoveAt(0)
-            If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
-            Exit For
+    ''' <summary>A step that types into the window on top, a TForm (any other is closed), and presses the button.</summary>
+    Public Sub Type(Of TForm As Form)(ByVal typing As Action(Of TForm), ByVal button As String)
+        answers.Enqueue(New KeyValuePair(Of String, Action(Of Form))(button,
+            Sub(w)
+                Dim typed = TryCast(w, TForm)
+                If typed Is Nothing Then
+                    Seen.Add("(not a " & GetType(TForm).Name & ")")
+                    w.Close()
+                    Return
+                End If
+                If typing IsNot Nothing Then typing(typed)
+                FindButton(w, button).PerformClick()
+            End Sub))
+        answerTimer.Start()
+    End Sub
+
+    ''' <summary>Steps that each do what they will with the window on top (Press(text) presses a button).</summary>
+    Public Sub Act(ParamArray ByVal steps() As Action(Of Form))
+        For Each a In steps
+            answers.Enqueue(New KeyValuePair(Of String, Action(Of Form))(Nothing, a))
         Next
+        answerTimer.Start()
+    End Sub
+
+    Public Shared Function Press(ByVal text As String) As Action(Of Form)
+        Return Sub(w) FindButton(w, text).PerformClick()
+    End Function
+
+    Private Sub answerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerTimer.Tick
+        If busy Then Return
+        Dim w = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso x.DialogResult = DialogResult.None)
+        If w Is Nothing Then Return
+        Dim act As Action(Of Form) = Sub(x) x.Close()
+        If answers.Count > 0 Then
+            Dim button = answers.Peek().Key
+            Dim b = If(button Is Nothing, Nothing, FindButton(w, button))
+            If b IsNot Nothing AndAlso Not b.Enabled Then Return
+            If button Is Nothing OrElse b IsNot Nothing Then act = answers.Dequeue().Value
+        End If
+        Dim msg = w.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Seen.Add(w.Text & ": " & If(msg IsNot Nothing, msg.GetValue(w), String.Join(" ", w.Controls.Cast(Of Control)().Select(Function(c) c.Text))))
+        busy = True
+        w.BeginInvoke(Sub()
+                          busy = False
+                          act(w)
+                      End Sub)
     End Sub
 
     Private Shared Function FindButton(ByVal parent As Control, ByVal text As String) As Button
