@@ -497,7 +497,7 @@ Partial Public Class FmAccount
     ''' <summary>
     ''' Only the position view opens a detail form. The other tables ignore the double-click.
     ''' </summary>
-    Private Sub dgvMain_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMain.CellContentDoubleClick
+    Private Sub dgvMain_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMain.CellDoubleClick
         'goes to position detail
         Select Case gStrTblInDGVDisplay
             Case "EarningsSummary"

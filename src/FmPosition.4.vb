@@ -108,7 +108,7 @@ Partial Public Class FmPosition
             Me.lblTransactionDesc.Text = ""
             Me.cboAction.Text = ""
             Me.txtAction.Text = ""
-            Me.dtTransactionDt.Text = Now.ToShortDateString
+            Me.dtTransactionDt.Value = Now
             Me.txtTransactionDt.Text = Now.ToShortDateString
             Me.txtPrice.Text = "0.000"
             Me.txtShares.Text = "0.000"
