@@ -265,4 +265,80 @@ Public Class MainMenuTests
             Next
         End Using
     End Sub
+
+    Private Shared Sub Validate(ByVal c As Control, Optional ByVal text As String = Nothing)
+        If text IsNot Nothing Then c.Text = text
+        c.GetType().GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Types the symbol, presses the button, enters the trade and saves it, as the user does in the position form.</summary>
+    Private Shared Sub Trade(ByVal p As FmPosition, ByVal button As Button, ByVal price As String, ByVal fee As String, ByVal shares As String)
+        p.cboSymbol.Focus()
+        p.cboSymbol.Text = "IBM"
+        p.txtDesc.Focus()
+        If p.grpBuyChoice.Visible Then
+            p.radBuyLong.Checked = True
+            p.btnOK.PerformClick()
+        End If
+        button.PerformClick()
+        p.txtPrice.Text = price
+        p.txtFee.Text = fee
+        Validate(p.txtShares, shares)
+        p.btnUpdate.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub PortfolioEntry_BuyBuyMoreAndSellPartOfALot()
+        Using db As New TestDb(), f = MainWindow(False)
+            pInsertRecord("Insert Into Profiles ([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Beg_Yr_Price],[Cur_Price],[PE_T12],[PE_Next_Yr]) " &
+                          "Values ('IBM','Intl Business Machines','Equity','Big Cap','Value','Stock','150.00','155.00','0.00','0.00')")
+            Dim emptySharesRefused As Boolean
+            db.Act(Sub(w)
+                       Dim p = CType(w, FmPosition)
+                       p.cboAcctNum.SelectedIndex = 0
+                       Trade(p, p.btnBuyMore, "100", "5", "10")
+                       Trade(p, p.btnBuyMore, "110", "0", "5")
+                       Validate(p.cboSymbol, "IBM")
+                       p.btnSell.PerformClick()
+                       p.txtPrice.Text = "120"
+                       Validate(p.txtShares, "")
+                       emptySharesRefused = Not p.btnUpdate.Enabled
+                       Trade(p, p.btnSell, "120", "1", "4")
+                       p.Close()
+                   End Sub)
+            Click(f.ViewPortfolioToolStripMenuItem)
+
+            Assert.True(emptySharesRefused)
+            Assert.Equal({"IBM|100.5|6", "IBM|110|5"}, db.Query("Select Symbol, Purchase_Price, Balance From Positions Order By ID") _
+                         .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)))
+            Assert.Equal({"Buy|10|1005", "Buy|5|550", "Sell|4|479"}, db.Query("Select Action, Quantity, NetAmount From Transactions Order By ID") _
+                         .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)))
+            Assert.Equal("479|402|77", String.Join("|", db.Query("Select SalesAmt, Cost, PL From Profits").Rows.Cast(Of DataRow)().Single().ItemArray))
+            Assert.Equal(500.0 - 1005 - 550 + 479, CDbl(db.Scalar("Select CashBalance From Accounts")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOnAPositionRow_OpensThatPosition()
+        Using db As New TestDb()
+            pInsertRecord("Insert Into Profiles ([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Beg_Yr_Price],[Cur_Price],[PE_T12],[PE_Next_Yr]) " &
+                          "Values ('AAPL','Apple','Equity','Big Cap','Growth','Stock','40.00','60.00','0.00','0.00')")
+            For Each lot In {"'50.00','10.00'", "'60.00','4.00'"}
+                pInsertRecord("Insert Into Positions ([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price],[Purchased_QTY],[Balance],[Quote_Price],[Market_Value]," &
+                              "[AcctNum],[BrokerNum],[isTaxable],[PositionType]) Values ('AAPL','Apple','3/4/2015','Share'," & lot & ",'10.00','55.00','550.00','ACC1','BRK1','Yes','Long')")
+            Next
+            Using f = MainWindow(True)
+                Dim opened As String = ""
+                db.Act(Sub(w)
+                           Dim p = CType(w, FmPosition)
+                           opened = p.lblRecID.Text & "|" & p.cboSymbol.Text & "|" & p.txtPurchasePrice.Text
+                           p.Close()
+                       End Sub)
+                f.dgvMain.CurrentCell = f.dgvMain.Rows(1).Cells(2)
+                f.dgvMain.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                    .Invoke(f.dgvMain, {New DataGridViewCellEventArgs(2, 1)})
+                Assert.Equal("2|AAPL|60.000", opened)
+            End Using
+        End Using
+    End Sub
 End Class
