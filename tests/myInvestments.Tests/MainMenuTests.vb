@@ -76,6 +76,72 @@ Public Class MainMenuTests
     End Sub
 
     <Fact>
+    Public Sub ProviderProfile_AddsBrokerAndBankWithTheirCategories()
+        Using db As New TestDb(), f = MainWindow(False)
+            ' Without a full name the broker is marked and not saved; with one it is.
+            Dim emptyName As Drawing.Color
+            db.Type(Of fmProviderII)(Sub(p) p.txtBroker.Text = "BRK2", "Save")
+            db.Type(Of fmProviderII)(Sub(p)
+                                         emptyName = p.txtDesc.BackColor
+                                         p.txtDesc.Text = "Broker Two"
+                                     End Sub, "Save")
+            db.Answer("OK")
+            Click(f.NewBrokerServiceProviderToolStripMenuItem)
+            Assert.Equal(Drawing.Color.Yellow, emptyName)
+
+            db.Type(Of fmProviderII)(Sub(p)
+                                         p.txtBroker.Text = "BNK1"
+                                         p.txtDesc.Text = "Bank One"
+                                         p.chkBank.Checked = True
+                                     End Sub, "Save")
+            db.Answer("OK")
+            Click(f.NewBrokerServiceProviderToolStripMenuItem)
+
+            Assert.Equal(2L, db.Seen.LongCount(Function(s) s = "Saving Account Information: Record Saved"))
+            Assert.Equal({"BRK1|Broker One|Broker", "BRK2|Broker Two|Investment Broker", "BNK1|Bank One|Bank"},
+                         db.Query("Select ProviderID, Provider, Category From Providers Order By ID") _
+                         .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)))
+            Assert.Equal({"BNK1", "BRK1", "BRK2"}, f.cboBrokerID.Items.Cast(Of String)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CashTransactions_ChangeTheAccountBalances()
+        Using db As New TestDb(), f = MainWindow(False)
+            Dim entry = Function(action As String, amount As String) As Action(Of Form)
+                            Return Sub(w)
+                                       Dim c = CType(w, FmCashTransaction)
+                                       c.cboAcctNum.SelectedIndex = 0
+                                       c.cboAction.SelectedItem = action
+                                       c.txtDesc.Text = action
+                                       c.mtxtDate.Text = "6/1/2016"
+                                       c.txtAmt.Text = amount
+                                       TestDb.Press("Save")(w)
+                                   End Sub
+                        End Function
+            Dim emptyAmount As Drawing.Color
+            db.Act(entry("Deposit", ""),
+                   Sub(w)
+                       emptyAmount = CType(w, FmCashTransaction).txtAmt.BackColor
+                       entry("Deposit", "100")(w)
+                   End Sub,
+                   TestDb.Press("Close"))
+            Click(f.CashDepositOrWithdrawalToolStripMenuItem)
+            ' Chosen again after a save, the account is not reloaded (its broker stays empty): each entry opens the window anew.
+            db.Act(entry("Withdraw", "30"), TestDb.Press("Close"))
+            Click(f.CashDepositOrWithdrawalToolStripMenuItem)
+            db.Act(entry("Charge - Serivce Charge", "5"), TestDb.Press("Close"))
+            Click(f.CashDepositOrWithdrawalToolStripMenuItem)
+
+            Assert.Equal(Drawing.Color.Yellow, emptyAmount)
+            Assert.Equal("1070|30|5|565", String.Join("|", db.Query("Select Investment, WithDraw, Charges, CashBalance From Accounts").Rows(0).ItemArray))
+            Assert.Equal({"Deposit|100|Cash|ACC1|BRK1", "Withdraw|30|Cash|ACC1|BRK1", "Charge - Serivce Charge|5|Cash|ACC1|BRK1"},
+                         db.Query("Select Action, NetAmount, Category, AcctNum, BrokerNum From Transactions Order By ID") _
+                         .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AccountHolders_AreAddedAndRemovedInTheList()
         Using db As New TestDb(), f = MainWindow(True)
             db.Act(Sub(w)
