@@ -252,6 +252,115 @@ Public Class MainMenuTests
         End Using
     End Sub
 
+    ''' <summary>The user leaves one box for another, so the first one's Validated runs.</summary>
+    Private Shared Sub Leave(ByVal box As Control, ByVal nextBox As Control)
+        box.Focus()
+        nextBox.Focus()
+    End Sub
+
+    <Fact>
+    Public Sub ManageEarnings_EarningsThenTheirReinvestment()
+        Using db As New TestDb(), f = MainWindow(True)
+            pInsertRecord("Insert Into Profiles ([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Cur_Price]) " &
+                          "Values ('VFIAX','Index fund','Equity','Big Cap','Growth','Mutual Fund','85.00')")
+            Dim rows = Function(sql As String) db.Query(sql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray))
+            Dim earn = Sub(e As FmIncomeReInvest, type As String, amount As String)
+                           e.cboType.SelectedItem = type
+                           e.txtAmt.Text = amount
+                           Leave(e.txtAmt, e.txtDesc)
+                           e.btnCalculate.PerformClick()
+                           e.btnSave.PerformClick()
+                       End Sub
+            Dim cashAfterEarnings As Object = Nothing
+            ' ACC1 holds no VFIAX: the symbol is typed and the warning answered.
+            db.Act(Sub(w)
+                       Dim e = CType(w, FmIncomeReInvest)
+                       e.cboAcctNum.SelectedItem = "ACC1"
+                       e.chkEarningsReinvested.Checked = True
+                       e.cboSymbol.Text = "vfiax"
+                       Leave(e.cboSymbol, e.txtDesc)
+                   End Sub,
+                   TestDb.Press("OK"),
+                   Sub(w)
+                       Dim e = CType(w, FmIncomeReInvest)
+                       earn(e, "Interest", "12.5")
+                       earn(e, "Dividend", "30")
+                       e.btnUpdate.PerformClick()
+                       cashAfterEarnings = db.Scalar("Select CashBalance From Accounts")
+                       ' The 42.50 yet to reinvest, at 8.50 a share.
+                       e.cboType.SelectedItem = "ReInvested"
+                       e.txtShrPrice.Text = "8.5"
+                       Leave(e.txtShrPrice, e.txtDesc)
+                       e.cboCategory.SelectedItem = "Equity"
+                       e.cboSubCat.SelectedItem = "Mutual Fund"
+                       e.btnCalculate.PerformClick()
+                       e.btnSave.PerformClick()
+                       e.btnUpdate.PerformClick()
+                       e.btnClose.PerformClick()
+                   End Sub)
+            Click(f.ManageEarningsToolStripMenuItem)
+
+            Assert.Contains(db.Seen, Function(s) s.StartsWith("myInvestments: You have no position on this symbol: VFIAX under account ACC1"))
+            Assert.Equal(542.5, cashAfterEarnings)
+            Assert.Equal({"ACC1EARNINGS|12.5|30|42.5|42.5|0|42.5|Yes"},
+                         rows("Select MyID, Interest_YTD, Dividend_YTD, TL_Earnings_YTD, ReInvested, UnReInvested, Accum_Earnings, isAutoReinvested From EarningsSummary"))
+            Assert.Equal({"Interest|Earned|Dollar|12.5|1|12.5|Earnings", "Dividend|Earned|Dollar|30|1|30|Earnings", "ReInvested|ReInvested|Share|5|8.5|42.5|Equity"},
+                         rows("Select [Type], [Action], Unit, Quantity, UnitPrice, NetAmount, Category From Transactions Order By ID"))
+            Assert.Equal({"500|42.5"}, rows("Select CashBalance, Accum_Earnings From Accounts"))
+            Assert.Equal({"VFIAX|Long|5|5|8.5|42.5"}, rows("Select Symbol, PositionType, Purchased_QTY, Balance, Purchase_Price, Market_Value From Positions"))
+            ' The main window, refreshed, lists the new position.
+            Assert.Equal(1, GridRows(f))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManageStockProfile_SavedByHandThenEdited()
+        Using db As New TestDb(), f = MainWindow(False)
+            ' The table the first login makes; no quote comes from the Internet here.
+            db.Query("Create Table Russell3000 (ID Integer Primary Key Autoincrement, Symbol Text, Description Text, Category Text, " &
+                     "CapSize Text, Characteristic Text, [Type] Text, Beg_Yr_Price Text, Cur_Price Text, Sector Text, Source Text)", "myInvSys.mdb")
+            Dim rows = Function() db.Query("Select Symbol, [Desc], Category, CapSize, Characteristic, [Type], Cur_Price From Profiles") _
+                                    .Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
+            Dim atZeroPrice As String() = Nothing, saved As String() = Nothing
+            Dim zeroPriceColor As Drawing.Color
+            Dim steps As Action(Of Form) = Nothing
+            steps = Sub(w)
+                        Dim p = CType(w, FmInvestmentObjectProfile)
+                        ' The symbol box opens a few seconds after the form.
+                        If Not p.cboSymbol.Enabled Then db.Act(steps) : Return
+                        p.cboSymbol.Text = "ibm"
+                        Leave(p.cboSymbol, p.txtDesc)
+                        p.txtDesc.Text = "International Business Machines"
+                        p.cboCategory.SelectedItem = "Equity"
+                        p.cboCapSize.SelectedItem = "Big Cap"
+                        p.cboCharacteristic.SelectedItem = "Value"
+                        p.cboType.SelectedItem = "Stock"
+                        p.btnUpdate.PerformClick()
+                        atZeroPrice = rows()
+                        zeroPriceColor = p.txtPriceCyr.BackColor
+                        p.txtPriceCyr.Text = "120.5"
+                        p.btnUpdate.PerformClick()
+                        saved = rows()
+                        ' Typed again, the symbol is on file and its profile is edited.
+                        p.cboSymbol.Text = "ibm"
+                        Leave(p.cboSymbol, p.txtDesc)
+                        p.txtDesc.Text = "IBM Corp"
+                        p.cboCharacteristic.SelectedItem = "Growth"
+                        p.txtPriceCyr.Text = "131.25"
+                        p.btnUpdate.PerformClick()
+                        p.btnClose.PerformClick()
+                    End Sub
+            db.Act(steps)
+            Click(f.WatchListToolStripMenuItem)
+
+            Assert.Contains("Get Stock Quote: IBM is not on file. It will try to retrieve the quote information from the Internet", db.Seen)
+            Assert.Empty(atZeroPrice)
+            Assert.Equal(Drawing.Color.Yellow, zeroPriceColor)
+            Assert.Equal({"IBM|International Business Machines|Equity|Big Cap|Value|Stock|120.5"}, saved)
+            Assert.Equal({"IBM|IBM Corp|Equity|Big Cap|Growth|Stock|131.25"}, rows())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Openers_ReachTheirForms()
         Using db As New TestDb(), f = MainWindow(True)
