@@ -639,7 +639,7 @@ gotoNextMember:
                 .CheckFileExists = True
                 .CheckPathExists = True
                 ' A path that starts with \ is relative to the root of the current drive.
-                .InitialDirectory = "\UserFiles"    'reset default directory to display when open dialoge box
+                .InitialDirectory = "\userFiles"    'reset default directory to display when open dialoge box
                 .DefaultExt = "DOC"								'default extension .doc
                 .DereferenceLinks = False                  'do not return the path referenced by the link-unless no link, return path of the LNK file itself
                 .Filter = "Words (*.Doc)|*.Doc|All Files|*.*"     'what file types are displayed

@@ -59,14 +59,13 @@ Public Class FmViewOrExportDBTbl
         For iCol = 1 To (dgvDBTbl.ColumnCount - 1)
             strHeader = strHeader & dgvDBTbl.Columns(iCol).Name & ","
         Next iCol
-        ' TrimEnd drops every trailing comma, not just the last one, so a row whose final cells
-        ' are empty loses those fields too. For example, "a,b,," becomes "a,b".
         If strHeader.EndsWith(",") Then
-            strHeader = strHeader.TrimEnd(",")
+            strHeader = strHeader.Remove(strHeader.Length - 1)
         End If
         strHeader = strHeader & vbCrLf
 
-        iRow = dgvDBTbl.RowCount - 1
+        ' The last row is the grid's empty new-row placeholder.
+        iRow = dgvDBTbl.RowCount - 2
         For r = 0 To iRow
 
             ' Cell values are written exactly as they are, with no quoting, so a comma inside a
@@ -74,10 +73,9 @@ Public Class FmViewOrExportDBTbl
             For iCol = 1 To (dgvDBTbl.ColumnCount - 1)
                 strAppended = strAppended & dgvDBTbl.Item(iCol, r).Value & ","
             Next iCol
-            ' strAppended holds all previous rows, but only the row just added can end in a comma,
-            ' so earlier rows are not affected.
+            ' Only the separator after the last cell is dropped, so empty last cells keep their fields.
             If strAppended.EndsWith(",") Then
-                strAppended = strAppended.TrimEnd(",")
+                strAppended = strAppended.Remove(strAppended.Length - 1)
             End If
             strAppended = strAppended & vbCrLf
         Next r
@@ -517,19 +515,17 @@ Public Class FmViewOrExportDBTbl
     End Sub
 
     ''' <summary>
-    ''' Writes to UserFiles under the current directory, creating the folder if needed. An existing
+    ''' Writes to userFiles under the current directory, creating the folder if needed. An existing
     ''' file with the same name is overwritten.
     ''' </summary>
     Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
         Dim strUserDirPath As String
         Dim strAll As String = LoopThroughDGVandAppendRecToStr()
         strUserDirPath = My.Computer.FileSystem.CurrentDirectory
-        If Not My.Computer.FileSystem.DirectoryExists(strUserDirPath & "\UserFiles") Then
-            My.Computer.FileSystem.CreateDirectory(strUserDirPath & "\UserFiles")
+        If Not My.Computer.FileSystem.DirectoryExists(strUserDirPath & "\userFiles") Then
+            My.Computer.FileSystem.CreateDirectory(strUserDirPath & "\userFiles")
         End If
-        ' Windows paths ignore case, so "userfiles" here is the same folder as the one checked
-        ' above.
-        Dim strTargetFile As String = strUserDirPath & "\userfiles\" & txtTargetFileName.Text
+        Dim strTargetFile As String = strUserDirPath & "\userFiles\" & txtTargetFileName.Text
 
         If strAll = "" Then
             MsgBox("No data to export!")
@@ -590,7 +586,7 @@ Public Class FmViewOrExportDBTbl
         Dim strAll As String = LoopThroughDGVandAppendRecToStr()
         ' This path is relative to the current directory, the same folder btnExport uses, but this
         ' path does not create the folder.
-        Dim strTargetFile As String = ".\userfiles\" & txtTargetFileName.Text
+        Dim strTargetFile As String = ".\userFiles\" & txtTargetFileName.Text
 
         If strAll = "" Then
             MsgBox("No data to export!")

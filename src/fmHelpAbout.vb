@@ -17,10 +17,10 @@ Public Class fmHelpAbout
         ' Replaces the designer's text for Label2 at every load.
         Label2.Text = "Copyright" + strCopyRight + " BRINOREL. All rights reserved."
         If InvestMain.gIsRegistered Then
-            ' The name is items 2 and 3 joined, the email item 6 and the serial item 9, so
+            ' The name is items 2 and 3 joined, the email item 4 and the serial item 9, so
             ' gArrValidation needs at least ten items or this throws.
             Dim strName As Object = InvestMain.gArrValidation(2) & " " & InvestMain.gArrValidation(3)
-            Dim strEmail As Object = InvestMain.gArrValidation(6)
+            Dim strEmail As Object = InvestMain.gArrValidation(4)
             Dim strSerialNo As Object = InvestMain.gArrValidation(9)
             strText = "Licensed to:" & vbCrLf & vbTab & strName & vbCrLf & vbTab & strEmail _
                             & vbCrLf & vbTab & "Serial Number: " & strSerialNo

@@ -125,7 +125,7 @@ Partial Public Class fmImportTextToDB
             With objOFD
                 .CheckFileExists = True
                 .CheckPathExists = True
-                .InitialDirectory = gDBLocation & "UserFiles"
+                .InitialDirectory = gDBLocation & "userFiles"
                 .DefaultExt = "csv"
                 .DereferenceLinks = False
                 .Filter = "Text Files (*.csv)|*.csv|All Files|*.*"
@@ -150,7 +150,7 @@ Partial Public Class fmImportTextToDB
     End Sub
 
     Public Sub savingTextFileDialog(ByVal sContentToSave As String)
-        Dim sFileDir As String = myInvestments.gDBLocation & "UserFiles"
+        Dim sFileDir As String = myInvestments.gDBLocation & "userFiles"
 
         Dim sFileNameOnly As String = ""
         Try
@@ -166,8 +166,7 @@ Partial Public Class fmImportTextToDB
 
                 Try
                     If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                        Dim aPTxF() As String = Split(.FileName, "\")
-                        sFileNameOnly = aPTxF(aPTxF.GetLength(0) - 1)
+                        sFileNameOnly = IO.Path.GetFileName(.FileName)
                         ' Only the file name is checked, not the folder. Anything other than
                         ' letters, digits, "_" and "." stops the save.
                         If Not isMatchedRegExPattern(sFileNameOnly, "^[a-zA-Z0-9_.]+$") Then

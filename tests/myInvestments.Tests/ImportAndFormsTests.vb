@@ -143,7 +143,7 @@ Public Class ImportAndFormsTests
     End Sub
 
     <Fact>
-    Public Sub ImportWizardRefusesAMappingThatLeavesARequiredFieldOut()
+    Public Sub ImportWizardRefusesAMappingThatLeavesARequiredFieldOutAndSavesATemplate()
         Using db As New TestDb()
             AddAccount(db)
             IO.File.WriteAllText(Path.Combine(db.Folder, "userFiles", "Broker1.csv"),
@@ -157,8 +157,16 @@ Public Class ImportAndFormsTests
             Assert.False(f.btnValidate.Visible)
             Assert.Equal({Drawing.Color.Red, Drawing.Color.Red}, {f.cboAmount.BackColor, f.cboSymbol.BackColor})
             Map(f, "TradeDate", "Ticker", "Memo", "Activity", "Shares", "UnitPrice", "NetAmount", "Fee", "Not Found")
+            f.radSaveTemplate.Checked = True
+            ' The template is saved under a plain file name in the folder the Save dialog opens on.
+            db.Act(Sub(w)
+                       w.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = "MyTemplate.csv"
+                       TestDb.Press("Save")(w)
+                   End Sub)
             f.btnNext.PerformClick()
             Assert.True(f.btnValidate.Visible)
+            Assert.Equal("TradeDate,Ticker,Memo,Activity,Shares,UnitPrice,NetAmount,Fee,Not Found",
+                         File.ReadAllText(Path.Combine(db.Folder, "userFiles", "MyTemplate.csv")))
             f.Dispose()
         End Using
     End Sub

@@ -516,4 +516,26 @@ Public Class MainMenuTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ExportDataTable_WritesTheHeaderAndOneLineARow()
+        Using db As New TestDb(), f = MainWindow(False)
+            ' The last two cells, U_price4BuyBack and Option_Exp_Date, are empty.
+            pInsertRecord("Insert Into Positions ([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price],[Purchased_QTY],[Balance],[Quote_Price],[Market_Value]," &
+                          "[AcctNum],[BrokerNum],[isTaxable],[PositionType]) Values ('AAPL','Apple','3/4/2015','Share','50.00','10.00','10.00','55.00','550.00','ACC1','BRK1','Yes','Long')")
+            db.Act(Sub(w)
+                       Dim v = CType(w, FmViewOrExportDBTbl)
+                       v.btnSubmit.PerformClick()
+                       v.btnExport.PerformClick()
+                   End Sub, TestDb.Press("OK"), TestDb.Press("Close"))
+            Click(f.SaveToTextFileToolStripMenuItem)
+
+            Assert.Contains(db.Seen, Function(s) s.Contains("successfully"))
+            Dim lines = File.ReadAllLines(Path.Combine(db.Folder, "userFiles", "Positions.csv"))
+            Assert.Equal(2, lines.Length)
+            Assert.StartsWith("Symbol,Desc,", lines(0))
+            Assert.Equal(15, lines(0).Split(","c).Length)
+            Assert.Equal(15, lines(1).Split(","c).Length)
+        End Using
+    End Sub
 End Class
