@@ -153,8 +153,9 @@ Public Class StartupTests
                 Assert.True(main.nBodyFontSz > 0 AndAlso main.nColHdrFontSz > 0 AndAlso main.nHdrFontSz > 0 AndAlso main.nFtrFontSz > 0)
             End Sub)
             Assert.True(main.IsDisposed)
-            ' the login made the system table from the shipped file
-            Assert.True(CLng(db.Scalar("SELECT count(*) FROM Russell3000", "myInvSys.mdb")) > 0)
+            ' the login made the system table from the shipped file, one row a line after the header
+            Assert.Equal(File.ReadAllLines(Path.Combine(db.Folder, "userFiles", "Russell3000.csv")).Skip(1),
+                         db.Query("SELECT * FROM Russell3000 ORDER BY ID", "myInvSys.mdb").Rows.Cast(Of DataRow)().Select(Function(r) String.Join(",", r.ItemArray.Skip(1))))
         End Using
     End Sub
 
@@ -301,6 +302,108 @@ Public Class StartupTests
             End Sub)
             Assert.Equal(2, db.Seen.Where(Function(s) s.EndsWith("The validation code is not valid for this computer.")).Count())
             Assert.Equal("|No|", db.Scalar("SELECT PCsn || '|' || Validated || '|' || ValidateDate FROM Validation WHERE ID=1"))
+        End Using
+    End Sub
+
+    ' The add/remove button of the login shows once a database is chosen.
+    Private Shared Function ClickAddOrRemoveDB() As Action(Of Form)
+        Return Sub(w)
+                   Dim login = CType(w, myInvestments.FmUsers)
+                   login.btnAddOrRemoveDB.Visible = True
+                   login.btnAddOrRemoveDB.PerformClick()
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub Login_ANewDatabaseIsACopyOfTheBlankOneAndRemovingItsLinkKeepsTheFile()
+        Using db As New TestDb()
+            ShipUserFiles(db)
+            SignAgreement(db)
+            SeedAccount()
+            Dim typeName = Sub(name As String) db.Type(Of Form)(Sub(w) w.Controls.OfType(Of TextBox)().Single().Text = name, "OK")
+            db.Act(ClickAddOrRemoveDB())
+            typeName("Mary DB")
+            db.Answer("OK")
+            db.Act(ClickAddOrRemoveDB())
+            typeName("MaryDB")
+            LogIn(db, "me123")
+            RunProgram(db, myInvestments.My.MyProject.Forms.FmAccount)
+            Assert.Contains("Warning: Invalid database name.", db.Seen)
+            Dim list = Path.Combine(db.Folder, "userFiles", "DBItems.cbo")
+            Dim newDb = Path.Combine(db.Folder, "MaryDB.MDB")
+            Assert.Equal("MaryDB", File.ReadAllText(list))
+            Assert.Equal(File.ReadAllBytes(Path.Combine(db.Folder, "blankDB.mdb")), File.ReadAllBytes(newDb))
+
+            db.Act(Sub(w)
+                       CType(w, myInvestments.FmUsers).cboDB.SelectedItem = "MaryDB"
+                       ClickAddOrRemoveDB()(w)
+                   End Sub)
+            db.Answer("Yes")
+            LogIn(db, "me123")
+            ' the login opens the chosen database, blank: its setup wizard canceled
+            db.Answer("Cancel", "Yes")
+            RunProgram(db, myInvestments.My.MyProject.Forms.FmAccount, Sub() Assert.Equal("MaryDB.MDB", myInvestments.InvestMain.dbName))
+            Assert.Equal("", File.ReadAllText(list))
+            Assert.True(File.Exists(newDb))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManageUserAccount_AMismatchedConfirmationIsRefusedAndTheAddedUserLogsIn()
+        Using db As New TestDb()
+            ReadyToLogIn(db)
+            Dim main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(db, main, Sub()
+                db.Type(Of myInvestments.FmUsers)(Sub(f)
+                                                       f.txtUserName.Text = "jdoe"
+                                                       f.txtPWD.Text = "secret1"
+                                                       f.txtPWDConfirm.Text = "Secret1"
+                                                       f.txtFirst.Text = "John"
+                                                       f.txtLast.Text = "Doe"
+                                                       f.nbox1.Value = 10
+                                                   End Sub, "Submit")
+                db.Act(Sub(w)
+                           Dim f = Assert.IsType(Of myInvestments.FmUsers)(w)
+                           f.txtPWD.Text = "Secret1"
+                           f.btnSubmit.PerformClick()
+                       End Sub)
+                db.Answer("OK", "Close")
+                main.AddNewUserToolStripMenuItem.PerformClick()
+            End Sub)
+            Assert.Equal(1, db.Seen.Where(Function(s) s = "Add User: Record Updated").Count())
+            Dim stored = db.Query("SELECT [First], [Last], [Password], SecuLevel FROM Users WHERE UserName='jdoe'").Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"John", "Doe", "10"}, {stored(0), stored(1), stored(3)}.Select(Function(o) o.ToString()))
+            Assert.NotEqual("Secret1", stored(2))
+
+            db.Type(Of myInvestments.FmUsers)(Sub(f)
+                                                   f.txtUserName.Text = "jdoe"
+                                                   f.txtPWD.Text = "Secret1"
+                                               End Sub, "Submit")
+            main = myInvestments.My.MyProject.Forms.FmAccount
+            RunProgram(db, main, Sub() Assert.Equal("jdoe", myInvestments.InvestMain.gArrLoginToken(0, 3)))
+            Assert.DoesNotContain(db.Seen, Function(s) s.Contains("Can not login"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FileExit_TheBackupAnsweredYesIsACopyOfTheDatabaseAndNoMakesNone()
+        Using db As New TestDb()
+            Dim backup = Path.Combine(db.Folder, "DBBackup", "myInvestments.MDB")
+            ShipUserFiles(db)
+            SignAgreement(db)
+            SeedAccount()
+            For Each answers In {({"No"}), ({"Yes", "OK"})}
+                LogIn(db, "me123")
+                Dim main = myInvestments.My.MyProject.Forms.FmAccount
+                RunProgram(db, main, Sub()
+                    db.Answer(answers)
+                    main.ExitToolStripMenuItem.PerformClick()
+                    Assert.True(main.IsDisposed)
+                End Sub)
+                Assert.Equal(answers(0) = "Yes", File.Exists(backup))
+            Next
+            Assert.EndsWith("The database is backed up.", db.Seen.Last())
+            Assert.Equal(File.ReadAllBytes(Path.Combine(db.Folder, "myInvestments.MDB")), File.ReadAllBytes(backup))
         End Using
     End Sub
 End Class
