@@ -441,16 +441,10 @@ Public Class MainMenuTests
         End Using
     End Sub
 
-    Private Shared Sub Validate(ByVal c As Control, Optional ByVal text As String = Nothing)
-        If text IsNot Nothing Then c.Text = text
-        c.GetType().GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Types the symbol, presses the button, enters the trade and saves it, as the user does in the position form.</summary>
     Private Shared Sub Trade(ByVal p As FmPosition, ByVal button As Button, ByVal price As String, ByVal fee As String, ByVal shares As String)
-        p.cboSymbol.Focus()
         p.cboSymbol.Text = "IBM"
-        p.txtDesc.Focus()
+        Leave(p.cboSymbol, p.txtDesc)
         If p.grpBuyChoice.Visible Then
             p.radBuyLong.Checked = True
             p.btnOK.PerformClick()
@@ -458,7 +452,8 @@ Public Class MainMenuTests
         button.PerformClick()
         p.txtPrice.Text = price
         p.txtFee.Text = fee
-        Validate(p.txtShares, shares)
+        p.txtShares.Text = shares
+        Leave(p.txtShares, p.txtDesc)
         p.btnUpdate.PerformClick()
     End Sub
 
@@ -473,10 +468,12 @@ Public Class MainMenuTests
                        p.cboAcctNum.SelectedIndex = 0
                        Trade(p, p.btnBuyMore, "100", "5", "10")
                        Trade(p, p.btnBuyMore, "110", "0", "5")
-                       Validate(p.cboSymbol, "IBM")
+                       p.cboSymbol.Text = "IBM"
+                       Leave(p.cboSymbol, p.txtDesc)
                        p.btnSell.PerformClick()
                        p.txtPrice.Text = "120"
-                       Validate(p.txtShares, "")
+                       p.txtShares.Text = ""
+                       Leave(p.txtShares, p.txtDesc)
                        emptySharesRefused = Not p.btnUpdate.Enabled
                        Trade(p, p.btnSell, "120", "1", "4")
                        p.Close()
