@@ -17,6 +17,7 @@ Module EarningsConsolidation
         Accum_Earnings = 8
         isAutoReinvested = 9
         TaxYear = 10
+        MyID = 11
     End Enum
 
     ''' <summary>
@@ -41,6 +42,9 @@ Module EarningsConsolidation
         Dim sQuery, sFields, sEarnings, sData, sYTDData, sMyID As String
         Dim nInterestAcc, nInterestYTD, nDividendAcc, nDividendYTD, nCapGainAcc, nCapGainYTD, nOtherAcc, nOtherYTD, nTL_Earings, nTL_AccumEarnings As Double
         Dim nReInvested, nUnReInvested As Double
+        ' The unreinvested earnings of the rows that are not yet the merged row; the merged row's
+        ' went into CashBalance when it was merged.
+        Dim nUnmergedUnReInvested As Double
         Dim Accumulate, nTempReInvested As Double
         Dim lTransactionCtr As Integer
         Dim mAccountNum, sMatchCode, sID As String
@@ -69,9 +73,9 @@ Module EarningsConsolidation
         sEarnings = sID & "|" & sInterestYTD & "|" & sDividendYTD & "|" & sCapGainYTD & "|" & sOtherYTD & "|" & sTL_Earings & "|" & sReInvested & "|" & sUnReInvested & "|" & sAccumulate & "|" & sAutoReinvested & "|" & sYear
 
         ' Apostrophes in the account number are doubled so the SQL literal stays closed.
-        sYTDData = "Select [ID],[Interest_YTD],[Dividend_YTD],[CapGain_YTD],[Other_YTD],[TL_Earnings_YTD],[ReInvested],[UnReInvested],[Accum_Earnings],[isAutoReinvested],[TaxYear] " & "From EarningsSummary Where [AcctNum] = '" & Replace(mAccountNum, "'", "''") & "'"
+        sYTDData = "Select [ID],[Interest_YTD],[Dividend_YTD],[CapGain_YTD],[Other_YTD],[TL_Earnings_YTD],[ReInvested],[UnReInvested],[Accum_Earnings],[isAutoReinvested],[TaxYear],[MyID] " & "From EarningsSummary Where [AcctNum] = '" & Replace(mAccountNum, "'", "''") & "'"
         'Change from DAO to ADODB method - error given for "mdb Read only" resolved
-        sFields = "ID|Interest_YTD|Dividend_YTD|CapGain_YTD|Other_YTD|TL_Earnings_YTD|ReInvested|UnReInvested|Accum_Earnings|isAutoReinvested|TaxYear"
+        sFields = "ID|Interest_YTD|Dividend_YTD|CapGain_YTD|Other_YTD|TL_Earnings_YTD|ReInvested|UnReInvested|Accum_Earnings|isAutoReinvested|TaxYear|MyID"
         sData = InvestMain.pQueryTbl4ReturnValue(sYTDData, sFields)
         If sData <> "" Then
             bRecExist = True
@@ -95,6 +99,7 @@ Module EarningsConsolidation
                     ' Flag and tax year are not summed; the last row read wins.
                     If j = EarningsSummaryFld.isAutoReinvested Then sAutoReinvested = aData(j)
                     If j = EarningsSummaryFld.TaxYear Then sYear = aData(j)
+                    If j = EarningsSummaryFld.MyID AndAlso StrComp(aData(j), sMatchCode, CompareMethod.Text) <> 0 Then nUnmergedUnReInvested += aData(EarningsSummaryFld.UnReInvested)
                 Next j
             Next y
             ' Drops the trailing comma so the list can go straight into IN (...).
@@ -126,8 +131,9 @@ Module EarningsConsolidation
         End If
         If bRecExist Then
 
-            ' Only the summed unreinvested earnings go into CashBalance.
-            sQuery = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & sUnReInvested & " Where AcctNum = '" & Replace(mAccountNum, "'", "''") & "'"
+            ' Only the unreinvested earnings of rows merged for the first time go into CashBalance,
+            ' written with a decimal point whatever the culture.
+            sQuery = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & Str(Math.Round(nUnmergedUnReInvested, 2)) & " Where AcctNum = '" & Replace(mAccountNum, "'", "''") & "'"
             If InvestMain.pSetAndUpdateFieldValue("Accounts", sQuery) Then
                 ' The delete runs only after the insert and the cash update both succeed, so the
                 ' old rows are never removed without their merged replacement.

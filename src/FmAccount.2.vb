@@ -792,8 +792,8 @@ Partial Public Class FmAccount
     End Sub
 
     ''' <summary>
-    ''' The form archives Transactions into TransactionHist; it removes the archived records from
-    ''' the source table it is given.
+    ''' The form archives the source table it is given, Transactions, into TransactionHist and
+    ''' removes the archived records from it.
     ''' </summary>
     Private Sub ArchiveTransactionRecordsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArchiveTransactionRecordsToolStripMenuItem.Click
         Dim frmArchive As New fmArchiveOrDeleteRecords()
@@ -808,8 +808,8 @@ Partial Public Class FmAccount
     End Sub
 
     ''' <summary>
-    ''' The same form deleting from TransactionHist. Its archive always copies from Transactions,
-    ''' so only Delete Records Only is left to choose.
+    ''' The same form deleting from TransactionHist. Its archive copies into TransactionHist, so
+    ''' only Delete Records Only is left to choose.
     ''' </summary>
     Private Sub PurgeTransactionHistoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeTransactionHistoryToolStripMenuItem.Click
         Dim frmPurge As New fmArchiveOrDeleteRecords()

@@ -135,8 +135,9 @@ Partial Public Class FmAccount
 
         If radOneDay.Checked Then
             strDay = txtDate1.Text
-            ' The # delimiters are the Access date literal form.
-            strDateSQL = " [TransactionDate]=#" & CDate(strDay) & "#"
+            ' The # delimiters are the Access date literal form, read month first whatever the
+            ' culture.
+            strDateSQL = " [TransactionDate]=#" & Format(CDate(strDay), "M\/d\/yyyy") & "#"
             sHdrLines = "For The day Of " & strDay
         End If
 
@@ -144,10 +145,10 @@ Partial Public Class FmAccount
             strDay1 = CDate(txtDate1.Text)
             strDay2 = CDate(txtDate2.Text)
 
-            ' Between includes both ends. Dates are written with ToShortDateString, so the text
-            ' follows the current culture. Under en-US a January range gives "([TransactionDate]
-            ' Between #1/1/2015# And #1/31/2015#)".
-            strDateSQL = "([TransactionDate] Between #" & strDay1.ToShortDateString & "# And #" & strDay2.ToShortDateString & "#)"
+            ' Between includes both ends. Dates are written month first, as the literal is read,
+            ' whatever the culture: a January range gives "([TransactionDate] Between #1/1/2015#
+            ' And #1/31/2015#)".
+            strDateSQL = "([TransactionDate] Between #" & Format(strDay1, "M\/d\/yyyy") & "# And #" & Format(strDay2, "M\/d\/yyyy") & "#)"
             sHdrLines = "For The Day Range Of " & txtDate1.Text & " To " & txtDate2.Text
         End If
 
@@ -510,20 +511,20 @@ Partial Public Class FmAccount
 
                 Dim s As String = ""
                 ' Every column of the current row is joined, hidden ones included, so field
-                ' positions follow the grid's column order. A value that contains a comma shifts
-                ' every later field when it is split again.
+                ' positions follow the grid's column order. The field separator, not a comma,
+                ' joins them, so a comma in a value stays inside its field.
                 For i = 0 To dgvMain.ColumnCount - 1
                     With dgvMain.CurrentRow
-                        s &= .Cells(i).Value & ","
+                        s &= .Cells(i).Value & gFieldSeparator
                     End With
                 Next
-                ' TrimEnd drops all trailing commas, not just the last one. Empty fields at the
-                ' end of the row fall out of the split, and the array comes back shorter.
-                If s.EndsWith(",") Then
-                    s = s.TrimEnd(","c)
+                ' Only the last separator is dropped, so empty fields at the end of the row keep
+                ' their places.
+                If s.EndsWith(gFieldSeparator) Then
+                    s = s.Remove(s.Length - 1)
                 End If
 
-                Call FillFmPositionBoxesNotMe(s, ",", "dgv-Dclick")
+                Call FillFmPositionBoxesNotMe(s, gFieldSeparator, "dgv-Dclick")
 
             Case "Profits"
 

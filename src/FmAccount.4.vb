@@ -391,6 +391,7 @@ Partial Public Class FmAccount
             End If
         Catch ex As Exception
             TmpStr = "Operation aborted: " & ex.Message
+            Me.Text = sOrgTitle
         End Try
         ' When CopyFile throws, the catch message replaces the success text.
         BackupOrRestoreDB = TmpStr

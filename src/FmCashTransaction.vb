@@ -138,10 +138,12 @@ Public Class FmCashTransaction
                 btnSave.Enabled = False
             Else
                 lblStatus.Text = "Error Updating The Transactions Table"
+                ' Without its transaction row the account is left as it was, and its balances are
+                ' read again.
+                cboAcctNum_SelectedValueChanged(cboAcctNum, EventArgs.Empty)
+                Exit Sub
             End If
 
-            ' This update runs whatever the insert returned, so lblStatus ends up showing only the
-            ' accounts result.
             If pSetAndUpdateFieldValue("Accounts", accountRecord) = True Then
                 lblStatus.Text = "The Accounts Table Updated"
             Else

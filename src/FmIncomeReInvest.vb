@@ -545,8 +545,9 @@ Public Class FmIncomeReInvest
             Exit Sub
         End If
 
-        btnUpdate.Enabled = True
         If ValidateTransactionGrp() Then
+            ' Update is offered only once the transaction row is saved.
+            btnUpdate.Enabled = True
             ToUpdateTransactionsTbl2() ' insert record into transactions table
             ' "Unsaved" blocks btnClose_Click and symbol or account reloads until btnUpdate_Click
             ' sets it back to "Ready".
@@ -1301,7 +1302,7 @@ Public Class FmIncomeReInvest
 
     Private Sub txtUnInvested_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUnInvested.TextChanged
         If IsNumeric(txtUnInvested.Text) Then
-            txtInterest.Text = Format(CDbl(txtInterest.Text), "0.00")
+            txtUnInvested.Text = Format(CDbl(txtUnInvested.Text), "0.00")
         End If
     End Sub
 

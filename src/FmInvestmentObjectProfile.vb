@@ -117,19 +117,17 @@ Public Class FmInvestmentObjectProfile
             If sLine <> "" Then
                 '<price> <Symbol>,"Description",Beg Yr Price, Cur Price, PE_T12, PE_Next_Yr, Fifty2_Wk_Lo, Fifty2_Wk_Hi, PEG,LastUpdate
                 sLine = sLine.Trim
-                If sLine.Contains(Chr(34)) Then
-                    sLine = Replace(sLine, Chr(34), "")
-                End If
                 ' Missing values become skip so the loop leaves the defaults from BlankMainFm in
-                ' place. The text 0.00 is treated the same way.
+                ' place. A field of 0.00 is treated the same way; only whole fields are replaced.
                 If sLine.Contains("n/a") Then
-                    sLine = Replace(sLine, "n/a", "skip")
+                    sLine = System.Text.RegularExpressions.Regex.Replace(sLine, "(?<=^|,)n/a(?=,|$)", "skip")
                 End If
                 If sLine.Contains("0.00") Then
-                    sLine = Replace(sLine, "0.00", "skip")
+                    sLine = System.Text.RegularExpressions.Regex.Replace(sLine, "(?<=^|,)0\.00(?=,|$)", "skip")
                 End If
 
-                Dim allStockYFTags() As String = Split(sLine, ",")   'Already know the defined FieldSeparator and its type
+                ' A comma inside the quoted name does not split it; the quotes are dropped from the name below.
+                Dim allStockYFTags() As String = System.Text.RegularExpressions.Regex.Split(sLine, ",(?=(?:[^""]*""[^""]*"")*[^""]*$)")   'Already know the defined FieldSeparator and its type
                 Dim sNextMember As String = ""
 
                 ' Index 0 is the symbol and is not copied. Indexes 1 to 7 are name, current price,
@@ -143,7 +141,7 @@ Public Class FmInvestmentObjectProfile
                     End If
 
                     If n = 1 Then  'if n = 1 then txt name should be updated (1st member, "name")
-                        txtDesc.Text = allStockYFTags(1).ToUpper
+                        txtDesc.Text = Replace(allStockYFTags(1), Chr(34), "").ToUpper
                     End If
                     If n = 2 Then  'if n=2 then current price
                         txtPriceCyr.Text = allStockYFTags(2)
@@ -887,7 +885,7 @@ gotoNextMember:
     ''' <summary>
     ''' Returns the lowercased text between &lt;pre&gt; and &lt;/pre&gt; of the page WebBrowser2
     ''' holds at the moment of the call. Navigate is asynchronous, so this may still be the earlier
-    ''' page. Returns empty while no page has loaded. A loaded page without &lt;pre&gt; also returns
+    ''' page. Returns empty while no page, or only its start, has loaded. A loaded page without &lt;pre&gt; also returns
     ''' empty, but it sets isAllUpdatedOrNoNeedToUpdate so callers stop asking.
     ''' </summary>
     Private Function getWebDocument() As String
@@ -895,7 +893,7 @@ gotoNextMember:
         Dim sText As String = WebBrowser2.DocumentText
         sText = sText.ToLower
 
-        If sText <> "" And (sText.Contains("<pre>") = True) Then
+        If sText <> "" And (sText.Contains("<pre>") = True) And sText.Contains("</pre>") Then
             sText = LCase(sText)
             sText = Mid(sText, InStr(sText, "<pre>") + 5)
             ' Requires a </pre> after <pre>. The + 5 above skips the five characters of <pre>.
@@ -1084,7 +1082,8 @@ gotoNextMember:
             If InNings = 0 Then
                 'The ok flag will be on for the rest of the rows in this session of "DeletingRow" invoke.
                 '    Therefore, we don't want to ask again for deleting the rest of the rows.
-                TLRowsToDel = dgvWatchList.SelectedRows.Count
+                ' The blank new-entry row raises no call, so it is not counted.
+                TLRowsToDel = dgvWatchList.SelectedRows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
                 Dim iret As Integer = MsgBox("You are about to delete " & TLRowsToDel & " Records. (Note: Any active profile will be skipped.)" & vbCrLf & _
                        "Are you sure to continue? ", MsgBoxStyle.YesNo, "Warning")
                 If iret = MsgBoxResult.No Then
@@ -1100,7 +1099,7 @@ gotoNextMember:
             ' When deletion is blocked, the message shows only on the first call of the batch, and
             ' every row is cancelled.
             If InNings = 0 Then
-                TLRowsToDel = dgvWatchList.SelectedRows.Count
+                TLRowsToDel = dgvWatchList.SelectedRows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
                 MsgBox("You can't delete stock profiles at this point either " & _
                     "because you've just 'Reset Links' or you've added new position. Please try it again the " & _
                      "next time you logged in.", MsgBoxStyle.Information, "Information")

@@ -242,7 +242,7 @@ Partial Public Class FmPosition
     Private Sub btnUpdatePosition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdatePosition.Click
         ' A zero balance saves nothing. The update targets the row whose ID is shown in lblRecID.
         If IsNumeric(txtBalance.Text) Then
-            If CInt(txtBalance.Text) = 0 Then
+            If CDbl(txtBalance.Text) = 0 Then
                 Exit Sub
             End If
 

@@ -363,7 +363,7 @@ Public Class FmUsers
         Dim sTm As String
         sTm = WebBrowser1.DocumentText
         sTm = sTm.ToLower
-        If sTm <> "" And sTm.Contains("<pre>") Then
+        If sTm <> "" And sTm.Contains("<pre>") And sTm.Contains("</pre>") Then
             sTm = LCase(sTm)
             sTm = Mid(sTm, InStr(sTm, "<pre>") + 5)
             sTm = Strings.Left(sTm, InStr(sTm, "</pre>") - 1)
@@ -552,7 +552,7 @@ Public Class FmUsers
         btnSubmit.Enabled = False
         n = Now.Second + 4
         If n > 59 Then
-            n = n - 59
+            n = n - 60
         End If
         Timer1.Enabled = True
     End Sub

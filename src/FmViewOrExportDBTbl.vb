@@ -68,10 +68,12 @@ Public Class FmViewOrExportDBTbl
         iRow = dgvDBTbl.RowCount - 2
         For r = 0 To iRow
 
-            ' Cell values are written exactly as they are, with no quoting, so a comma inside a
-            ' value splits it into two columns in the file.
+            ' A value holding a comma, a quote or a line break is quoted, with its quotes doubled,
+            ' so that it stays one field of its row.
             For iCol = 1 To (dgvDBTbl.ColumnCount - 1)
-                strAppended = strAppended & dgvDBTbl.Item(iCol, r).Value & ","
+                Dim sCell As String = "" & dgvDBTbl.Item(iCol, r).Value
+                If sCell.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then sCell = """" & sCell.Replace("""", """""") & """"
+                strAppended = strAppended & sCell & ","
             Next iCol
             ' Only the separator after the last cell is dropped, so empty last cells keep their fields.
             If strAppended.EndsWith(",") Then
@@ -176,6 +178,10 @@ Public Class FmViewOrExportDBTbl
             formatDGV(strTblName)
 
         Catch ex As Exception
+            ' The grid may still hold the last table's rows: they are not offered for export.
+            MsgBox("GetDataSetAndFillDgv: " & ex.Message)
+            btnExport.Enabled = False
+            Exit Sub
         End Try
         ' Submit stays off until an input changes, because every input handler turns it back on.
         btnSubmit.Enabled = False
@@ -251,12 +257,12 @@ Public Class FmViewOrExportDBTbl
             strOut = "[TaxYear]=" & "'" & cboTaxYr.Text & "'"
         End If
         If radOneDay.Checked Then
-            ' CDate's default string form depends on the current culture, and so does
-            ' ToShortDateString used for the range below.
-            strOut = " [TransactionDate]=#" & CDate(txtDate1.Text) & "#"
+            ' CDate reads the box in the current culture; the literal is written month first, as
+            ' it is read, here and in the range below.
+            strOut = " [TransactionDate]=#" & Format(CDate(txtDate1.Text), "M\/d\/yyyy") & "#"
         End If
         If radDayRange.Checked Then
-            strOut = "([TransactionDate] Between #" & CDate(txtDate1.Text).ToShortDateString & "# And #" & CDate(txtDate2.Text).ToShortDateString & "#)"
+            strOut = "([TransactionDate] Between #" & Format(CDate(txtDate1.Text), "M\/d\/yyyy") & "# And #" & Format(CDate(txtDate2.Text), "M\/d\/yyyy") & "#)"
         End If
         If radNotApplicable.Checked Then
             strOut = ""

@@ -47,7 +47,7 @@ Module InvestMain
                 Return rtXValue
             Else
                 If rst.RecordCount <> 0 Then rst.MoveFirst()
-                rst.Find(strSearchField & "=" & "'" & strSearchMe & "'", , 1, 1)
+                rst.Find(strSearchField & "=" & "'" & Replace(strSearchMe, "'", "''") & "'", , 1, 1)
                 If rst.EOF Then
                     rtXValue = ""
                     Return rtXValue

@@ -68,7 +68,7 @@ Public Class fmArchiveOrDeleteRecords
         qryArch = "Insert into TransactionHist([Symbol],[TransactionDesc],[Category],[Type],[Action],"
         qryArch = qryArch + "[TransactionDate],[Unit],[UnitPrice],[Quantity],[NetAmount],[Fee],[AcctNum],[BrokerNum],[isTaxable])"
         qryArch = qryArch + "Select [Symbol],[TransactionDesc],[Category],[Type],[Action],[TransactionDate],[Unit],"
-        qryArch = qryArch + "[UnitPrice],[Quantity],[NetAmount],[Fee],[AcctNum],[BrokerNum],[isTaxable] From Transactions where [TransactionDate]"
+        qryArch = qryArch + "[UnitPrice],[Quantity],[NetAmount],[Fee],[AcctNum],[BrokerNum],[isTaxable] From " + sourceTable + " where [TransactionDate]"
 
         qryDel = "Delete From " + sourceTable + " where [TransactionDate]"
 
@@ -112,8 +112,9 @@ Public Class fmArchiveOrDeleteRecords
             End If
             If errCtr = 0 Then
                 ' Between includes both end dates, and # marks each date as a date literal, giving
-                ' " Between #From# And #To#".
-                resp = " Between #" + txtDateFrom.Text + "# And #" & txtDateTo.Text & "#"
+                ' " Between #From# And #To#". A date literal is read month first, whatever the
+                ' culture.
+                resp = " Between #" + Format(CDate(txtDateFrom.Text), "M\/d\/yyyy") + "# And #" & Format(CDate(txtDateTo.Text), "M\/d\/yyyy") & "#"
             End If
         End If
 
@@ -123,7 +124,7 @@ Public Class fmArchiveOrDeleteRecords
                 errCtr = errCtr + 1
             Else
                 ' The strict < keeps records dated on the chosen day itself.
-                resp = " < #" + txtDateOlderThan.Text + "#"
+                resp = " < #" + Format(CDate(txtDateOlderThan.Text), "M\/d\/yyyy") + "#"
             End If
         End If
         Return resp

@@ -176,6 +176,8 @@ Partial Public Class fmImportTextToDB
                                 ' SplitPosition(9), (14) and (15) are that record's second,
                                 ' seventh and eighth fields.
                                 SplitPosition = Split(strNewEntry & "|" & SplitEntry(i), "|")
+                                ' The row's charges go with its first lot only.
+                                SplitPosition(7) = sCharges
                                 sLotDesc = SplitPosition(15) & " " & SplitPosition(9) & " shares @ " & SplitPosition(14)
                                 lstImportLogs.Items.Add("  " & sLotDesc)
                                 ' A failure on a later lot leaves the earlier lots of the same row
@@ -351,7 +353,7 @@ exitme2:
                                         ' By the layout FillEarningsSummaryString reads, field 7
                                         ' is UnReInvested. The consolidated unreinvested total is
                                         ' added to cash only after the old records were deleted.
-                                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & sResult(7) & " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
+                                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & Str(CDbl(sResult(7))) & " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
                                         ' A cash-balance failure is only logged for manual
                                         ' adjustment. The row is not flagged and the import
                                         ' continues.
@@ -392,9 +394,9 @@ exitme2:
                         ' while the Accounts update uses the negated sAmount.
                         SplitPosition = Split(strNewEntry, "|")
                         'update account cash balance
-                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & sAmount & _
-                                    ", [Charges] = [Charges] + 0 + " & sCharges & _
-                                    ", [Accum_Earnings] = [Accum_Earnings] + 0 + " & sAmount & _
+                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & Str(CDbl(sAmount)) & _
+                                    ", [Charges] = [Charges] + 0 + " & Str(CDbl(sCharges)) & _
+                                    ", [Accum_Earnings] = [Accum_Earnings] + 0 + " & Str(CDbl(sAmount)) & _
                                     " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
                         ' The summary is already updated when this runs. A failure here is logged
                         ' but does not stop the import.
@@ -415,9 +417,9 @@ exitme2:
                         lstImportLogs.Items.Add(sDesc & ". Amount: " & sAmount)
 
                         'update account table
-                        sCheck4Entry = "Update Accounts Set [Investment] = [Investment] + 0 + " & sAmount & _
-                                       ", [CashBalance] = [CashBalance] + 0 + " & sAmount & _
-                                       ", [Charges] = [Charges] + 0 + " & sCharges & _
+                        sCheck4Entry = "Update Accounts Set [Investment] = [Investment] + 0 + " & Str(CDbl(sAmount)) & _
+                                       ", [CashBalance] = [CashBalance] + 0 + " & Str(CDbl(sAmount)) & _
+                                       ", [Charges] = [Charges] + 0 + " & Str(CDbl(sCharges)) & _
                                        " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
                     Case "withdrawal"
                         sDesc = sChars
@@ -429,10 +431,10 @@ exitme2:
                         IsEarning = True
 
                         'update account table
-                        sCheck4Entry = "Update Accounts Set [Investment] = [Investment] + 0 + " & sAmount & _
-                                        ", [CashBalance] = [CashBalance] + 0 + " & sAmount & _
-                                        ", [Charges] = [Charges] + 0 + " & sCharges & _
-                                        ", [WithDraw] = [WithDraw] + 0 + " & CDbl(sAmount) * -1 & _
+                        sCheck4Entry = "Update Accounts Set [Investment] = [Investment] + 0 + " & Str(CDbl(sAmount)) & _
+                                        ", [CashBalance] = [CashBalance] + 0 + " & Str(CDbl(sAmount)) & _
+                                        ", [Charges] = [Charges] + 0 + " & Str(CDbl(sCharges)) & _
+                                        ", [WithDraw] = [WithDraw] + 0 + " & Str(CDbl(sAmount) * -1) & _
                                         " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
                     Case "expenses"
                         sDesc = sChars
@@ -443,8 +445,8 @@ exitme2:
 
                         IsEarning = True
                         'update account table
-                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & sAmount & _
-                                        ", [Charges] = [Charges] + 0 + " & sCharges & "+" & CDbl(sAmount) * -1 & _
+                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & Str(CDbl(sAmount)) & _
+                                        ", [Charges] = [Charges] + 0 + " & Str(CDbl(sCharges)) & "+" & Str(CDbl(sAmount) * -1) & _
                                         " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
                     Case Else
                         lstImportLogs.Items.Add("Transaction type not supported '" & sAction & "' - Amount: " & sAmount)

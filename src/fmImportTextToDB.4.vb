@@ -176,11 +176,12 @@ Partial Public Class fmImportTextToDB
                 ' This is rounded to cents because the number goes straight into the SQL text and
                 ' into the failure message.
                 dBalanceChangeOfSelectedHolding = Math.Round(dBalanceChangeOfSelectedHolding, 2)
-                ' The Double becomes SQL text in the current culture's number format. Sell and buy
-                ' back add to CashBalance, while buy, sell short and reinvested subtract from it.
+                ' Str writes the Doubles into the SQL text with a decimal point, whatever the
+                ' culture. Sell and buy back add to CashBalance, while buy, sell short and
+                ' reinvested subtract from it.
                 sCashBalance = "Update Accounts Set [CashBalance] = [CashBalance] + " _
-                    & dBalanceChangeOfSelectedHolding & ", [Charges] = [Charges] + " _
-                    & dCharges & " Where AcctNum = '" & SqlText(Me.cboAccount.Text) & "'"
+                    & Str(dBalanceChangeOfSelectedHolding) & ", [Charges] = [Charges] + " _
+                    & Str(dCharges) & " Where AcctNum = '" & SqlText(Me.cboAccount.Text) & "'"
 
                 sMsg = sTransactionType & " " & arrSglRec(9) _
                     & " share of " & arrSglRec(1).ToUpper
@@ -228,8 +229,8 @@ Partial Public Class fmImportTextToDB
                 '--Accounts table
                 'Fill Accounts Table, first record
                 sCashBalance = "Update Accounts Set [CashBalance] = [CashBalance] - " _
-                    & dBalanceChangeOfSelectedHolding & ", [Charges] = [Charges] + " _
-                    & dCharges & " Where AcctNum = '" & SqlText(Me.cboAccount.Text) & "'"
+                    & Str(dBalanceChangeOfSelectedHolding) & ", [Charges] = [Charges] + " _
+                    & Str(dCharges) & " Where AcctNum = '" & SqlText(Me.cboAccount.Text) & "'"
 
 
             Case "reinvested"
@@ -275,8 +276,8 @@ Partial Public Class fmImportTextToDB
 
                 '--Accounts
                 sCashBalance = "Update Accounts Set [CashBalance] = [CashBalance] - " _
-                    & dBalanceChangeOfSelectedHolding & ", [Charges] = [Charges] + " _
-                    & dCharges & " Where AcctNum = '" & SqlText(Me.cboAccount.Text) & "'"
+                    & Str(dBalanceChangeOfSelectedHolding) & ", [Charges] = [Charges] + " _
+                    & Str(dCharges) & " Where AcctNum = '" & SqlText(Me.cboAccount.Text) & "'"
 
         End Select
 

@@ -423,9 +423,11 @@ Partial Public Class fmImportTextToDB
                         Actn = aTx
 
                     Case "Q" 'Quantity
+                        If aTx.Contains(",") Then aTx = aTx.Replace(",", "")
                         Qty = aTx
 
                     Case "I" ' Unit Price
+                        If aTx.Contains(",") Then aTx = aTx.Replace(",", "")
                         Price = aTx
 
                     Case "T" 'Transaction Amount
@@ -445,8 +447,9 @@ Partial Public Class fmImportTextToDB
                     Case "^"
                         ' A record is written only when its "^" line is reached, so fields after
                         ' the last "^" never reach the output. The Y value goes into the Symbol
-                        ' column, and memo plus payee share the Description column.
-                        csvContents = csvContents & Dte & "," & Desc & "," & Mem & Payee & "," & Actn & "," & Qty & "," & Price & "," & TrAmt & "," & Fees & vbCrLf
+                        ' column, and memo plus payee share the Description column; both are
+                        ' quoted, so a comma in them stays inside the column.
+                        csvContents = csvContents & Dte & ",""" & Desc & """,""" & Mem & Payee & """," & Actn & "," & Qty & "," & Price & "," & TrAmt & "," & Fees & vbCrLf
                         Dte = ""
                         Desc = ""
                         Mem = ""

@@ -144,13 +144,21 @@ Namespace Global.System.Data.OleDb
             Dim parts = Text.RegularExpressions.Regex.Split(sql, "('(?:[^']|'')*')")
             Dim isCreate = Text.RegularExpressions.Regex.IsMatch(sql, "^\s*CREATE\s+TABLE\b", Opts)
             For i = 0 To parts.Length - 1 Step 2
-                parts(i) = Text.RegularExpressions.Regex.Replace(parts(i), "#([^#]+)#", Function(m) "'" & CDate(JetValue(m.Groups(1).Value, Kind.Date)).ToString(IsoFormat, Inv) & "'")
+                parts(i) = Text.RegularExpressions.Regex.Replace(parts(i), "#([^#]+)#", Function(m) "'" & LiteralDate(m.Groups(1).Value).ToString(IsoFormat, Inv) & "'")
                 If isCreate Then
                     parts(i) = Text.RegularExpressions.Regex.Replace(parts(i), "\bINT(?:EGER)?\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)((?:\s+NOT\s+NULL)?)\s+PRIMARY\s+KEY", "INTEGER$1 PRIMARY KEY AUTOINCREMENT", Opts)
                     parts(i) = Text.RegularExpressions.Regex.Replace(parts(i), "\b((?:VAR)?CHAR\s*\(\s*\d+\s*\)|TEXT|MEMO)(?!\s+COLLATE)", "$1 COLLATE NOCASE", Opts)
                 End If
             Next
             Return String.Concat(parts)
+        End Function
+
+        ' A date literal as Jet reads it: month first, whatever the culture; day first only where that
+        ' is no date.
+        Private Shared Function LiteralDate(ByVal s As String) As Date
+            Dim d As Date
+            If Date.TryParse(s, Inv, Globalization.DateTimeStyles.None, d) Then Return d
+            Return CDate(JetValue(s, Kind.Date))
         End Function
 
         ' The kind of a declared column type (the shipped schema writes DATETIME, YESNO, INTEGER, DOUBLE, TEXT...).

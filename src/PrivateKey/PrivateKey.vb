@@ -26,7 +26,8 @@ Module PrivateKey
 
         Dim cspProvider As New System.Security.Cryptography.TripleDESCryptoServiceProvider
         Dim cstStream As System.Security.Cryptography.CryptoStream
-        Dim UnicodeEnc As New System.Text.UnicodeEncoding
+        ' Encrypt wrote the text as UTF-16; it is read back and kept the same way, with no byte order mark.
+        Dim UnicodeEnc As New System.Text.UnicodeEncoding(False, False)
         Dim ASCBuff As New System.Text.ASCIIEncoding
         Dim baCipherText() As Byte = Convert.FromBase64String(strCipherText)
         Dim msDecryptedText As New System.IO.MemoryStream
@@ -43,8 +44,8 @@ Module PrivateKey
                                                                   cspProvider.CreateDecryptor(), _
                                                                   System.Security.Cryptography.CryptoStreamMode.Read)
 
-        srwWriter = New System.IO.StreamWriter(msDecryptedText)
-        srrReader = New System.IO.StreamReader(cstStream)
+        srwWriter = New System.IO.StreamWriter(msDecryptedText, UnicodeEnc)
+        srrReader = New System.IO.StreamReader(cstStream, UnicodeEnc)
         srwWriter.Write(srrReader.ReadToEnd())
         srwWriter.Flush()
         cstStream.Clear()
