@@ -176,8 +176,6 @@ Partial Public Class fmImportTextToDB
                                 ' SplitPosition(9), (14) and (15) are that record's second,
                                 ' seventh and eighth fields.
                                 SplitPosition = Split(strNewEntry & "|" & SplitEntry(i), "|")
-                                ' The row's charges go with its first lot only.
-                                SplitPosition(7) = sCharges
                                 sLotDesc = SplitPosition(15) & " " & SplitPosition(9) & " shares @ " & SplitPosition(14)
                                 lstImportLogs.Items.Add("  " & sLotDesc)
                                 ' A failure on a later lot leaves the earlier lots of the same row

@@ -119,11 +119,12 @@ Public Class ImportAndFormsTests
             Assert.Contains(",IBM,Not wanted,Buy,1,100,100,0", skipped(1))
             Assert.Contains("1 skipped row(s) saved to", File.ReadAllText(Path.Combine(db.Folder, "userFiles", "ImportLog.txt")))
 
-            ' A QIF: a buy of a symbol Russell3000 lacks, dated the Quicken way ('yy), and a
-            ' dividend added to the account's EARNINGS row.
+            ' A QIF: a buy of a symbol Russell3000 lacks, dated the Quicken way ('yy), a second lot
+            ' whose memo holds a comma, and a dividend added to the account's EARNINGS row.
             IO.File.WriteAllText(Path.Combine(db.Folder, "userFiles", "Broker2.qif"),
                 "!Type:Invst" & vbCrLf & "D12/31'19" & vbCrLf & "NBuy" & vbCrLf & "YACME" & vbCrLf & "I20.00" & vbCrLf &
                 "Q5" & vbCrLf & "T1,001.00" & vbCrLf & "O1.00" & vbCrLf & "MFirst lot" & vbCrLf & "^" & vbCrLf &
+                "D01/15/2024" & vbCrLf & "NBuy" & vbCrLf & "YACME" & vbCrLf & "I30.00" & vbCrLf & "Q5" & vbCrLf & "T150.00" & vbCrLf & "MSecond lot, from a plan" & vbCrLf & "^" & vbCrLf &
                 "D03/20/2024" & vbCrLf & "NDividend" & vbCrLf & "YMSFT" & vbCrLf & "T2.50" & vbCrLf & "MQ1" & vbCrLf & "^" & vbCrLf)
             f = OpenAtMapping(db, "Broker2.qif", "Quicken QIF File")
             Map(f, "Date", "Symbol", "Description", "Action", "Qty", "Price", "Amount", "Fees", "Not Found")
@@ -134,8 +135,9 @@ Public Class ImportAndFormsTests
             Assert.Equal("2019-12-31", acme(2))
             Assert.Equal("ACME", db.Scalar("SELECT [Desc] FROM Profiles WHERE Symbol = 'ACME'"))
             Assert.Equal(10.0, db.Scalar("SELECT Dividend_YTD FROM EarningsSummary WHERE MyID = 'BRK100EARNINGS'"))
-            Assert.Equal(-3705 + 7.5 + 1635 - 1001 + 2.5, db.Scalar("SELECT CashBalance FROM Accounts"))
-            Assert.Equal(5L, db.Scalar("SELECT COUNT(*) FROM Transactions"))
+            Assert.Equal(New Object() {5.0, 30.0}, db.Query("SELECT Purchased_QTY, Purchase_Price FROM Positions WHERE Symbol = 'ACME'").Rows(1).ItemArray)
+            Assert.Equal(-3705 + 7.5 + 1635 - 1001 - 150 + 2.5, db.Scalar("SELECT CashBalance FROM Accounts"))
+            Assert.Equal(6L, db.Scalar("SELECT COUNT(*) FROM Transactions"))
             Assert.Single(File.ReadAllLines(Path.Combine(db.Folder, "userFiles", "SkippedData.csv")))
             ' No box but the two open-file dialogs and the two warnings.
             Assert.Equal(4, db.Seen.Count)
@@ -191,6 +193,10 @@ Public Class ImportAndFormsTests
                          {r("Interest_YTD"), r("Dividend_YTD"), r("CapGain_YTD"), r("Other_YTD"), r("TL_Earnings_YTD"), r("ReInvested"), r("UnReInvested"), r("Accum_Earnings")})
             Assert.Equal(118.0, db.Scalar("SELECT CashBalance FROM Accounts"))
             Assert.Equal({CStr(r("ID")), "BRK100EARNINGS", "18"}, {rec(0), rec(2), rec(12)})
+            ' Called again, the merged row is fetched as it is: its earnings are in the cash already.
+            myInvestments.EarningsConsolidation.pConsolidateExistingEarningRecsOrGetSingleRecord("BRK100|BROKER1|Yes|No")
+            Assert.Equal(118.0, db.Scalar("SELECT CashBalance FROM Accounts"))
+            Assert.Equal(18.0, db.Scalar("SELECT UnReInvested FROM EarningsSummary WHERE AcctNum = 'BRK100'"))
 
             ' With no rows, a zero row carrying the reinvest choice passed in.
             myInvestments.EarningsConsolidation.pConsolidateExistingEarningRecsOrGetSingleRecord("SAV200|BANK1|No|No")

@@ -53,6 +53,8 @@ Public Class InvestMainTests
             Dim key = Text.RegularExpressions.Regex.Match(File.ReadAllText(Path.Combine(TestDb.SourceFolder(), "FmUsers.vb")), "secretKey As String = ""([^""]*)""").Groups(1).Value
             Dim admin = Split(InvestMain.pSearch4Record("Users", "", "UserName", "Admin", "login"), InvestMain.gFieldSeparator)
             Assert.Equal("me123", PrivateKey.PrivateKey.Decrypt(admin(4), key))
+            ' A password beyond ASCII comes back as it was typed.
+            Assert.Equal("Zoë€123", PrivateKey.PrivateKey.Decrypt(PrivateKey.PrivateKey.Encrypt("Zoë€123", key), key))
         End Using
     End Sub
 

@@ -229,6 +229,12 @@ Public Class MainMenuTests
                 f.txtDate1.Text = "6/1/2015"
                 Click(f.btnSubmit)
                 Assert.Equal(1, GridRows(f))
+                ' The same day typed day first, as a British user writes 1 June.
+                TestDb.InCulture("en-GB", Sub()
+                                              f.txtDate1.Text = "01/06/2015"
+                                              Click(f.btnSubmit)
+                                          End Sub)
+                Assert.Equal(1, GridRows(f))
 
                 f.radEarnings.Checked = True
                 Click(f.btnSubmit)
@@ -338,6 +344,7 @@ Public Class MainMenuTests
                            e.btnSave.PerformClick()
                        End Sub
             Dim cashAfterEarnings As Object = Nothing
+            Dim updateOffered As Boolean = True
             ' ACC1 holds no VFIAX: the symbol is typed and the warning answered.
             db.Act(Sub(w)
                        Dim e = CType(w, FmIncomeReInvest)
@@ -349,7 +356,17 @@ Public Class MainMenuTests
                    TestDb.Press("OK"),
                    Sub(w)
                        Dim e = CType(w, FmIncomeReInvest)
-                       earn(e, "Interest", "12.5")
+                       ' Calculated, then saved with a date that is not one: no row, and Update is not offered.
+                       e.cboType.SelectedItem = "Interest"
+                       e.txtAmt.Text = "12.5"
+                       Leave(e.txtAmt, e.txtDesc)
+                       e.btnCalculate.PerformClick()
+                       Dim typedDate = e.txtDate.Text
+                       e.txtDate.Text = "13/45/2016"
+                       e.btnSave.PerformClick()
+                       updateOffered = e.btnUpdate.Enabled
+                       e.txtDate.Text = typedDate
+                       e.btnSave.PerformClick()
                        earn(e, "Dividend", "30")
                        e.btnUpdate.PerformClick()
                        cashAfterEarnings = db.Scalar("Select CashBalance From Accounts")
@@ -367,6 +384,7 @@ Public Class MainMenuTests
             Click(f.ManageEarningsToolStripMenuItem)
 
             Assert.Contains(db.Seen, Function(s) s.StartsWith("myInvestments: You have no position on this symbol: VFIAX under account ACC1"))
+            Assert.False(updateOffered)
             Assert.Equal(542.5, cashAfterEarnings)
             Assert.Equal({"ACC1EARNINGS|12.5|30|42.5|42.5|0|42.5|Yes"},
                          rows("Select MyID, Interest_YTD, Dividend_YTD, TL_Earnings_YTD, ReInvested, UnReInvested, Accum_Earnings, isAutoReinvested From EarningsSummary"))
@@ -495,21 +513,22 @@ Public Class MainMenuTests
         Using db As New TestDb()
             pInsertRecord("Insert Into Profiles ([Symbol],[Desc],[Category],[CapSize],[Characteristic],[Type],[Beg_Yr_Price],[Cur_Price],[PE_T12],[PE_Next_Yr]) " &
                           "Values ('AAPL','Apple','Equity','Big Cap','Growth','Stock','40.00','60.00','0.00','0.00')")
-            For Each lot In {"'50.00','10.00'", "'60.00','4.00'"}
+            ' The second lot's description holds a comma.
+            For Each lot In {"'Apple','3/4/2015','Share','50.00','10.00'", "'Apple, Inc.','3/4/2015','Share','60.00','4.00'"}
                 pInsertRecord("Insert Into Positions ([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price],[Purchased_QTY],[Balance],[Quote_Price],[Market_Value]," &
-                              "[AcctNum],[BrokerNum],[isTaxable],[PositionType]) Values ('AAPL','Apple','3/4/2015','Share'," & lot & ",'10.00','55.00','550.00','ACC1','BRK1','Yes','Long')")
+                              "[AcctNum],[BrokerNum],[isTaxable],[PositionType]) Values ('AAPL'," & lot & ",'10.00','55.00','550.00','ACC1','BRK1','Yes','Long')")
             Next
             Using f = MainWindow(True)
                 Dim opened As String = ""
                 db.Act(Sub(w)
                            Dim p = CType(w, FmPosition)
-                           opened = p.lblRecID.Text & "|" & p.cboSymbol.Text & "|" & p.txtPurchasePrice.Text
+                           opened = p.lblRecID.Text & "|" & p.cboSymbol.Text & "|" & p.txtDesc.Text & "|" & p.txtPurchasePrice.Text & "|" & p.txtAcctNum.Text
                            p.Close()
                        End Sub)
                 f.dgvMain.CurrentCell = f.dgvMain.Rows(1).Cells(2)
                 f.dgvMain.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
                     .Invoke(f.dgvMain, {New DataGridViewCellEventArgs(2, 1)})
-                Assert.Equal("2|AAPL|60.000", opened)
+                Assert.Equal("2|AAPL|Apple, Inc.|60.000|ACC1", opened)
             End Using
         End Using
     End Sub
@@ -517,14 +536,29 @@ Public Class MainMenuTests
     <Fact>
     Public Sub ExportDataTable_WritesTheHeaderAndOneLineARow()
         Using db As New TestDb(), f = MainWindow(False)
-            ' The last two cells, U_price4BuyBack and Option_Exp_Date, are empty.
+            ' The last two cells, U_price4BuyBack and Option_Exp_Date, are empty; the description holds a comma.
             pInsertRecord("Insert Into Positions ([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price],[Purchased_QTY],[Balance],[Quote_Price],[Market_Value]," &
-                          "[AcctNum],[BrokerNum],[isTaxable],[PositionType]) Values ('AAPL','Apple','3/4/2015','Share','50.00','10.00','10.00','55.00','550.00','ACC1','BRK1','Yes','Long')")
+                          "[AcctNum],[BrokerNum],[isTaxable],[PositionType]) Values ('AAPL','Apple, Inc.','3/4/2015','Share','50.00','10.00','10.00','55.00','550.00','ACC1','BRK1','Yes','Long')")
+            pInsertRecord(Transaction("Buy", "1/2/2016", "500.00"))
+            pInsertRecord(Transaction("Sell", "2/1/2016", "700.00"))
+            Dim dayShown As String = ""
+            Dim exportAfterFailedLoad As Boolean = True
             db.Act(Sub(w)
                        Dim v = CType(w, FmViewOrExportDBTbl)
                        v.btnSubmit.PerformClick()
                        v.btnExport.PerformClick()
-                   End Sub, TestDb.Press("OK"), TestDb.Press("Close"))
+                       ' One day typed day first, as a British user writes 2 January.
+                       v.radTransaction.Checked = True
+                       v.radOneDay.Checked = True
+                       TestDb.InCulture("en-GB", Sub()
+                                                     v.txtDate1.Text = "02/01/2016"
+                                                     v.btnSubmit.PerformClick()
+                                                 End Sub)
+                       dayShown = String.Join("|", v.dgvDBTbl.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells("Action").Value))
+                       ' A load that fails leaves the last rows on screen, not for export.
+                       v.GetDataSetAndFillDgv("Transactions", "Select * From NoSuchTable")
+                       exportAfterFailedLoad = v.btnExport.Enabled
+                   End Sub, TestDb.Press("OK"), TestDb.Press("OK"), TestDb.Press("Close"))
             Click(f.SaveToTextFileToolStripMenuItem)
 
             Assert.Contains(db.Seen, Function(s) s.Contains("successfully"))
@@ -532,7 +566,11 @@ Public Class MainMenuTests
             Assert.Equal(2, lines.Length)
             Assert.StartsWith("Symbol,Desc,", lines(0))
             Assert.Equal(15, lines(0).Split(","c).Length)
-            Assert.Equal(15, lines(1).Split(","c).Length)
+            Assert.StartsWith("AAPL,""Apple, Inc."",", lines(1))
+            Assert.Equal(15, lines(1).Replace("""Apple, Inc.""", "").Split(","c).Length)
+            Assert.Equal("Buy", dayShown)
+            Assert.Contains(db.Seen, Function(s) s.Contains("GetDataSetAndFillDgv: "))
+            Assert.False(exportAfterFailedLoad)
         End Using
     End Sub
 End Class

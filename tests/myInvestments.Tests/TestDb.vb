@@ -139,6 +139,17 @@ Public Class TestDb
         Return Nothing
     End Function
 
+    ''' <summary>Runs steps as a user of another culture would, then puts the culture back.</summary>
+    Public Shared Sub InCulture(ByVal name As String, ByVal steps As Action)
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(name)
+        Try
+            steps()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         answerTimer.Stop()
         Environment.CurrentDirectory = Path.GetTempPath()
