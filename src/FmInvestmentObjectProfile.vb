@@ -126,7 +126,8 @@ Public Class FmInvestmentObjectProfile
                     sLine = System.Text.RegularExpressions.Regex.Replace(sLine, "(?<=^|,)0\.00(?=,|$)", "skip")
                 End If
 
-                ' A comma inside the quoted name does not split it; the quotes are dropped from the name below.
+                ' A comma inside the quoted name does not split it; the quotes are dropped from the
+                ' name below.
                 Dim allStockYFTags() As String = System.Text.RegularExpressions.Regex.Split(sLine, ",(?=(?:[^""]*""[^""]*"")*[^""]*$)")   'Already know the defined FieldSeparator and its type
                 Dim sNextMember As String = ""
 
@@ -885,8 +886,9 @@ gotoNextMember:
     ''' <summary>
     ''' Returns the lowercased text between &lt;pre&gt; and &lt;/pre&gt; of the page WebBrowser2
     ''' holds at the moment of the call. Navigate is asynchronous, so this may still be the earlier
-    ''' page. Returns empty while no page, or only its start, has loaded. A loaded page without &lt;pre&gt; also returns
-    ''' empty, but it sets isAllUpdatedOrNoNeedToUpdate so callers stop asking.
+    ''' page. Returns empty while no page, or only its start, has loaded. A loaded page without
+    ''' &lt;pre&gt; also returns empty, but it sets isAllUpdatedOrNoNeedToUpdate so callers stop
+    ''' asking.
     ''' </summary>
     Private Function getWebDocument() As String
 

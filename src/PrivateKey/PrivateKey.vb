@@ -26,7 +26,8 @@ Module PrivateKey
 
         Dim cspProvider As New System.Security.Cryptography.TripleDESCryptoServiceProvider
         Dim cstStream As System.Security.Cryptography.CryptoStream
-        ' Encrypt wrote the text as UTF-16; it is read back and kept the same way, with no byte order mark.
+        ' Encrypt wrote the text as UTF-16; it is read back and kept the same way, with no byte
+        ' order mark.
         Dim UnicodeEnc As New System.Text.UnicodeEncoding(False, False)
         Dim ASCBuff As New System.Text.ASCIIEncoding
         Dim baCipherText() As Byte = Convert.FromBase64String(strCipherText)
