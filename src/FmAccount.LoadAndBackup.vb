@@ -130,7 +130,7 @@ Partial Public Class FmAccount
     ''' The refresh flag is cleared only after the display is rebuilt.
     ''' </summary>
     Private Sub RefreshAccountDataDisplay()
-        '' updates the ValuationDate rerandom. With no account chosen there is nothing to refresh.
+        ' With no account chosen there is nothing to refresh.
         If cboAcctNum.Text <> "" Then AfterCboAcctNumSelectedValueChgeOrValidated()
         lblStatus.Text = "Ready"
         rePositionLblStatus()
@@ -298,9 +298,9 @@ Partial Public Class FmAccount
         Dim FieldValueList As String
         'prepare update variables
         FieldNameList = "ID,isAgreementSigned,AgrmtSignedDt"
-        ' The values are joined with "," and 229 splits on the same separator. No value may
-        ' contain a comma. Now() is rendered in the current culture's date format and stored in a
-        ' string-typed field.
+        ' The values are joined with "," and pUpdateRecordUsingStringFieldName splits on the same
+        ' separator. No value may contain a comma. Now() is rendered in the current culture's date
+        ' format and stored in a string-typed field.
         FieldValueList = "1" & "," & "Yes" & "," & Now()
         ' "n,s,s" gives one type per field, in the same order as FieldNameList.
         pUpdateRecordUsingStringFieldName("Validation", "n,s,s", FieldNameList, FieldValueList, "none", ",", "SingleRow")
@@ -371,15 +371,14 @@ Partial Public Class FmAccount
                 If FileExist Then
                     ans = MsgBox("Are you sure to over-write " & DestFileName & " with" & vbCrLf & SrcFileName & "?", MsgBoxStyle.YesNo, "Warning")
                 Else
-                    ' 6 is the MsgBox Yes result. A first backup copies without asking because
-                    ' nothing would be overwritten.
-                    ans = 6 ' means Yes
+                    ' A first backup copies without asking because nothing would be overwritten.
+                    ans = MsgBoxResult.Yes
                 End If
             Else
                 ans = MsgBox("Are you sure to over-write " & DestFileName & " with" & vbCrLf & SrcFileName & "?", MsgBoxStyle.YesNo, "Warning")
             End If
-            ' 7 is the MsgBox No result. Any other answer goes on to the copy.
-            If ans = 7 Then ' No is clicked
+            ' Any other answer goes on to the copy.
+            If ans = MsgBoxResult.No Then
                 BackupOrRestoreDB = "Operation aborted."
                 Exit Function
             Else
@@ -406,8 +405,8 @@ Partial Public Class FmAccount
     Private Sub RestoreDatabaseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RestoreDatabaseToolStripMenuItem.Click
         Dim sTmp As String
         sTmp = BackupOrRestoreDB("Restore")
-        ' Success is detected by the word "restored" in the message set at 284. Rewording that
-        ' message would stop the close-and-reopen path.
+        ' Success is detected by the word "restored" in the message of BackupOrRestoreDB.
+        ' Rewording that message would stop the close-and-reopen path.
         If sTmp.Contains("restored") Then
             MsgBox(sTmp & " You need to close and re-open the application.", MsgBoxStyle.Information, "Restore Database.")
             Me.Close()
@@ -419,11 +418,11 @@ Partial Public Class FmAccount
     Private Sub FmAccount_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim ans As Long
         ans = MsgBox("Do you want to backup your database before exiting?", MsgBoxStyle.YesNo, "Backup Database?")
-        If ans = 6 Then 'yes is clicked
+        If ans = MsgBoxResult.Yes Then
             Dim sTmp As String
             sTmp = BackupOrRestoreDB("Backup")
-            ' Both branches show the same box. The test depends on the "backed up" wording set at
-            ' 274.
+            ' Both branches show the same box. The test depends on the "backed up" wording set in
+            ' BackupOrRestoreDB.
             If sTmp.Contains("backed up") Then
                 MsgBox(sTmp, MsgBoxStyle.Information, "Backup Database.")
             Else
@@ -440,7 +439,7 @@ Partial Public Class FmAccount
         'user should be warning about the task ahead and asked to verify. 
         Dim ans As Long
         ans = MsgBox("This procedure will reset all Earning YTD balance to 0 in the EarningsSummary Table. Are you sure to proceed?", MsgBoxStyle.YesNo, "Zero Out YTD Balance")
-        If ans = 7 Then
+        If ans = MsgBoxResult.No Then
             MsgBox("Operation canceled", MsgBoxStyle.Information, "Information")
             Exit Sub
         End If

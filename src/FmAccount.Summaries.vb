@@ -175,17 +175,17 @@ Partial Public Class FmAccount
         'display and summarize positions of selected Account
         ' return items in a datagridview 
         Dim dvCurrBal(,) As Object, dvClosedBal(,) As Object
-        Dim twoDecCostPrice As Double, strSymbol() As String
-        Dim dbl_AssetClass_EQ As Double, dbl_AssetClass_BalAcc As Double, dbl_AssetClass_MM As Double, dbl_AssetClass_FixInc As Double
-        Dim dbl_CostView As Double
+        Dim dblCost As Double, arrProfile() As String
+        Dim dbl_AssetClass_EQ As Double, dbl_AssetClass_BalAcc As Double, dbl_AssetClass_MM As Double, dbl_AssetClass_Other As Double
+        Dim dbl_GainLoss As Double
         Dim dbl_MVBigCap As Double, dbl_MVMidCap As Double, dbl_MVSmCap As Double, dbl_MVMicroCap As Double, dbl_MVother As Double
         Dim sAssetClass As String, sCapSize As String, sSymbol As String, dblMV As Double, dblQuotePrice As Double
-        Dim tblToLoop As String, dblABOVE30k As Double
+        Dim tblToLoop As String, dblInvestmentAmt As Double
         Dim sSQL As String, sSQLAppend As String, iCount As Integer
-        Dim sMktIdx As String, sTaxableOrAcct As String, tblAccts As String, sInitValue As String, sQuotePric As String, sMarketVal As String
+        Dim sMktIdx As String, sTaxableOrAcct As String, tblAccts As String, sInitValue As String
         Dim dbl_GlRatio As Double, dbl_AssetPcnt As Double, dbl_CapPcnt As Double, total_PurP As Double, total_MV As Double, total_GL As Double, total_shortAmt As Double
         Dim dblCashAmt As Double, dblEarningAmtNotReInvested As Double
-        Dim totalCostView As Double, sSql2 As String
+        Dim total_Balance As Double, sSql2 As String
 
         ' in need of a quote price update for positions then wait until it is finished
         If sQuotePriceUpdtStat <> "skip" Then
@@ -205,7 +205,7 @@ Partial Public Class FmAccount
             Return
         End If
 
-        totalCostView = 0
+        total_Balance = 0
         total_PurP = 0
         total_GL = 0
         strCostView = ""
@@ -228,7 +228,7 @@ Partial Public Class FmAccount
         dbl_AssetClass_EQ = 0
         dbl_AssetClass_BalAcc = 0
         dbl_AssetClass_MM = 0
-        dbl_AssetClass_FixInc = 0
+        dbl_AssetClass_Other = 0
         dbl_MVBigCap = 0
         dbl_MVMidCap = 0
         dbl_MVSmCap = 0
@@ -274,8 +274,6 @@ Partial Public Class FmAccount
         sTaxableOrAcct = ""
         dblQuotePrice = 0
         dblMV = 0
-        sQuotePric = ""
-        sMarketVal = ""
         For j As Integer = 0 To (dgvMain.RowCount - 1)
             sSymbol = Trim(dgvMain.Item("Symbol", j).Value)
 
@@ -283,32 +281,30 @@ Partial Public Class FmAccount
             ' totals. They still enter the cost view using the grid's own Market_Value.
             sInitValue = pSearch4Record("Profiles", "", "Symbol", sSymbol, "dgvMain")
             If sInitValue <> "" Then
-                strSymbol = Split(sInitValue, gFieldSeparator)
+                arrProfile = Split(sInitValue, gFieldSeparator)
                 ' The profile record must have at least nine fields, since indexes 3 to 8 are
                 ' read from it.
-                sAssetClass = strSymbol(3)
-                sCapSize = strSymbol(4)
-                sMktIdx = strSymbol(5)
-                sTaxableOrAcct = strSymbol(6)
-                dblQuotePrice = strSymbol(8)
+                sAssetClass = arrProfile(3)
+                sCapSize = arrProfile(4)
+                sMktIdx = arrProfile(5)
+                sTaxableOrAcct = arrProfile(6)
+                dblQuotePrice = arrProfile(8)
 
                 ' A zero or negative profile quote falls back to the grid's quote. Otherwise
                 ' the profile quote, rounded to two places, overwrites the grid cell.
                 If dblQuotePrice <= 0 Then
                     dblQuotePrice = dgvMain.Item("Quote_Price", j).Value
                 Else
-                    sQuotePric = Format(dblQuotePrice, "0.00")
-                    dgvMain.Item("Quote_Price", j).Value = sQuotePric
+                    dgvMain.Item("Quote_Price", j).Value = Format(dblQuotePrice, "0.00")
                 End If
 
                 dblMV = dgvMain.Item("Balance", j).Value * dblQuotePrice
-                sMarketVal = Format(dblMV, "0.00")
-                dgvMain.Item("Market_Value", j).Value = sMarketVal
+                dgvMain.Item("Market_Value", j).Value = Format(dblMV, "0.00")
 
                 total_MV += dblMV
 
                 ' Class names must match exactly. "Fixed Income" joins the money-market total,
-                ' and any unlisted class goes into dbl_AssetClass_FixInc, which is shown in
+                ' and any unlisted class goes into dbl_AssetClass_Other, which is shown in
                 ' txtOther.
                 Select Case sAssetClass
                     Case "Equity", "EQ"
@@ -318,7 +314,7 @@ Partial Public Class FmAccount
                     Case "Money Mkt Eqv", "Money Market", "Fixed Income"
                         dbl_AssetClass_MM += dblMV
                     Case Else
-                        dbl_AssetClass_FixInc += dblMV
+                        dbl_AssetClass_Other += dblMV
                 End Select
 
                 ' Size names are case-sensitive, so only the spellings listed here match; any
@@ -346,9 +342,9 @@ Partial Public Class FmAccount
             With dgvMain
                 ' Cost is balance times purchase price, and gain is market value minus cost. A
                 ' zero cost makes the ratio NaN or Infinity.
-                twoDecCostPrice = .Rows(j).Cells("Balance").Value * .Rows(j).Cells("Purchase_price").Value
-                dbl_CostView = .Rows(j).Cells("Market_Value").Value - twoDecCostPrice
-                dbl_GlRatio = dbl_CostView / twoDecCostPrice
+                dblCost = .Rows(j).Cells("Balance").Value * .Rows(j).Cells("Purchase_price").Value
+                dbl_GainLoss = .Rows(j).Cells("Market_Value").Value - dblCost
+                dbl_GlRatio = dbl_GainLoss / dblCost
 
                 ' Each cost-view record holds eight pipe-separated fields: symbol,
                 ' description, balance, quote, cost, market value, gain and ratio.
@@ -356,14 +352,14 @@ Partial Public Class FmAccount
                 strCostView &= .Rows(j).Cells("Desc").Value & "|"
                 strCostView &= .Rows(j).Cells("Balance").Value & "|"
                 strCostView &= .Rows(j).Cells("Quote_Price").Value & "|"
-                strCostView &= twoDecCostPrice & "|"
+                strCostView &= dblCost & "|"
                 strCostView &= .Rows(j).Cells("Market_Value").Value & "|"
-                strCostView &= dbl_CostView & "|"
+                strCostView &= dbl_GainLoss & "|"
                 strCostView &= dbl_GlRatio & "|"
 
-                totalCostView += .Rows(j).Cells("Balance").Value
-                total_PurP += twoDecCostPrice
-                total_GL += dbl_CostView
+                total_Balance += .Rows(j).Cells("Balance").Value
+                total_PurP += dblCost
+                total_GL += dbl_GainLoss
             End With
             If strCostView.EndsWith("|") Then strCostView = strCostView.TrimEnd("|"c)
 
@@ -375,15 +371,15 @@ Partial Public Class FmAccount
         txtTLEQ.Text = Format(dbl_AssetClass_EQ, "###,##0.00")
         txtTLBal.Text = Format(dbl_AssetClass_BalAcc, "###,##0.00")
         txtTLFix.Text = Format(dbl_AssetClass_MM, "###,##0.00")
-        txtOther.Text = Format(dbl_AssetClass_FixInc, "###,##0.00")
+        txtOther.Text = Format(dbl_AssetClass_Other, "###,##0.00")
 
         txtEQpcnt.Text = Format(dbl_AssetClass_EQ / total_MV, "#0.00%")
         txtBalPcnt.Text = Format(dbl_AssetClass_BalAcc / total_MV, "#0.00%")
         txtFixPcnt.Text = Format(dbl_AssetClass_MM / total_MV, "#0.00%")
-        txtOther2.Text = Format(dbl_AssetClass_FixInc / total_MV, "#0.00%")
+        txtOther2.Text = Format(dbl_AssetClass_Other / total_MV, "#0.00%")
         ' Each priced row goes into exactly one class and one size bucket as well as total_MV,
         ' so both combined shares show 100.00% whenever total_MV is nonzero.
-        dbl_AssetPcnt = (dbl_AssetClass_EQ / total_MV) + (dbl_AssetClass_BalAcc / total_MV) + (dbl_AssetClass_MM / total_MV) + (dbl_AssetClass_FixInc / total_MV)
+        dbl_AssetPcnt = (dbl_AssetClass_EQ / total_MV) + (dbl_AssetClass_BalAcc / total_MV) + (dbl_AssetClass_MM / total_MV) + (dbl_AssetClass_Other / total_MV)
         txtMVpcnt.Text = Format(dbl_AssetPcnt, "#0.00%")
 
         txtTLMV2.Text = Format(total_MV, "###,##0.00")
@@ -413,7 +409,7 @@ Partial Public Class FmAccount
 
         dblCashAmt = dvCurrBal(0, 1)
 
-        dblABOVE30k = dvCurrBal(1, 1)
+        dblInvestmentAmt = dvCurrBal(1, 1)
 
         dvClosedBal = {{"UnReInvested", 0}}
         tblToLoop = "EarningsSummary"
@@ -429,15 +425,15 @@ Partial Public Class FmAccount
         dblEarningAmtNotReInvested = 0
 
         txtTLCash.Text = Format(dblCashAmt, "###,##0.00")
-        txtTLInvestment.Text = Format(dblABOVE30k, "###,##0.00")
+        txtTLInvestment.Text = Format(dblInvestmentAmt, "###,##0.00")
         txtUnReInvEarngs.Text = Format(dblEarningAmtNotReInvested, "###,##0.00")
         ' Total value is market value plus the short adjustment, cash and unreinvested
         ' earnings. Gain is that total minus the Investment sum. Example: 10,000 + 200 + 500 +
         ' 0 - 9,000 = 1,700, or 18.89%.
         txtTLValues.Text = Format(total_MV + total_shortAmt + dblCashAmt + dblEarningAmtNotReInvested, "###,##0.00")
 
-        txtGainOrLoss.Text = Format(total_MV + total_shortAmt + dblCashAmt + dblEarningAmtNotReInvested - dblABOVE30k, "###,##0.00")
-        txtGLpcnt.Text = Format(((total_MV + total_shortAmt + dblCashAmt + dblEarningAmtNotReInvested - dblABOVE30k)) / dblABOVE30k, "#0.00%")
+        txtGainOrLoss.Text = Format(total_MV + total_shortAmt + dblCashAmt + dblEarningAmtNotReInvested - dblInvestmentAmt, "###,##0.00")
+        txtGLpcnt.Text = Format(((total_MV + total_shortAmt + dblCashAmt + dblEarningAmtNotReInvested - dblInvestmentAmt)) / dblInvestmentAmt, "#0.00%")
 
         If cboAcctNum.Text <> "*" Then
             grpAcct.Text = "Account Information For " & cboAcctNum.Text
@@ -450,7 +446,7 @@ Partial Public Class FmAccount
         ' Only the first character of gRecSeparator is trimmed.
         If strCostView.EndsWith(gRecSeparator) Then strCostView = strCostView.TrimEnd(CChar(gRecSeparator))
         ' The totals ratio is total gain over total cost, not an average of the row ratios.
-        strCostViewTLs = "Totals|(Cost View)|" & Format(totalCostView, "0.00") & "|||" & Format(total_PurP, "0.00") & "|" & Format(total_MV, "0.00") & "|" & Format(total_GL, "0.00") & "|" & Format(total_GL / total_PurP, "0.00%")
+        strCostViewTLs = "Totals|(Cost View)|" & Format(total_Balance, "0.00") & "|||" & Format(total_PurP, "0.00") & "|" & Format(total_MV, "0.00") & "|" & Format(total_GL, "0.00") & "|" & Format(total_GL / total_PurP, "0.00%")
 
         If strCostView <> "" Then
             isThereDataToFillDgvCostView = True

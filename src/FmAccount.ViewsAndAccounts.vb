@@ -17,15 +17,12 @@ Partial Public Class FmAccount
         ' double-click handler uses it to decide whether a row opens the position detail.
         gStrTblInDGVDisplay = strTblName
 
-        Dim strCmd As String
-
-        strCmd = "Open"
         Try
             Dim dsPosition As DataSet
 
             ' The "Open" command is passed. The result is read as a DataSet holding a table named
             ' strTblName.
-            dsPosition = pDeleteRecOrReturnDataSet(strSQL, strTblName, strCmd)
+            dsPosition = pDeleteRecOrReturnDataSet(strSQL, strTblName, "Open")
 
             '20131219
             dgvMain.DataSource = dsPosition.Tables.Item(strTblName).DefaultView
@@ -123,8 +120,8 @@ Partial Public Class FmAccount
         Dim strDateSQL As String = ""
         Dim strTaxYr As String
         Dim strDay As String
-        Dim strDay1 As DateTime
-        Dim strDay2 As DateTime
+        Dim dtDay1 As DateTime
+        Dim dtDay2 As DateTime
 
         If radTaxYr.Checked Then
             strTaxYr = cboTaxYr.Text
@@ -142,13 +139,13 @@ Partial Public Class FmAccount
         End If
 
         If radDayRange.Checked Then
-            strDay1 = CDate(txtDate1.Text)
-            strDay2 = CDate(txtDate2.Text)
+            dtDay1 = CDate(txtDate1.Text)
+            dtDay2 = CDate(txtDate2.Text)
 
             ' Between includes both ends. Dates are written month first, as the literal is read,
             ' whatever the culture: a January range gives "([TransactionDate] Between #1/1/2015#
             ' And #1/31/2015#)".
-            strDateSQL = "([TransactionDate] Between #" & Format(strDay1, "M\/d\/yyyy") & "# And #" & Format(strDay2, "M\/d\/yyyy") & "#)"
+            strDateSQL = "([TransactionDate] Between #" & Format(dtDay1, "M\/d\/yyyy") & "# And #" & Format(dtDay2, "M\/d\/yyyy") & "#)"
             sHdrLines = "For The Day Range Of " & txtDate1.Text & " To " & txtDate2.Text
         End If
 
@@ -498,7 +495,7 @@ Partial Public Class FmAccount
     ''' <summary>
     ''' Only the position view opens a detail form. The other tables ignore the double-click.
     ''' </summary>
-    Private Sub dgvMain_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMain.CellDoubleClick
+    Private Sub dgvMain_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvMain.CellDoubleClick
         'goes to position detail
         Select Case gStrTblInDGVDisplay
             Case "EarningsSummary"
@@ -787,8 +784,7 @@ Partial Public Class FmAccount
             cboAcctNum.BackColor = Color.Yellow
             Exit Sub
         Else
-            Dim icboAcctIdx As Integer = cboAcctNum.SelectedIndex
-            If icboAcctIdx <> -1 Then Exit Sub
+            If cboAcctNum.SelectedIndex <> -1 Then Exit Sub
         End If
 
 

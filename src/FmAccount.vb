@@ -125,11 +125,6 @@ Partial Public Class FmAccount
     ''' </summary>
     Dim gStrTblInDGVDisplay As String
     ''' <summary>
-    ''' This two-dimensional array stays Nothing until it is assigned, so indexing it or reading
-    ''' GetLength before then throws NullReferenceException.
-    ''' </summary>
-    Dim gArrLoginTocan(,) As String
-    ''' <summary>
     ''' Boolean fields start as False, so every flag in this class reads as not set until code
     ''' assigns it.
     ''' </summary>

@@ -1,7 +1,7 @@
 Public Class fmAccountJr
     Private gIsDataChangedButNotSaved As Boolean = False
 
-    Private Sub fmProviderJr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub fmAccountJr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         needToRefreshAccountDataDisplay = False
         FillCboBrokerID("fmAccountJrLoad")
@@ -252,7 +252,7 @@ Public Class fmAccountJr
         End If
     End Sub
     Private Sub dtOpendate_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtOpendate.ValueChanged
-        txtOpendate.Text = CStr(dtOpendate.Value.ToShortDateString)
+        txtOpendate.Text = dtOpendate.Value.ToShortDateString
     End Sub
     Private Sub radCD_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radCD.CheckedChanged
 
@@ -287,20 +287,18 @@ Public Class fmAccountJr
         Dim strWhereStr As String
         Dim strFieldName As String
         Dim strCriteria As String
-        Dim mystr As String
-        Dim myStrSquares As String
-        Dim strSeparator As String
+        Dim strMyID As String
+        Dim strFoundRecord As String
 
         strTblName = "Accounts"
         strWhereStr = ""
         strFieldName = "AcctNum"
         strCriteria = txtAccountNum.Text
-        mystr = "FmAccountJr"
-        myStrSquares = ""
+        strMyID = "FmAccountJr"
+        strFoundRecord = ""
 
-        strSeparator = gFieldSeparator
-        myStrSquares = pSearch4Record(strTblName, strWhereStr, strFieldName, strCriteria, mystr)
-        If myStrSquares = "" Then
+        strFoundRecord = pSearch4Record(strTblName, strWhereStr, strFieldName, strCriteria, strMyID)
+        If strFoundRecord = "" Then
             Return False
         Else
             Return True
@@ -315,13 +313,13 @@ Public Class fmAccountJr
             AddingNewBroker("", False)
         End If
     End Sub
-    Private Sub AddingNewBroker(ByVal strAcctNum As String, ByVal BlankCboText As Boolean)
+    Private Sub AddingNewBroker(ByVal strBrokerID As String, ByVal BlankCboText As Boolean)
         Dim fAddingNewBroker As New fmProviderII
 
         'If BlankCboText=True then cboBrokerID' text will be blank, for user to re-enter. Used by
         '   cboBrokerID_Validated event because the one the user entered doesn't exist in
         '       the table.
-        fAddingNewBroker.txtBroker.Text = strAcctNum
+        fAddingNewBroker.txtBroker.Text = strBrokerID
         fAddingNewBroker.ShowDialog()
 
         If needToRefreshAccountDataDisplay = True Then
@@ -337,7 +335,7 @@ Public Class fmAccountJr
 #End Region
 
     Private Sub dtMaturity_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtMaturity.ValueChanged
-        txtMaturity.Text = CStr(dtMaturity.Value.ToShortDateString)
+        txtMaturity.Text = dtMaturity.Value.ToShortDateString
     End Sub
 
     Private Sub lblRemovingAcctHldr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblRemovingAcctHldr.Click

@@ -38,13 +38,11 @@ Public Class fmAcctSetupWizard
     End Sub
 
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
-        Dim nStep As Integer
         ' Step 0 is the first page, so there is nothing to go back to.
         If nJobstep = 0 Then Exit Sub
 
-        nStep = nJobstep - 1
-        nJobstep = nStep
-        Call JobSteps(nStep)
+        nJobstep = nJobstep - 1
+        Call JobSteps(nJobstep)
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
@@ -168,12 +166,12 @@ Public Class fmAcctSetupWizard
         Dim strTbl As String = "Providers"
         Dim strvalues As String = ""
         Dim strFieldList As String
-        Dim FieldNameSeparator As String
+        Dim strValueSeparator As String
         Dim strBrokerType As String
-        Dim stFldValuesSeparatedBy As String
+        Dim strFieldsTypes As String
 
 
-        FieldNameSeparator = gFieldSeparator
+        strValueSeparator = gFieldSeparator
         'Fieldnames are ProviderID, Provider, and Category
         If chkBank.Checked Then
             strBrokerType = "Bank"
@@ -183,12 +181,12 @@ Public Class fmAcctSetupWizard
 
         ' Values go in the order ProviderID, Provider, Category, so the short name from txtBroker
         ' becomes the ProviderID.
-        strvalues = strvalues & EscapeQuotes(txtBroker.Text) & FieldNameSeparator & EscapeQuotes(txtDesc.Text) & FieldNameSeparator & strBrokerType
+        strvalues = strvalues & EscapeQuotes(txtBroker.Text) & strValueSeparator & EscapeQuotes(txtDesc.Text) & strValueSeparator & strBrokerType
         strFieldList = "ProviderID,Provider,Category"
         ' One quote marker for each of the three fields in strFieldList.
-        stFldValuesSeparatedBy = "',','"
+        strFieldsTypes = "',','"
 
-        BrokerEntriesToString = pConstructSQLstr(strFieldList, stFldValuesSeparatedBy, strvalues, strTbl, FieldNameSeparator, "Insert Record")
+        BrokerEntriesToString = pConstructSQLstr(strFieldList, strFieldsTypes, strvalues, strTbl, strValueSeparator, "Insert Record")
 
     End Function
 
@@ -315,7 +313,7 @@ Public Class fmAcctSetupWizard
         Dim strTbl As String = "Accounts"
         Dim strValues As String = ""
         Dim strHolders As String = ""
-        Dim stFldValuesSeparatedBy As String
+        Dim strFieldsTypes As String
         Dim strFieldList As String
         Dim strAcctType As String
         Dim strCategory As String
@@ -323,7 +321,7 @@ Public Class fmAcctSetupWizard
         ' Non-CD accounts are saved with this placeholder maturity; only a CD takes the date the
         ' user entered.
         Dim strMaturity As String = "9/9/9999"
-        Dim FieldNameSeparator As String
+        Dim strValueSeparator As String
         Dim i As Integer
 
         strCategory = "Broker Account"
@@ -361,26 +359,26 @@ Public Class fmAcctSetupWizard
             strHolders = CStr(lstAcctHolders.Items(0))
         End If
 
-        FieldNameSeparator = gFieldSeparator
+        strValueSeparator = gFieldSeparator
         ' The values are joined with gFieldSeparator and must stay in the same order as
         ' strFieldList: 10 entered values followed by five "0.00" amounts, 15 in all.
-        strValues = strValues & EscapeQuotes(txtAccountNum.Text) & FieldNameSeparator & EscapeQuotes(txtAccount.Text) & FieldNameSeparator _
-                & EscapeQuotes(txtAcctDesc.Text) & FieldNameSeparator & EscapeQuotes(cboBrokerID.Text) & FieldNameSeparator
+        strValues = strValues & EscapeQuotes(txtAccountNum.Text) & strValueSeparator & EscapeQuotes(txtAccount.Text) & strValueSeparator _
+                & EscapeQuotes(txtAcctDesc.Text) & strValueSeparator & EscapeQuotes(cboBrokerID.Text) & strValueSeparator
 
-        strValues = strValues & strCategory & FieldNameSeparator & strAcctType & FieldNameSeparator _
-                        & strTaxable & FieldNameSeparator & EscapeQuotes(strHolders) & FieldNameSeparator _
-                        & EscapeQuotes(txtOpendate.Text) & FieldNameSeparator & EscapeQuotes(strMaturity) & FieldNameSeparator
+        strValues = strValues & strCategory & strValueSeparator & strAcctType & strValueSeparator _
+                        & strTaxable & strValueSeparator & EscapeQuotes(strHolders) & strValueSeparator _
+                        & EscapeQuotes(txtOpendate.Text) & strValueSeparator & EscapeQuotes(strMaturity) & strValueSeparator
 
-        strValues = strValues & "0.00" & FieldNameSeparator & "0.00" & FieldNameSeparator & "0.00" _
-                        & FieldNameSeparator & "0.00" & FieldNameSeparator & "0.00"
+        strValues = strValues & "0.00" & strValueSeparator & "0.00" & strValueSeparator & "0.00" _
+                        & strValueSeparator & "0.00" & strValueSeparator & "0.00"
 
         strFieldList = "AcctNum,Account,AcctDesc,BrokerNum,Category,Type,IsTaxableAcct,Holders,OpenDate,Maturity,Investment,Accum_Earnings,Charges,WithDraw,CashBalance"
         ' One comma-separated marker per field, in strFieldList order: a quote for each of the 10
         ' text fields and "!" for each of the five amounts. Adding a field means adding a value
         ' and a marker.
-        stFldValuesSeparatedBy = "',',',',',',',',',',!,!,!,!,!"
+        strFieldsTypes = "',',',',',',',',',',!,!,!,!,!"
 
-        AcctEntriesToString = pConstructSQLstr(strFieldList, stFldValuesSeparatedBy, strValues, strTbl, FieldNameSeparator, "Insert Record")
+        AcctEntriesToString = pConstructSQLstr(strFieldList, strFieldsTypes, strValues, strTbl, strValueSeparator, "Insert Record")
 
     End Function
 
