@@ -27,7 +27,7 @@ Module EarningsConsolidation
     Friend Enum AccountFld
         AccountNum = 0
         BrokerNum = 1
-        isISA = 2
+        isTaxable = 2
         isAutoReinvested = 3
     End Enum
 
@@ -39,21 +39,20 @@ Module EarningsConsolidation
     Public Function pConsolidateExistingEarningRecsOrGetSingleRecord(ByVal sAcctInfo As String) As String
         Dim aData(), aTemp() As String
         Dim j, y As Integer
-        Dim sQuery, sFields, sEarnings, sData, sYTDData, sMyID As String
-        Dim nInterestAcc, nInterestYTD, nDividendAcc, nDividendYTD, nCapGainAcc, nCapGainYTD, nOtherAcc, nOtherYTD, nTL_Earings, nTL_AccumEarnings As Double
+        Dim sQuery, sFields, sEarnings, sData, sYTDData As String
+        Dim nInterestYTD, nDividendYTD, nCapGainYTD, nOtherYTD, nTL_Earnings, nTL_AccumEarnings As Double
         Dim nReInvested, nUnReInvested As Double
         ' The unreinvested earnings of the rows that are not yet the merged row; the merged row's
         ' went into CashBalance when it was merged.
         Dim nUnmergedUnReInvested As Double
-        Dim Accumulate, nTempReInvested As Double
-        Dim lTransactionCtr As Integer
+        Dim nSavedTransactionLimit As Integer
         Dim mAccountNum, sMatchCode, sID As String
         Dim sYear, sAutoReinvested As String
-        Dim sAccumulate, sInterestYTD, sDividendYTD, sCapGainYTD, sOtherYTD, sTL_Earings, sReInvested, sUnReInvested As String
+        Dim sAccumulate, sInterestYTD, sDividendYTD, sCapGainYTD, sOtherYTD, sTL_Earnings, sReInvested, sUnReInvested As String
         'let's start with 1 YTD record only 
         Dim bRecExist As Boolean
         'sEarnings starts with the initial EarningsSummary values; when records exist, they are consolidated and the whole earnings part of the record is rewritten
-        mAccountNum = Split(sAcctInfo, "|")(0)
+        mAccountNum = Split(sAcctInfo, "|")(AccountFld.AccountNum)
         ' Collects the IDs of the old rows as a comma list. It is gathered before the insert, so
         ' the new row's ID is never in it.
         sID = "" 'accumulate keys of all Earnings recs for consolidation and delete after the new 1 YTD record gets inserted
@@ -64,13 +63,13 @@ Module EarningsConsolidation
         'key is the same for both accounts! even if accounts are at different brokers.  the broker is only changed at the account record level and in Transaction.BrokerNum incase the account was transferred to a different broker. 
         sMatchCode = mAccountNum & "EARNINGS" 'key and myID
 
-        sAccumulate = "0.00" : sInterestYTD = "0.00" : sDividendYTD = "0.00" : sCapGainYTD = "0.00" : sOtherYTD = "0.00" : sTL_Earings = "0.00" : sReInvested = "0.00" : sUnReInvested = "0.00"
+        sAccumulate = "0.00" : sInterestYTD = "0.00" : sDividendYTD = "0.00" : sCapGainYTD = "0.00" : sOtherYTD = "0.00" : sTL_Earnings = "0.00" : sReInvested = "0.00" : sUnReInvested = "0.00"
         sID = "" : sAutoReinvested = ""
 
         ' Default tax year, kept only when no existing row supplies one.
-        sYear = Year(Now.ToString())
+        sYear = Year(Now)
         'myID|Interest_YTD|Dividend_YTD|CapGain_YTD|Other_YYTD|TL_Earnings_YTD|ReInvested|UnReInvested|Accum_Earnings|isAutoReinvested
-        sEarnings = sID & "|" & sInterestYTD & "|" & sDividendYTD & "|" & sCapGainYTD & "|" & sOtherYTD & "|" & sTL_Earings & "|" & sReInvested & "|" & sUnReInvested & "|" & sAccumulate & "|" & sAutoReinvested & "|" & sYear
+        sEarnings = sID & "|" & sInterestYTD & "|" & sDividendYTD & "|" & sCapGainYTD & "|" & sOtherYTD & "|" & sTL_Earnings & "|" & sReInvested & "|" & sUnReInvested & "|" & sAccumulate & "|" & sAutoReinvested & "|" & sYear
 
         ' Apostrophes in the account number are doubled so the SQL literal stays closed.
         sYTDData = "Select [ID],[Interest_YTD],[Dividend_YTD],[CapGain_YTD],[Other_YTD],[TL_Earnings_YTD],[ReInvested],[UnReInvested],[Accum_Earnings],[isAutoReinvested],[TaxYear],[MyID] " & "From EarningsSummary Where [AcctNum] = '" & Replace(mAccountNum, "'", "''") & "'"
@@ -92,7 +91,7 @@ Module EarningsConsolidation
                     If j = EarningsSummaryFld.Dividend_YTD Then nDividendYTD = nDividendYTD + aData(j) ''DividendYTD
                     If j = EarningsSummaryFld.CapGain_YTD Then nCapGainYTD = nCapGainYTD + aData(j) 'CapGainYTD
                     If j = EarningsSummaryFld.Other_YTD Then nOtherYTD = nOtherYTD + aData(j) ''OTHER YTD 'OTHER YTD - not used always zero
-                    If j = EarningsSummaryFld.TL_Earnings_YTD Then nTL_Earings = nTL_Earings + aData(j) ''TL_YTD
+                    If j = EarningsSummaryFld.TL_Earnings_YTD Then nTL_Earnings = nTL_Earnings + aData(j) ''TL_YTD
                     If j = EarningsSummaryFld.ReInvested Then nReInvested = nReInvested + aData(j) ''ReInvested
                     If j = EarningsSummaryFld.UnReInvested Then nUnReInvested = nUnReInvested + aData(j) ''UNREINVESTED
                     If j = EarningsSummaryFld.Accum_Earnings Then nTL_AccumEarnings = nTL_AccumEarnings + aData(j) ''ACCUMEARNINGS
@@ -111,18 +110,18 @@ Module EarningsConsolidation
             sDividendYTD = Format(nDividendYTD, "0.00")
             sCapGainYTD = Format(nCapGainYTD, "0.00")
             sOtherYTD = Format(nOtherYTD, "0.00")
-            sTL_Earings = Format(nTL_Earings, "0.00")
+            sTL_Earnings = Format(nTL_Earnings, "0.00")
             sReInvested = Format(nReInvested, "0.00")
             sUnReInvested = Format(nUnReInvested, "0.00")
             sAccumulate = Format(nTL_AccumEarnings, "0.00")
 
-            sEarnings = sID & "|" & sInterestYTD & "|" & sDividendYTD & "|" & sCapGainYTD & "|" & sOtherYTD & "|" & sTL_Earings & "|" & sReInvested & "|" & sUnReInvested & "|" & sAccumulate & "|" & sAutoReinvested & "|" & sYear
+            sEarnings = sID & "|" & sInterestYTD & "|" & sDividendYTD & "|" & sCapGainYTD & "|" & sOtherYTD & "|" & sTL_Earnings & "|" & sReInvested & "|" & sUnReInvested & "|" & sAccumulate & "|" & sAutoReinvested & "|" & sYear
         End If
 
         sQuery = FillEarningsSummaryStr(sEarnings, sAcctInfo)
 
         ' The current limit is saved here and restored after the insert, update and delete.
-        lTransactionCtr = InvestMain.gTransactionLimit
+        nSavedTransactionLimit = InvestMain.gTransactionLimit
         InvestMain.gTransactionLimit = InvestMain.gTransactionRecCnts + 10
         ' A failed insert clears bRecExist, so the cash balance is left alone and the old rows are
         ' kept.
@@ -142,7 +141,7 @@ Module EarningsConsolidation
             End If
         End If
 
-        InvestMain.gTransactionLimit = lTransactionCtr
+        InvestMain.gTransactionLimit = nSavedTransactionLimit
         ' Looks the merged row up by the same account-plus-EARNINGS key the insert used as MyID.
         sQuery = "" : sData = InvestMain.pSearch4Record("EarningsSummary", sQuery, "myID", sMatchCode, "Consolidation")
 
@@ -157,27 +156,23 @@ Module EarningsConsolidation
     ''' </summary>
     Private Function FillEarningsSummaryStr(ByVal sEarnings As String, ByVal sAccountInfo As String) As String
         Dim aAccountInfo(), aTemp() As String
-        Dim sMyID, sMatchCode As String
-        Dim sAccountNum, sBroker, sSymb, sYear, sISA As String
+        Dim sMatchCode As String
+        Dim sAccountNum, sBroker, sYear, sIsTaxable As String
         Dim sQuery, sTemp As String
-        Dim sClose As String
 
         aAccountInfo = Split(sAccountInfo, "|")
         sAccountNum = aAccountInfo(AccountFld.AccountNum)
         sBroker = aAccountInfo(AccountFld.BrokerNum)
-        sISA = aAccountInfo(AccountFld.isISA)
+        sIsTaxable = aAccountInfo(AccountFld.isTaxable)
 
-        sSymb = ""
         sMatchCode = sAccountNum & "EARNINGS" 'key for Earnings record and myID must be the same. here, it is myID
-        sClose = ""
         sQuery = ""
         sTemp = ""
 
         'gettins ID
         'close the SELECT statement and have VALUES in INSERT
 
-        sMyID = sMatchCode & ""
-        Dim sAccumInterest, sInterest, sDividend, sCapGain, sOther, sTL_Earnings, sReInvested, sUnReInvested, sAccumEarnings, sAutoReinvested As String
+        Dim sInterest, sDividend, sCapGain, sOther, sTL_Earnings, sReInvested, sUnReInvested, sAccumEarnings, sAutoReinvested As String
 
         aTemp = Split(sEarnings, "|")
 
@@ -195,8 +190,8 @@ Module EarningsConsolidation
         sYear = aTemp(EarningsSummaryFld.TaxYear)
 
         sQuery = "INSERT INTO EarningsSummary([Symbol],[MyID],[Desc],[AcctNum],[BrokerNum],[Interest_YTD],[Dividend_YTD],[CapGain_YTD],[Other_YTD],[TL_Earnings_YTD],[ReInvested],[UnReInvested],[Accum_Earnings],[isTaxable],[isAutoReinvested],[TaxYear]) VALUES("
-        ' The isTaxable column receives the account's isISA field.
-        sTemp = "'" & "EARNINGS" & "','" & Replace(sMyID, "'", "''") & "','" & "Earnings" & "','" & Replace(sAccountNum, "'", "''") & "','" & Replace(sBroker, "'", "''") & "','" & sInterest & "','" & sDividend & "','" & sCapGain & "','" & sOther & "','" & sTL_Earnings & "','" & sReInvested & "','" & sUnReInvested & "','" & sAccumEarnings & "','" & Replace(sISA, "'", "''") & "','" & sAutoReinvested & "','" & sYear & "')"
+        ' The isTaxable column receives the account's taxable field.
+        sTemp = "'" & "EARNINGS" & "','" & Replace(sMatchCode, "'", "''") & "','" & "Earnings" & "','" & Replace(sAccountNum, "'", "''") & "','" & Replace(sBroker, "'", "''") & "','" & sInterest & "','" & sDividend & "','" & sCapGain & "','" & sOther & "','" & sTL_Earnings & "','" & sReInvested & "','" & sUnReInvested & "','" & sAccumEarnings & "','" & Replace(sIsTaxable, "'", "''") & "','" & sAutoReinvested & "','" & sYear & "')"
 
         FillEarningsSummaryStr = sQuery & sTemp
 

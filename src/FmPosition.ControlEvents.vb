@@ -173,7 +173,7 @@ Partial Public Class FmPosition
         End If
     End Sub
 
-    Private Sub DateTimePicker2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtTransactionDt.ValueChanged
+    Private Sub dtTransactionDt_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtTransactionDt.ValueChanged
         txtTransactionDt.Text = dtTransactionDt.Value.ToShortDateString
 
     End Sub
@@ -613,7 +613,6 @@ Partial Public Class FmPosition
     ''' </summary>
     Private Sub CalcGainLoss(strCaller As Object)
         Dim gainPct As Double
-        Dim blueColor = New System.Drawing.Color
 
         If IsNumeric(txtMarketValue.Text) And IsNumeric(txtCost.Text) Then
 
@@ -633,8 +632,8 @@ Partial Public Class FmPosition
 
             If CDbl(txtGainLoss.Text) >= 0 Then
                 lblGainLoss.Text = "Gain" & " (" & CStr(gainPct) & ")"
-                txtGainLoss.BackColor = blueColor
-                lblGainLoss.BackColor = blueColor
+                txtGainLoss.BackColor = Color.Empty
+                lblGainLoss.BackColor = Color.Empty
             Else
                 txtGainLoss.Text = Format(CDbl(txtGainLoss.Text) * -1, "0.00")
                 gainPct = gainPct * -1

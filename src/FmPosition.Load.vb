@@ -42,13 +42,13 @@ Partial Public Class FmPosition
         Dim CriteriaClause As String = ""
         Dim FldName As String = "Symbol"
         Dim FldValue As String = cboSymbol.Text
-        Dim differentCriteriaClause As String = "" 'by def: criteriaClause = Select * from...; when no need to change it/them
+        Dim FormWhoCallme As String = ""
         Dim Separator As String = gFieldSeparator
 
         ' Single quotes are doubled so an account number containing an apostrophe cannot end the
         ' SQL string literal early.
         CriteriaClause = "Select * From " & TableName & " where [AcctNum] = '" & Replace(txtAcctNum.Text, "'", "''") & "'"
-        returnedpSearch4RecordValue = pSearch4Record(TableName, CriteriaClause, FldName, FldValue, differentCriteriaClause)
+        returnedpSearch4RecordValue = pSearch4Record(TableName, CriteriaClause, FldName, FldValue, FormWhoCallme)
 
         ' An empty return means this account holds no position in the symbol.
         If returnedpSearch4RecordValue = "" Then
@@ -63,7 +63,7 @@ Partial Public Class FmPosition
             If grpProfile.Text.Length > 8 Then  'don't wipe out profile name
                 txtDesc.Text = Mid(grpProfile.Text, 10, 30)
             End If
-            differentCriteriaClause = "FmPosition-NotDGV"
+            FormWhoCallme = "FmPosition-NotDGV"
             gPositionType = "Long"
         Else
             FillFmPositionBoxes(returnedpSearch4RecordValue, Separator, "NoNeed")

@@ -378,16 +378,9 @@ Partial Public Class FmPosition
 
         Private Sub ToUpdatePositionsTbl()
 
-            Dim bCanDeleteStockProfile As Boolean = True
             Dim strBtnLabel As String = btnUpdate.Text
             Dim strMySQL As String = ""
             Dim dBalance As Double
-            Dim sCallingSub As String
-            Dim sSymbol As String
-
-            Dim sDelimiter As String = gFieldSeparator
-            sCallingSub = "FmPositions:Update"
-            bCanDeleteStockProfile = True
 
             ' The unsold share count decides the outcome. A positive count saves or updates the
             ' row, zero deletes the row, and a negative count only shows a message. The caller
@@ -418,11 +411,7 @@ Partial Public Class FmPosition
                 strMySQL = ""
 
                 strMySQL = "delete from " & "Positions" & " where [ID]IN (" & intID & ")"
-                Dim argstrCallingSub As String = "Delete"
-
-                Dim dsSub1 As System.Data.DataSet
-                dsSub1 = pDeleteRecOrReturnDataSet(strMySQL, "Positions", argstrCallingSub)
-                dsSub1 = Nothing
+                pDeleteRecOrReturnDataSet(strMySQL, "Positions", "Delete")
 
             End If
 

@@ -162,10 +162,8 @@ Partial Public Class FmPosition
     End Sub
 
     Private Sub ValidateSellEntries()
-        Dim IsValidatePassed As Boolean
-
         ' Only the side effects are kept: the highlighted fields and the computed amounts.
-        IsValidatePassed = ValidateInputAndCalculateNetPL()
+        ValidateInputAndCalculateNetPL()
 
     End Sub
 
@@ -401,8 +399,6 @@ Partial Public Class FmPosition
     ''' early exit returns False.
     ''' </summary>
     Private Function ValidateMainForm() As Boolean
-        Dim ReturnValue As Boolean = False
-
         If cboSymbol.Text = "" Then
             cboSymbol.BackColor = Color.Yellow
             cboSymbol.Focus()
@@ -480,8 +476,7 @@ Partial Public Class FmPosition
 
 
         End Select
-        ReturnValue = True
-        ValidateMainForm = ReturnValue
+        ValidateMainForm = True
     End Function
 
 #End Region
