@@ -1,4 +1,3 @@
-Imports System.Diagnostics.Debug
 Imports System.Math
 
 ''' <summary>
@@ -262,11 +261,9 @@ Public Class FmIncomeReInvest
 
     Private Sub btnCalculate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculate.Click
         'Make sure there is no blank fields in the txtAmt return, txtShares, and txtSharePrice boxes
-        Dim bln As Boolean
         Dim counter As Integer = 0
         If Not IsNumeric(txtAmt.Text) Then txtAmt.BackColor = Color.Yellow : counter += 1
-        bln = ValidateEarningsSummaryEntries()
-        If Not bln Then counter += 1
+        If Not ValidateEarningsSummaryEntries() Then counter += 1
         If cboType.Text = "ReInvested" Then
             If Not IsNumeric(txtShrPrice.Text) Then
                 txtShrPrice.BackColor = Color.Yellow : counter += 1
@@ -451,7 +448,7 @@ Public Class FmIncomeReInvest
     End Sub
 
     Private Sub DateTimePicker1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTimePicker1.ValueChanged
-        txtDate.Text = CStr(DateTimePicker1.Value.ToShortDateString)
+        txtDate.Text = DateTimePicker1.Value.ToShortDateString
     End Sub
 
     Private Sub cboType_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboType.MouseHover
@@ -565,11 +562,11 @@ Public Class FmIncomeReInvest
         Dim strSqlFields As String
         Dim strSqlValues As String
         Dim strCategory As String = "Earnings" '2011/03/05: default value is 'Earnings'
-        Dim dblFee As String
+        Dim strFee As String
         Dim strSubCat As String = ""
-        dblFee = "0.00"
+        strFee = "0.00"
         Dim strAction As String = "", strUnit As String = ""
-        Dim dblUnitPrice As String = "1.000", dblQty As String = "0.000"
+        Dim strUnitPrice As String = "1.000", strQty As String = "0.000"
         strAction = ""
         ' Reinvestments are recorded in shares with the entered price and chosen category; other
         ' types are recorded in dollars, with quantity equal to the amount, a unit price of 1.000
@@ -577,14 +574,14 @@ Public Class FmIncomeReInvest
         If cboType.Text = "ReInvested" Then
             strAction = "ReInvested"
             strUnit = "Share"
-            dblQty = txtShares.Text
-            dblUnitPrice = txtShrPrice.Text
+            strQty = txtShares.Text
+            strUnitPrice = txtShrPrice.Text
             strCategory = cboCategory.Text '2011/03/05
             strSubCat = cboSubCat.Text
         Else
             strAction = "Earned"
             strUnit = "Dollar"
-            dblQty = txtAmt.Text
+            strQty = txtAmt.Text
             strSubCat = cboType.Text '2011/03/05
             ' Foreign tax keeps unit Dollar but gets its own action.
             If cboType.Text = "Foreign Tax Paid" Then strAction = "Foreign Tax"
@@ -595,8 +592,8 @@ Public Class FmIncomeReInvest
         "[Symbol],[TransactionDesc],[Category],[Type],[Action],[TransactionDate],[Unit],[UnitPrice],[Quantity],[NetAmount],[Fee],[AcctNum],[BrokerNum],[isTaxable])"
 
         strSqlValues = " VALUES(" & _
-        "'" & SqlText(cboSymbol.Text) & "','" & SqlText(lblTransactionDesc.Text) & "','" & SqlText(strCategory) & "','" & SqlText(cboType.Text) & "','" & strAction & "','" & SqlText(txtDate.Text) & "','" & strUnit & "','" & dblUnitPrice & "','" & _
-        dblQty & "','" & txtAmt.Text & "','" & dblFee & "','" & SqlText(cboAcctNum.Text) & "','" & SqlText(txtBrokerNum.Text) & "','" & SqlText(txtIsTaxable.Text) & "')"
+        "'" & SqlText(cboSymbol.Text) & "','" & SqlText(lblTransactionDesc.Text) & "','" & SqlText(strCategory) & "','" & SqlText(cboType.Text) & "','" & strAction & "','" & SqlText(txtDate.Text) & "','" & strUnit & "','" & strUnitPrice & "','" & _
+        strQty & "','" & txtAmt.Text & "','" & strFee & "','" & SqlText(cboAcctNum.Text) & "','" & SqlText(txtBrokerNum.Text) & "','" & SqlText(txtIsTaxable.Text) & "')"
 
         Return strSqlFields & strSqlValues
     End Function
@@ -624,11 +621,11 @@ Public Class FmIncomeReInvest
         Dim intYArrayLength As Integer
         Dim iRow As Integer  'index for the first dimension of the array
         Dim iCol As Integer  'index for the second dimension of the array
-        Dim strSrchArg As String
+        Dim strSql As String
 
         ' One summary row per account: MyID is the upper-cased account number followed by
         ' EARNINGS.
-        strSrchArg = "Select * From EarningsSummary Where [MyID] = '" & SqlText(cboAcctNum.Text.ToUpper) & "EARNINGS'"
+        strSql = "Select * From EarningsSummary Where [MyID] = '" & SqlText(cboAcctNum.Text.ToUpper) & "EARNINGS'"
 
         'This is a 2 Dim array, with 8 pairs of data [this is array of the number of fields to be summed]
         ReDim SumArgu(7, 1)
@@ -642,7 +639,7 @@ Public Class FmIncomeReInvest
         SumArgu(5, 0) = "ReInvested" : SumArgu(5, 1) = SumOfReInvested
         SumArgu(6, 0) = "UnReInvested" : SumArgu(6, 1) = SumOfUnReInvested
         SumArgu(7, 0) = "Accum_Earnings" : SumArgu(7, 1) = SumOfAccumEarnings
-        pLoopthroughTblReturnsSumOfFields("EarningsSummary", strSrchArg, SumArgu, "GetSums")
+        pLoopthroughTblReturnsSumOfFields("EarningsSummary", strSql, SumArgu, "GetSums")
 
         intXarraylength = SumArgu.GetLength(0) - 1
         intYArrayLength = SumArgu.GetLength(1) - 1
@@ -691,26 +688,24 @@ Public Class FmIncomeReInvest
 
         Dim strSql As String = ""
         Dim sArray(1, 1) As Object
-        Dim iValue1 As Double
-        Dim iValue2 As Double
-        Dim cValue1 As String
-        Dim cValue2 As String
+        Dim dblAccumEarnings As Double
+        Dim dblCashBalance As Double
+        Dim strAccumEarnings As String
+        Dim strCashBalance As String
         Dim strSqlStr As String = "Select * From Accounts Where [AcctNum] = '" & SqlText(cboAcctNum.Text) & "'"
         ' Account cash balance and accumulated earnings get the pending deltas: a cash balance of
         ' 500.00 with 100.00 reinvested and 20.00 of dividends becomes 420.00.
         sArray(0, 0) = "CashBalance" : sArray(0, 1) = SumOfCashFrmEarnings
         sArray(1, 0) = "Accum_Earnings" : sArray(1, 1) = SumOfAccumEarnings
         pLoopthroughTblReturnsSumOfFields("Accounts", strSqlStr, sArray, "GetSums")
-        ' Slot 1 is Accum_Earnings and slot 0 CashBalance, matching cValue1 and cValue2 in the
-        ' UPDATE below.
-        iValue1 = CDbl(sArray(1, 1))
-        iValue2 = CDbl(sArray(0, 1))
+        dblAccumEarnings = CDbl(sArray(1, 1))
+        dblCashBalance = CDbl(sArray(0, 1))
 
-        cValue1 = Format(iValue1, "0.00")
-        cValue2 = Format(iValue2, "0.00")
+        strAccumEarnings = Format(dblAccumEarnings, "0.00")
+        strCashBalance = Format(dblCashBalance, "0.00")
 
 
-        strSql = "UPDATE Accounts SET [Accum_Earnings]='" & cValue1 & "',[CashBalance]='" & cValue2 & "'"
+        strSql = "UPDATE Accounts SET [Accum_Earnings]='" & strAccumEarnings & "',[CashBalance]='" & strCashBalance & "'"
 
         Return strSql
     End Function
@@ -779,27 +774,24 @@ Public Class FmIncomeReInvest
     Private Sub toUpdatePositionTable()
         'This subroutine does not require "looping through" the Positions Tbl 
         Dim strSql As String
-        Dim strSrchFld As String, strSrchArg As String, strSrchFunc As String, strPosRecID As String
+        Dim strPosRecord As String
         Dim tmpfields() As String
         Dim intPosRecID As Integer = 999999
         Dim isNewRecord As Boolean = False
         Dim strDesc As String = ""
         strSql = ""
-        strSrchFld = ""
-        strSrchArg = ""
-        strSrchFunc = ""
-        strPosRecID = ""
+        strPosRecord = ""
         strDesc = ""
 
         ' Only the account's Long position for this symbol takes reinvested shares; with none
         ' found a new Long row is inserted.
         strSql = "Select * From Positions Where [AcctNum] ='" & SqlText(cboAcctNum.Text) & "' And [Symbol] = '" & SqlText(cboSymbol.Text) & "' And [PositionType] = 'Long'"
 
-        strPosRecID = pSearch4Record("positions", strSql, "Symbol", cboSymbol.Text, "FmIncomeReInvest:Cal")
+        strPosRecord = pSearch4Record("positions", strSql, "Symbol", cboSymbol.Text, "FmIncomeReInvest:Cal")
 
-        If strPosRecID <> "" Then
+        If strPosRecord <> "" Then
             ' a record is found, so use the record ID to update record
-            tmpfields = Split(strPosRecID, gFieldSeparator)
+            tmpfields = Split(strPosRecord, gFieldSeparator)
             ' Field 0 of the found record is its ID and field 2 its Desc.
             intPosRecID = CInt(tmpfields(0))
             strDesc = tmpfields(2)
@@ -829,7 +821,7 @@ Public Class FmIncomeReInvest
             Dim strExistingPosRecStr As String = ""
             Dim strExistPosArray() As String
 
-            Dim newPositionDesc As String = ""
+            Dim newPurchPrice As String = ""
             Dim newPurch_QTY As String = ""
             Dim newBalance As String = ""
             Dim newMktValue As String = ""
@@ -842,14 +834,12 @@ Public Class FmIncomeReInvest
             strExistingPosRecStr = AddToExistingPosition4EarningsReInvested(intRecID)
 
             strExistPosArray = Split(strExistingPosRecStr, gFieldSeparator)
-            ' newPositionDesc takes index 0, the new weighted purchase price, and the UPDATE below
-            ' writes it to Purchase_Price.
-            newPositionDesc = strExistPosArray(0)
+            newPurchPrice = strExistPosArray(0)
             newPurch_QTY = strExistPosArray(1)
             newBalance = strExistPosArray(2)
             newMktValue = strExistPosArray(4)
 
-            strPsition = "UPDATE Positions SET [Desc]='" & SqlText(strPositionDesc) & "',[Purchase_Price]='" & newPositionDesc & "',[Purchased_QTY]='" & newPurch_QTY & "',[Balance]='" & _
+            strPsition = "UPDATE Positions SET [Desc]='" & SqlText(strPositionDesc) & "',[Purchase_Price]='" & newPurchPrice & "',[Purchased_QTY]='" & newPurch_QTY & "',[Balance]='" & _
             newBalance & "',[Market_Value]='" & newMktValue & "'"
 
         Else ' new record
@@ -861,12 +851,11 @@ Public Class FmIncomeReInvest
             Dim strConvRoundedPrice As String
             Dim strConvShares As String
             Dim strSqlFields As String
-            Dim strField4SethdrValues() As String
 
             dblRoundedAmt = Round(dblAmt, 2)
             ' Price per share of the reinvested lot, e.g. 60.00 for 5.000 shares gives 12.000;
             ' this path runs only when needToSavePosition was set by a ReInvested calculation.
-            dblRoundedPrice = Round(CDbl(dblAmt / dblShares), 3)
+            dblRoundedPrice = Round(dblAmt / dblShares, 3)
             strConvRoundedAmt = Format(dblRoundedAmt, "0.00")
             strConvRoundedPrice = Format(dblRoundedPrice, "0.000")
             strConvShares = Format(dblShares, "0.000")
@@ -877,9 +866,11 @@ Public Class FmIncomeReInvest
             ' New lot: Purchased_QTY and Balance both start at the reinvested shares, Quote_Price
             ' at the purchase price and Market_Value at the amount paid; U_price4BuyBack gets the
             ' rounded price without the "0.000" format.
-            strField4SethdrValues = New String() {strSqlFields, " VALUES('", SqlText(cboSymbol.Text), "','", SqlText(txDesc), "','", SqlText(txtDate.Text), "','Share','", strConvRoundedPrice, "','", strConvShares, "','", strConvShares, "','", strConvRoundedPrice, "','", strConvRoundedAmt, "','", SqlText(cboAcctNum.Text), "','", SqlText(txtBrokerNum.Text), "','", SqlText(txtIsTaxable.Text), "','Long','", dblRoundedPrice, "')"}
-
-            strSqlFields = String.Concat(strField4SethdrValues)
+            strSqlFields = strSqlFields & " VALUES('" & SqlText(cboSymbol.Text) & "','" & SqlText(txDesc) & "','" & _
+            SqlText(txtDate.Text) & "','Share','" & strConvRoundedPrice & "','" & strConvShares & "','" & _
+            strConvShares & "','" & strConvRoundedPrice & "','" & strConvRoundedAmt & "','" & _
+            SqlText(cboAcctNum.Text) & "','" & SqlText(txtBrokerNum.Text) & "','" & _
+            SqlText(txtIsTaxable.Text) & "','Long','" & dblRoundedPrice & "')"
 
             strPsition = strSqlFields
         End If
@@ -893,7 +884,6 @@ Public Class FmIncomeReInvest
         Dim dblNewShares As Double
         Dim dblNewAmt As Double
         Dim newWeightedPurchPric As Double
-        Dim exPurshPriceTimesQty As Double
         Dim exPurchQty As Double
         Dim exPurchPrice As Double
         Dim exBalance As Double
@@ -901,7 +891,6 @@ Public Class FmIncomeReInvest
         Dim newBalance As Double
         Dim newPurchQty As Double
         Dim newPurchPrice As Double
-        Dim newQuotePrice As Double
         Dim newMktValue As Double
 
         Dim strNewPosDetails As String
@@ -919,7 +908,6 @@ Public Class FmIncomeReInvest
             Return ""
         End Try
 
-        ' re-constructed by copying code from void LoopthroughTblReturnsSumOfField()
         Dim SumArgu(,) As Object
         ReDim SumArgu(3, 1)
         SumArgu(0, 0) = "Balance" : SumArgu(0, 1) = 0
@@ -941,7 +929,7 @@ Public Class FmIncomeReInvest
         ' Weighted average over the held balance, not over the purchased quantity: 100 shares held
         ' at 10.000 plus 5 new shares bought for 60.00 gives (10.000 * 100 + 60.00) / 105 =
         ' 10.095.
-        newWeightedPurchPric = CDbl(((exPurchPrice * exBalance) + dblNewAmt) / unRoundedBalance)
+        newWeightedPurchPric = ((exPurchPrice * exBalance) + dblNewAmt) / unRoundedBalance
 
         ' Market value uses the stored quote price on the new unrounded balance, e.g. 105 shares
         ' at a quote of 11.00 gives 1155.00.
@@ -1270,7 +1258,7 @@ Public Class FmIncomeReInvest
         End If
     End Sub
 
-    Private Sub txtDivident_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDividend.TextChanged
+    Private Sub txtDividend_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDividend.TextChanged
         If IsNumeric(txtDividend.Text) Then
             txtDividend.Text = Format(CDbl(txtDividend.Text), "0.00")
         End If
