@@ -11,15 +11,14 @@ Public Class FmInvestmentObjectProfile
     ''' The four fields from here carry state across the UserDeletingRow calls of one multi-row
     ''' delete. They are reset when that batch ends.
     ''' </summary>
-    Dim gIfDelDgvRowOK As New Boolean
+    Dim gIfDelDgvRowOK As Boolean = False
     Dim gRecIdToMatch As String = ""
     Dim TLRowsToDel As Integer = 0
     Dim InNings As Integer = 0
     ''' <summary>
-    ''' The second of the minute at which the symbol box is enabled again. The For loops that
-    ''' declare their own n shadow this field and leave it unchanged.
+    ''' The second of the minute at which the symbol box is enabled again.
     ''' </summary>
-    Dim n As Integer = 0
+    Dim intEnableSymbolSecond As Integer = 0
 
     Private Sub FmInvestmentObjectProfile_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -39,9 +38,9 @@ Public Class FmInvestmentObjectProfile
         ' The symbol box stays disabled for about four seconds, which gives the quote request sent
         ' by loopThroughPositionsTblAndGetSymbols time to load before the first selection reads
         ' it. For example, a load at second 57 gives 61, which wraps to 2.
-        n = Now.Second + 4
-        If n > 59 Then
-            n = n - 59
+        intEnableSymbolSecond = Now.Second + 4
+        If intEnableSymbolSecond > 59 Then
+            intEnableSymbolSecond = intEnableSymbolSecond - 59
         End If
         ' Timer1 keeps its default interval, so it ticks several times a second and each second
         ' value is normally seen.
@@ -52,7 +51,7 @@ Public Class FmInvestmentObjectProfile
     Private Sub FillSybolCombolBox()
         'This proc will populate the combo box's drop-down list with all the symbols from the position table so that
         'the user can choose from the list. That renders an easy lookup.
-        Dim strFruitSymbols As String
+        Dim strSymbols As String
 
         Dim tblText As String = "Profiles"
         Dim strfilter As String = ""
@@ -61,10 +60,10 @@ Public Class FmInvestmentObjectProfile
 
         ' Symbols come back joined by |. Splitting an empty result gives one empty string, so an
         ' empty table still adds one blank entry after *.
-        strFruitSymbols = pLoopthroughTblReturnsSglField(tblText, strfilter, strFld, CallForm)
+        strSymbols = pLoopthroughTblReturnsSglField(tblText, strfilter, strFld, CallForm)
         ' Choosing * shows every profile in the grid instead of loading a single symbol.
         cboSymbol.Items.Add("*")
-        cboSymbol.Items.AddRange(Split(strFruitSymbols, "|"))
+        cboSymbol.Items.AddRange(Split(strSymbols, "|"))
     End Sub
 
     Private Sub SearchIfSymbolOnFile()
@@ -76,7 +75,6 @@ Public Class FmInvestmentObjectProfile
         Dim strCallForm As String = "FmInvestmentObjectProfile:Search4Symbol"
         Dim returnString As String = ""
         Dim strDelimiter As String = gFieldSeparator   'Delimiter
-        Dim strID As String = ""
 
         returnString = pSearch4Record(tblText, strfilter, fldSymbol, fldValue, strCallForm)
 
@@ -521,10 +519,9 @@ gotoNextMember:
     ''' one pass. The current price must be numeric and at least 0.01; the other numbers only have
     ''' to be numeric, so 0.00 is accepted for them.
     ''' </summary>
-    Private Function validateMe() As String
+    Private Function validateMe() As Boolean
         'This will validate the controls on the main form. If anyone on it is empty the pointer will move to it
         'Except the AcctNo box
-        Dim notPopulatedCntrCtr As String = ""
         Dim cntr As Integer = 0
 
         If cboSymbol.Text = "" Then
@@ -896,7 +893,6 @@ gotoNextMember:
         sText = sText.ToLower
 
         If sText <> "" And (sText.Contains("<pre>") = True) And sText.Contains("</pre>") Then
-            sText = LCase(sText)
             sText = Mid(sText, InStr(sText, "<pre>") + 5)
             ' Requires a </pre> after <pre>. The + 5 above skips the five characters of <pre>.
             sText = Strings.Left(sText, (InStr(sText, "</pre>") - 1))
@@ -998,7 +994,6 @@ gotoNextMember:
         If ValidQuoteArray <> "" Then
             Dim NonNumFields As String = "s,s,s,s,s,s,s,s"
             Dim sFields As String = "Symbol,CUR_Price,PE_T12,PE_Next_Yr,Fifty2_Wk_Lo,Fifty2_Wk_Hi,PEG,Last_Update"
-            Dim strCriteria As String = ""
             Dim passReturnValue As String = pUpdateRecordUsingStringFieldName("Profiles", NonNumFields, _
                                                        sFields, ValidQuoteArray, "|", ",", "MultiRow")
         End If
@@ -1020,7 +1015,7 @@ gotoNextMember:
         'This proc will replace the value of the <Beg Yr price> field with the value of the 
         'Current Price field for the same stock symbol. It's meant to be run at the last day of the Year
 
-        Dim msgRet As Integer = 7   '"7" means value "false"
+        Dim msgRet As Integer = MsgBoxResult.No
         Dim strMsg As String = ""
         strMsg &= "This procedure will replace the value of the <Beg Yr price> field with the "
         strMsg &= "value of the <Current Price> field for the same stock symbol. It's meant to "
@@ -1227,7 +1222,7 @@ gotoNextMember:
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         'This tick event is going to catch every seconds. The Main form's ticking event is going to catch
         'every minute.
-        If Now.Second = n Then  '2. grant the ok for the user to choose symbol
+        If Now.Second = intEnableSymbolSecond Then  '2. grant the ok for the user to choose symbol
             cboSymbol.Enabled = True
             lblStatus.Text = "Ready"
             rePositionLblStatus()
