@@ -23,8 +23,6 @@ Module InvestMain
     Public Function pSearch4Record(ByVal strTblName As String, ByVal strSQL As String, ByVal strSearchField As String, _
                                    ByVal strSearchMe As String, ByVal strMyID As String) As String
         '---------------------------------------------------------------------------------------------------------------------------
-        Dim rtXValue As String
-        rtXValue = ""
         Dim i As Integer
         Dim sExtractFields As String = ""
         Try
@@ -43,14 +41,12 @@ Module InvestMain
             cnn.Open(strConn)
             rst.Open(strSQLstatement1, cnn, 3, 1)
             If strMyID = "RecordCntOnly" Then
-                rtXValue = rst.RecordCount
-                Return rtXValue
+                Return rst.RecordCount
             Else
                 If rst.RecordCount <> 0 Then rst.MoveFirst()
                 rst.Find(strSearchField & "=" & "'" & Replace(strSearchMe, "'", "''") & "'", , 1, 1)
                 If rst.EOF Then
-                    rtXValue = ""
-                    Return rtXValue
+                    Return ""
                 End If
                 For i = 0 To rst.Fields.Count - 1
                     sExtractFields = sExtractFields & rst.Fields(i).Value & gFieldSeparator
@@ -65,9 +61,9 @@ Module InvestMain
     '---------------------------------------------------------------------------
     Public Function pLoopthroughTblReturnsSglField(ByVal strTblName As String, ByVal strSQL As String, ByVal strFieldToReturn As String, ByVal strMyID As String) As String
         '---------------------------------------------------------------------------------------------------------
-        Dim rtXValue, sLoopFieldValue As String    '''use to collect data from 'strFieldToReturn'
+        Dim rtValue, sLoopFieldValue As String    '''use to collect data from 'strFieldToReturn'
         sLoopFieldValue = ""
-        rtXValue = "|"
+        rtValue = "|"
         Try
             Dim cnn As New ADODB.Connection
             Dim rst As New ADODB.Recordset
@@ -86,17 +82,17 @@ Module InvestMain
             rst.MoveFirst()
             While Not rst.EOF
                 sLoopFieldValue = rst.Fields(strFieldToReturn).Value
-                If Not rtXValue.ToUpper.Contains("|" & sLoopFieldValue.ToUpper & "|") Then
-                    rtXValue = rtXValue & sLoopFieldValue & "|"
+                If Not rtValue.ToUpper.Contains("|" & sLoopFieldValue.ToUpper & "|") Then
+                    rtValue = rtValue & sLoopFieldValue & "|"
                 End If
                 rst.MoveNext()
             End While
-            If rtXValue.EndsWith("|") Then rtXValue = rtXValue.TrimEnd("|")
-            If rtXValue.StartsWith("|") Then rtXValue = rtXValue.TrimStart("|")
+            If rtValue.EndsWith("|") Then rtValue = rtValue.TrimEnd("|")
+            If rtValue.StartsWith("|") Then rtValue = rtValue.TrimStart("|")
         Catch ex As Exception
             MsgBox("pLoopthroughTblReturnsSglField: " & ex.Message)
         End Try
-        Return rtXValue
+        Return rtValue
     End Function
     '-----------------------------------------------------------------------------------------------------------
     Public Function pLoopthroughTblReturnsSumOfFields(ByVal strTblName As String, ByVal strSQL As String, _
@@ -136,7 +132,7 @@ Module InvestMain
     Public Function pLoopthroughTblAndReplaceFieldsValue(ByVal strTblName As String, ByVal strSQL As String, _
                                                       ByRef arrFieldsToChange As Array, ByVal strMyID As String) As String
         '''' Loop through the entire table and apply the arithmetic operation to numeric field values. '''''
-        Dim sFdValue, sOpr, sReplaceWithValue, sRTMsg, sSQLstatement1, sTemp, sResultValue As String
+        Dim sFdValue, sOpr, sReplaceWithValue, sSQLstatement1, sTemp, sResultValue As String
         sFdValue = ""
         sOpr = ""
         sReplaceWithValue = ""
@@ -170,9 +166,9 @@ Module InvestMain
                     If (IsNumeric(sFdValue) And IsNumeric(sReplaceWithValue)) Then '' only act on fields that are numeric
                         Select Case sOpr
                             Case "+"
-                                sResult = 0 + CDbl(sFdValue) + CDbl(sReplaceWithValue)
+                                sResult = CDbl(sFdValue) + CDbl(sReplaceWithValue)
                             Case "-"
-                                sResult = CDbl(sFdValue) - CDbl(sReplaceWithValue) - 0
+                                sResult = CDbl(sFdValue) - CDbl(sReplaceWithValue)
                             Case "*"
                                 sResult = CDbl(sFdValue) * CDbl(sReplaceWithValue)
                             Case "/"
@@ -180,7 +176,7 @@ Module InvestMain
                             Case "="
                                 sResult = CDbl(sReplaceWithValue)
                         End Select
-                        sResultValue = Format(CDbl(sResult), "0.00")
+                        sResultValue = Format(sResult, "0.00")
                         rst.Fields(arrFieldsToChange(i, 0)).Value = sResultValue
                         bToUpdate = True
                         sFdValue = ""
@@ -207,7 +203,7 @@ Module InvestMain
     Public Function pLoopthroughTblAndModifyStringFields(ByVal strTblName As String, ByVal strSQL As String, _
                                                       ByRef arrFieldsToChange As Array, ByVal strMyID As String) As String
         '''' Modify string 'strfieldName' with the value of 'ReplaceValue in the 'strOpr' token
-        Dim sFdValue, sOpr, sReplaceWithValue, sRTMsg, sSQLstatement1, sTemp, sResultValue As String
+        Dim sFdValue, sOpr, sReplaceWithValue, sSQLstatement1, sTemp, sResultValue As String
         sFdValue = ""
         sOpr = ""
         sReplaceWithValue = ""
@@ -362,7 +358,7 @@ Module InvestMain
                                               ByVal strOpMode As String) As String
         pUpdateRecordUsingStringFieldName = ""
         Dim fdsFieldType() As String
-        Dim fldArr() As String
+        Dim rowArr() As String
         Dim fieldName() As String
         Dim fldValueArr() As String
         '--------------------------------------------------------------------------------------------
@@ -400,9 +396,9 @@ Module InvestMain
                 strDRows = ""
                 sSQLstatSetFlds = ""  ''reset
             Else
-                fldArr = Split(strDataRows, Rowterminater)   ''''''define the row terminater
-                For irow As Integer = 0 To fldArr.GetUpperBound(0)
-                    strDRows = fldArr(irow)
+                rowArr = Split(strDataRows, Rowterminater)   ''''''define the row terminater
+                For irow As Integer = 0 To rowArr.GetUpperBound(0)
+                    strDRows = rowArr(irow)
                     fldValueArr = Split(strDRows, FieldDelim)
                     For iFields As Integer = 1 To fieldName.GetUpperBound(0)
                         strFHead = fieldName(iFields)
@@ -500,17 +496,17 @@ Module InvestMain
     Public Function pCompactDB() As String
         pCompactDB = ""
         Try
-            Dim dbInstr As String
-            Dim pccnvDb As String
-            dbInstr = gDBLocation & dbName & ""
-            pccnvDb = gDBLocation & "Temp.mdb"
-            If My.Computer.FileSystem.FileExists(dbInstr) Then  '''file found
+            Dim sDbFile As String
+            Dim sTempDb As String
+            sDbFile = gDBLocation & dbName
+            sTempDb = gDBLocation & "Temp.mdb"
+            If My.Computer.FileSystem.FileExists(sDbFile) Then  '''file found
                 Dim daoEngine As New DAO.DBEngine
-                daoEngine.CompactDatabase(dbInstr, pccnvDb, , , ";pwd=YOUR_DB_PASSWORD")
+                daoEngine.CompactDatabase(sDbFile, sTempDb, , , ";pwd=YOUR_DB_PASSWORD")
             End If
-            If My.Computer.FileSystem.FileExists(pccnvDb) Then
-                My.Computer.FileSystem.CopyFile(pccnvDb, dbInstr, True)
-                My.Computer.FileSystem.DeleteFile(pccnvDb)
+            If My.Computer.FileSystem.FileExists(sTempDb) Then
+                My.Computer.FileSystem.CopyFile(sTempDb, sDbFile, True)
+                My.Computer.FileSystem.DeleteFile(sTempDb)
             End If
             pCompactDB = "The Database Compacted Successfully."
         Catch exc As Exception
@@ -519,19 +515,17 @@ Module InvestMain
 
     End Function
     Public Function isMatchedRegExPattern(ByVal theTestString As String, ByVal sRegExPattern As String) As Boolean
-        isMatchedRegExPattern = Regex.IsMatch(theTestString, sRegExPattern)
-        Return isMatchedRegExPattern
+        Return Regex.IsMatch(theTestString, sRegExPattern)
     End Function
     Public Function pLoopRS4MatchedPosition(ByVal strSQL As String, ByRef nShares As Double, ByVal strMyID As String) As String
-        Dim sRTMsg, sCurrentBalance As String
-        Dim cPurPrice, dSoldShares, dBalance As Double
+        Dim sLotRecord As String
+        Dim dLotShares, dBalance As Double
         Dim dOriStk2Sell As Double = nShares
         dBalance = 0.0
         Dim dOriBal As Double = nShares
         Dim dAccuSharesToSold As Double = nShares
-        Dim dAccuratCostSold As Double = nShares
-        cPurPrice = 0.0
-        dSoldShares = 0.0
+        Dim dNewBalance As Double = nShares
+        dLotShares = 0.0
         Dim sResult, sTemp As String
         Dim iLooper As Integer
         sResult = ""
@@ -547,44 +541,43 @@ Module InvestMain
             cnn.Open(strConn)
             rst.Open(strSQL, cnn, 3, 1)
             If rst.RecordCount = 0 Then
-                sRTMsg = "No match record found"
-                Return sRTMsg
+                Return "No match record found"
             End If
             rst.MoveFirst()
             While Not rst.EOF
-                cPurPrice = rst.Fields("Balance").Value
-                sCurrentBalance = rst.Fields("ID").Value & "|" & rst.Fields("Balance").Value & "|" & _
+                dLotShares = rst.Fields("Balance").Value
+                sLotRecord = rst.Fields("ID").Value & "|" & rst.Fields("Balance").Value & "|" & _
                 rst.Fields("Purchase_Price").Value & "|" & rst.Fields("DatePurchased").Value & "|" & _
                 rst.Fields("PositionType").Value & "|" & rst.Fields("U_Price4BuyBack").Value & "|" & rst.Fields("Quote_price").Value
                 If strMyID = "RetrieveSingleRecordOnly" Then
-                    dAccuratCostSold = 0.0 + cPurPrice + nShares
-                    sResult = rst.Fields("Purchased_QTY").Value & "|" & nShares & "|" & dAccuratCostSold & "|" & rst.Fields("Desc").Value & "|" & sCurrentBalance
+                    dNewBalance = dLotShares + nShares
+                    sResult = rst.Fields("Purchased_QTY").Value & "|" & nShares & "|" & dNewBalance & "|" & rst.Fields("Desc").Value & "|" & sLotRecord
                     Return sResult
                 End If
-                If cPurPrice = dOriStk2Sell Then  ' exactly 1 record
-                    sResult = "1|" & cPurPrice & "|0|Delete|" & sCurrentBalance
+                If dLotShares = dOriStk2Sell Then  ' exactly 1 record
+                    sResult = "1|" & dLotShares & "|0|Delete|" & sLotRecord
                     Return sResult
                 End If
                 '' a position may contain multiple buys whose total is needed to cover the shares to be sold
                 iLooper = iLooper + 1
                 dOriBal = dAccuSharesToSold
-                dAccuSharesToSold = dAccuSharesToSold - cPurPrice
+                dAccuSharesToSold = dAccuSharesToSold - dLotShares
                 Select Case dAccuSharesToSold
                     Case 0   ''Holdings = shares to sell
                         If iLooper > 1 Then
-                            sResult = sResult & iLooper & "|" & cPurPrice & "|0|Delete|" & sCurrentBalance
+                            sResult = sResult & iLooper & "|" & dLotShares & "|0|Delete|" & sLotRecord
                             Return sResult
                         End If
                     Case Is > 0   ''this position is used up, more shares remain to be sold
                         If iLooper < rst.RecordCount Then
-                            sResult = sResult & iLooper & "|" & cPurPrice & "|0|Delete|" & sCurrentBalance & gFieldSeparator
+                            sResult = sResult & iLooper & "|" & dLotShares & "|0|Delete|" & sLotRecord & gFieldSeparator
                         Else
                             sResult = "Insufficient holdings"
                             Return sResult
                         End If
                     Case Is < 0    ''partial sale of this position
-                        dBalance = cPurPrice - dOriBal
-                        sResult = sResult & iLooper & "|" & dOriBal & "|" & dBalance & "|Update|" & sCurrentBalance   ''update last record
+                        dBalance = dLotShares - dOriBal
+                        sResult = sResult & iLooper & "|" & dOriBal & "|" & dBalance & "|Update|" & sLotRecord   ''update last record
                         Return sResult
                 End Select
                 rst.MoveNext()
@@ -640,7 +633,7 @@ Module InvestMain
         Dim sFdValues, TokenizeFlds() As String
         TokenizeFlds = Split(strFields, "|")
         Dim strFieldToReturn As String = ""
-        Dim rtXValue As String = ""
+        Dim rtValue As String = ""
         Try
             Dim cnn As New ADODB.Connection
             Dim rst As New ADODB.Recordset
@@ -655,19 +648,19 @@ Module InvestMain
                 While Not rst.EOF
                     For i As Integer = 0 To TokenizeFlds.GetLength(0) - 1
                         strFieldToReturn = TokenizeFlds(i)
-                        rtXValue = rtXValue & rst.Fields(strFieldToReturn).Value & "|"
+                        rtValue = rtValue & rst.Fields(strFieldToReturn).Value & "|"
                     Next
-                    If rtXValue.EndsWith("|") Then rtXValue = rtXValue.TrimEnd("|")  ''remove trailing "|"
-                    rtXValue = rtXValue & gRecSeparator
+                    If rtValue.EndsWith("|") Then rtValue = rtValue.TrimEnd("|")  ''remove trailing "|"
+                    rtValue = rtValue & gRecSeparator
                     rst.MoveNext()
                 End While
-                If rtXValue.EndsWith(gRecSeparator) Then rtXValue = rtXValue.TrimEnd(gRecSeparator)  ''remove trailing record separator
-                pQueryTbl4ReturnValue = rtXValue
+                If rtValue.EndsWith(gRecSeparator) Then rtValue = rtValue.TrimEnd(gRecSeparator)  ''remove trailing record separator
+                pQueryTbl4ReturnValue = rtValue
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        Return rtXValue
+        Return rtValue
     End Function
     ''''--------------------------------------------------------------------------------------------------------------------
     'Call pConstructSQLstr() argument list: tablefields, valuesTypes, valuesToUpdate, Target table, delimiter, mode
@@ -679,31 +672,30 @@ Module InvestMain
         If sFldValue.Contains("'") Then
             sFldValue = sFldValue.Replace("'", "")   ''get rid of any single quote which wont be able to be posted into the backend.
         End If
-        Dim iFields(), oFields(), lValues(), iType() As String
+        Dim arrFieldNames(), arrQuotes(), arrValues() As String
         Dim sConstructedSQL As String = ""
-        iFields = Split(sTblField, ",")   ''tbl field
-        oFields = Split(sValueType, ",")  ''field types
-        iType = Split(sValueType, ",")     ''field types
-        lValues = Split(sFldValue, ValueFldSeparator) ''field values
+        arrFieldNames = Split(sTblField, ",")
+        arrQuotes = Split(sValueType, ",")  ''field types: the quote written around each value
+        arrValues = Split(sFldValue, ValueFldSeparator)
         Dim sFields As String = ""
-        Dim sTypes As String = ""
+        Dim sValues As String = ""
 
         If UpdtMode = "Insert Record" Then
             sConstructedSQL = "INSERT INTO " & sTbl & "(["
-            For i As Integer = 0 To iFields.GetUpperBound(0)
-                sFields = sFields & iFields(i) & "],["
-                sTypes = sTypes & oFields(i) & lValues(i) & iType(i) & ","
+            For i As Integer = 0 To arrFieldNames.GetUpperBound(0)
+                sFields = sFields & arrFieldNames(i) & "],["
+                sValues = sValues & arrQuotes(i) & arrValues(i) & arrQuotes(i) & ","
             Next
             If sFields.EndsWith("[") Then sFields = sFields.TrimEnd("[")
             If sFields.EndsWith(",") Then sFields = sFields.TrimEnd(",")
-            If sTypes.EndsWith(",") Then sTypes = sTypes.TrimEnd(",")
-            sConstructedSQL = sConstructedSQL & sFields & ") Values(" & sTypes & ")"
+            If sValues.EndsWith(",") Then sValues = sValues.TrimEnd(",")
+            sConstructedSQL = sConstructedSQL & sFields & ") Values(" & sValues & ")"
 
         Else  ''Update Mode
 
             sConstructedSQL = "Update " & sTbl & " Set ["
-            For i As Integer = 0 To iFields.GetUpperBound(0)
-                sConstructedSQL = sConstructedSQL & iFields(i) & "]=" & oFields(i) & lValues(i) & iType(i) & ",["
+            For i As Integer = 0 To arrFieldNames.GetUpperBound(0)
+                sConstructedSQL = sConstructedSQL & arrFieldNames(i) & "]=" & arrQuotes(i) & arrValues(i) & arrQuotes(i) & ",["
             Next
         End If
         If sConstructedSQL.EndsWith("[") Then sConstructedSQL = sConstructedSQL.TrimEnd("[")
@@ -734,7 +726,6 @@ Module InvestMain
             Return Nothing
         End Try
     End Function
-    '****************************** S U B    M O D U L E    ####     3    ##########################
     Public Function sInsertRecord(ByVal strSQL As String) As Boolean
         If Not gIsRegistered Then
             If gTransactionRecCnts >= gTransactionLimit Then
@@ -763,7 +754,7 @@ Module InvestMain
         Dim sFdValues, TokenizeFlds() As String
         TokenizeFlds = Split(strFields, "|")
         Dim strFieldToReturn As String = ""
-        Dim rtXValue As String = ""
+        Dim rtValue As String = ""
         Try
             Dim cnn As New ADODB.Connection
             Dim rst As New ADODB.Recordset
@@ -778,18 +769,18 @@ Module InvestMain
                 While Not rst.EOF
                     For i As Integer = 0 To TokenizeFlds.GetLength(0) - 1
                         strFieldToReturn = TokenizeFlds(i)
-                        rtXValue = rtXValue & rst.Fields(strFieldToReturn).Value & "|"
+                        rtValue = rtValue & rst.Fields(strFieldToReturn).Value & "|"
                     Next
-                    If rtXValue.EndsWith("|") Then rtXValue = rtXValue.TrimEnd("|")  ''remove trailing "|"
-                    rtXValue = rtXValue & gRecSeparator
+                    If rtValue.EndsWith("|") Then rtValue = rtValue.TrimEnd("|")  ''remove trailing "|"
+                    rtValue = rtValue & gRecSeparator
                     rst.MoveNext()
                 End While
-                If rtXValue.EndsWith(gRecSeparator) Then rtXValue = rtXValue.TrimEnd(gRecSeparator)  ''remove trailing record separator
-                sQueryTbl4ReturnValue = rtXValue
+                If rtValue.EndsWith(gRecSeparator) Then rtValue = rtValue.TrimEnd(gRecSeparator)  ''remove trailing record separator
+                sQueryTbl4ReturnValue = rtValue
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
-        Return rtXValue
+        Return rtValue
     End Function
 End Module
