@@ -1,7 +1,7 @@
 Public Class FmUsers
     Dim gIntLoginCnt As Integer                 'Global login count variable, used by login action
     Dim secretKey As String = "<secret-key>"
-    Dim n As Integer = 0
+    Dim nQuoteWaitSecond As Integer = 0
     Dim sAddOrRemoveDBStat As String
     Dim cboDBFieldLocked As Boolean
     Dim PreviousSelectedIndex As Integer
@@ -76,13 +76,12 @@ Public Class FmUsers
     End Sub
 
     Private Sub ToUpdateUsersTbl()
-        Dim sCmd, arrTm, sTm As String
+        Dim sCmd, sTm As String
 
         'The procedure of updating users is in fact adding/updating a record based on the search result of its Username
         If UserValidatedOK() = False Then           'Stop when the user entry is not valid
             Exit Sub
         End If
-        arrTm = ""
         sCmd = ""
         sTm = PrivateKey.PrivateKey.Encrypt(txtPWD.Text, secretKey)
 
@@ -189,12 +188,11 @@ Public Class FmUsers
     End Function
 
     Private Sub LogMeIn()
-        Dim strResult, sTm, arrTm As String
+        Dim strResult, sTm As String
         Dim arrResult() As String      'The array that is converted from strResult
 
         strResult = ""
         sTm = ""
-        arrTm = ""
         gIntLoginCnt += 1
         If txtUserName.Text = "" Then       'Must have txtUserName & cboDB complete in order to login.
             txtUserName.Focus()
@@ -258,7 +256,7 @@ Public Class FmUsers
             End If
 
             Dim strMsgbox As String
-            strMsgbox = "Can not login user " & txtUserName.Text & Chr(13) & Chr(10) & "Please enter the correct login name and password and try again."
+            strMsgbox = "Can not login user " & txtUserName.Text & vbCrLf & "Please enter the correct login name and password and try again."
             MsgBox(strMsgbox)
         End If
 
@@ -364,7 +362,6 @@ Public Class FmUsers
         sTm = WebBrowser1.DocumentText
         sTm = sTm.ToLower
         If sTm <> "" And sTm.Contains("<pre>") And sTm.Contains("</pre>") Then
-            sTm = LCase(sTm)
             sTm = Mid(sTm, InStr(sTm, "<pre>") + 5)
             sTm = Strings.Left(sTm, InStr(sTm, "</pre>") - 1)
         Else
@@ -376,11 +373,11 @@ Public Class FmUsers
     'Parses the string of stock quotes into an array of string sQ which is sent from the Sub getWebDocument() using sending the string
     ' This sub commits the prices to the database using the current stock symbol
     Private Sub updateStockProfileWithLiveQuote(ByVal sQ As String)
-        If sQ.ToString.Contains("missing symbols list") Then
+        If sQ.Contains("missing symbols list") Then
             Exit Sub
         End If
         Dim arrQtLines() As String              'Used to store quote lines seperated by vbcrlf 
-        Dim arrSgQuote() As String              'Used to process/breakdown a single quote line
+        Dim arrSglQuote() As String             'Used to process/breakdown a single quote line
         arrQtLines = Split(sQ, vbCrLf)
         Dim sSglQuote As String = ""            'A single quote
         Dim fIsOK As Boolean = False            'True is quote data is valid
@@ -407,11 +404,11 @@ Public Class FmUsers
                 If sSglQuote.Contains("n/a") Then        'There are sometimes "n/a"
                     sSglQuote = Replace(sSglQuote, "n/a", "0.00")     'Removed all the <n/a> and replace with <0.00>
                 End If
-                arrSgQuote = Split(sSglQuote, ",")
-                If arrSgQuote.GetUpperBound(0) = 6 Then          'It is good data in arrSgQuote array
-                    sUpdtData = arrSgQuote(0) & ","     'Symbol
-                    For ii = 1 To arrSgQuote.GetUpperBound(0) Step 1
-                        sFieldData = arrSgQuote(ii)
+                arrSglQuote = Split(sSglQuote, ",")
+                If arrSglQuote.GetUpperBound(0) = 6 Then          'It is good data in arrSglQuote array
+                    sUpdtData = arrSglQuote(0) & ","     'Symbol
+                    For ii = 1 To arrSglQuote.GetUpperBound(0) Step 1
+                        sFieldData = arrSglQuote(ii)
                         If IsNumeric(sFieldData) Then
                             sFieldData = Format(CDbl(sFieldData), "0.00")
                             sUpdtData = sUpdtData & sFieldData & ","
@@ -550,15 +547,15 @@ Public Class FmUsers
         txtUserName.Enabled = False
         txtPWD.Enabled = False
         btnSubmit.Enabled = False
-        n = Now.Second + 4
-        If n > 59 Then
-            n = n - 60
+        nQuoteWaitSecond = Now.Second + 4
+        If nQuoteWaitSecond > 59 Then
+            nQuoteWaitSecond = nQuoteWaitSecond - 60
         End If
         Timer1.Enabled = True
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If Now.Second = n Then
+        If Now.Second = nQuoteWaitSecond Then
             lblFootNote.Text = "Ready"
             txtUserName.Enabled = True          'Focus on the field
             txtPWD.Enabled = True
@@ -700,7 +697,7 @@ Public Class FmUsers
 
         sCsvLnArr = Split(sContents, vbCrLf)                'Break down contents to lines by vbcrlf
 
-        Dim LnWise As Integer = 0
+        Dim iLinesSinceUpdate As Integer = 0
         Dim percentage As String = "0%"
         lblFootNote.Text = "Updating Table(s). " & percentage
         'to process one line of the file's contents
@@ -711,12 +708,12 @@ Public Class FmUsers
                 .Maximum = sCsvLnArr.GetUpperBound(0) - 1            'maximum events for ProgressBar  
                 If .Value < sCsvLnArr.GetUpperBound(0) - 1 Then      'stops beyond  
                     .Value += 1                                      'Updates the progressbar  
-                    LnWise += 1
-                    If LnWise = 20 Then                      'This is a performance improvement by updating the lable every 20 lines
+                    iLinesSinceUpdate += 1
+                    If iLinesSinceUpdate = 20 Then                 'This is a performance improvement by updating the lable every 20 lines
                         percentage = Format(i / (sCsvLnArr.GetUpperBound(0) - 1), "p")
                         lblFootNote.Text = "Updating Table(s). " & percentage
                         Refresh()
-                        LnWise = 0
+                        iLinesSinceUpdate = 0
                     End If
                 End If
                 sCsvLn = sCsvLnArr(i)               'Final file output string line

@@ -47,14 +47,13 @@ Public Class FmViewOrExportDBTbl
     ''' </summary>
     Private Function LoopThroughDGVandAppendRecToStr() As String
         Dim iRow As Integer
-        Dim strFilled As String = ""
         Dim strAppended As String = ""
         Dim strHeader As String = ""
 
         ' A grid with one row or fewer counts as empty.
         If dgvDBTbl.RowCount <= 1 Then
             MsgBox("No record meets the condition.")
-            Return strFilled
+            Return ""
         End If
         For iCol = 1 To (dgvDBTbl.ColumnCount - 1)
             strHeader = strHeader & dgvDBTbl.Columns(iCol).Name & ","

@@ -17,11 +17,9 @@ Public Class fmAgreement
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
-        Dim bOk As Boolean
         Dim sFields As String
         Dim sValues As String
 
-        bOk = False
         If radReject.Checked = True Then
             MsgBox("The agreement is not acepted. Please click 'OK' to close the application.")
             Me.Close()
@@ -41,11 +39,8 @@ Public Class fmAgreement
     End Sub
 
     Private Sub txtAgreement_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAgreement.TextChanged
-        Dim eBackColor As System.Drawing.Color
-
         ' Nothing for a Color is Color.Empty, which resets BackColor to its default.
-        eBackColor = Nothing
-        txtAgreement.BackColor = eBackColor
+        txtAgreement.BackColor = Nothing
 
     End Sub
 End Class

@@ -2,7 +2,6 @@ Imports System.Drawing.Printing
 
 Public Class fmPrintSettings
 
-    Dim oStringFormat As StringFormat
     Dim sUserName As String
 
 #Region "   Form Loading   "

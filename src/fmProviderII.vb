@@ -102,17 +102,15 @@ Public Class fmProviderII
     End Sub
 
     Private Function Search4ExistingAccount() As Boolean
-        Dim myTable, myCriteria, myReturnFieldName, myValueToSearchFor, myCaller, myResult As String
-        Dim mySep As String
+        Dim myTable, myCriteria, mySearchField, myValueToSearchFor, myCaller, myResult As String
         myTable = "Providers"
         myCriteria = ""
-        myReturnFieldName = "ProviderID"
+        mySearchField = "ProviderID"
         myValueToSearchFor = txtBroker.Text
         myCaller = "FmProviderII"
         myResult = ""
-        mySep = InvestMain.gFieldSeparator
 
-        myResult = InvestMain.pSearch4Record(myTable, myCriteria, myReturnFieldName, myValueToSearchFor, myCaller)
+        myResult = InvestMain.pSearch4Record(myTable, myCriteria, mySearchField, myValueToSearchFor, myCaller)
 
         If myResult = "" Then    ' the account is not on file so it is ok to load a new account
             Return False
