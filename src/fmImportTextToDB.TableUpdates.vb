@@ -59,15 +59,15 @@ Partial Public Class fmImportTextToDB
                 For j = 0 To arrSglRecord.GetUpperBound(0)
                     ' IDs are joined with commas, so records 4 and 7 give "4,7", and the amounts
                     ' are summed. A blank or non-numeric amount makes CDbl throw.
-                    If j = 0 Then sID = sID & arrSglRecord(j) & ","
-                    If j = 1 Then dInterest = dInterest + CDbl(arrSglRecord(j))
-                    If j = 2 Then dDividend = dDividend + CDbl(arrSglRecord(j))
-                    If j = 3 Then dCapGain = dCapGain + CDbl(arrSglRecord(j))
-                    If j = 4 Then dOther = dOther + CDbl(arrSglRecord(j))
-                    If j = 5 Then dTotalE = dTotalE + CDbl(arrSglRecord(j))
-                    If j = 6 Then dReInvested = dReInvested + CDbl(arrSglRecord(j))
-                    If j = 7 Then dUReInvested = dUReInvested + CDbl(arrSglRecord(j))
-                    If j = 8 Then dAccE = dAccE + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.ID Then sID = sID & arrSglRecord(j) & ","
+                    If j = EarningsSummaryFld.Interest_YTD Then dInterest = dInterest + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.Dividend_YTD Then dDividend = dDividend + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.CapGain_YTD Then dCapGain = dCapGain + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.Other_YTD Then dOther = dOther + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.TL_Earnings_YTD Then dTotalE = dTotalE + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.ReInvested Then dReInvested = dReInvested + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.UnReInvested Then dUReInvested = dUReInvested + CDbl(arrSglRecord(j))
+                    If j = EarningsSummaryFld.Accum_Earnings Then dAccE = dAccE + CDbl(arrSglRecord(j))
                 Next j
             Next i
             If sID.EndsWith(",") Then sID = sID.TrimEnd(",")
@@ -99,12 +99,12 @@ Partial Public Class fmImportTextToDB
         Dim dCharges As Double = CDbl(arrSglRec(7))
         Dim dBalanceChangeOfSelectedHolding As Double = 0.0
         Dim nPositionRec_ID As Int32 = 99999
-        Dim dNewPositionBalance As Double = 0.0
+        Dim dQuotePrice As Double = 0.0
         Dim sCashBalance As String = ""
         Dim sMsg As String = ""
         Dim dOldBalance As Double
-        Dim sStringArray As String = ""
-        Dim sSharesubstraction As Double
+        Dim sSQL As String = ""
+        Dim dNewBalance As Double
 
         Dim dAveragedPrice As Double = CDbl(arrSglRec(6)) / CDbl(arrSglRec(4))
 
@@ -150,8 +150,8 @@ Partial Public Class fmImportTextToDB
                 ' arrSglRec(10) becomes the new [Balance], and zero deletes the row. arrSglRec(18)
                 ' is the per-share price that is multiplied into [Market_Value].
                 nPositionRec_ID = CInt(arrSglRec(12))
-                dNewPositionBalance = CDbl(arrSglRec(18))
-                sSharesubstraction = CDbl(arrSglRec(10))
+                dQuotePrice = CDbl(arrSglRec(18))
+                dNewBalance = CDbl(arrSglRec(10))
                 If sTransactionType.ToLower = "sell" Then 'Sell paramter is sent din arrSglRec(5) is the full price per unit. There is no charges, whcih are already substracted out
                     ' This is the net sale price per share after charges. Price 20, quantity 100
                     ' and charges 10 give (2000 - 10) / 100 = 19.90, and the next line times 60
@@ -168,8 +168,8 @@ Partial Public Class fmImportTextToDB
                     ' arrSglRec(9) × amount / quantity. For example, 100 shares with 50, 50 and
                     ' 7000 / 100 give 5000 + (5000 - 7000) = 3000.
                     Dim dCurrentSPrice As Double = CDbl(arrSglRec(9)) * CDbl(arrSglRec(14))   'Get the current total cost to change
-                    Dim ddAveragedPrice As Double = CDbl(arrSglRec(9)) * (CDbl(arrSglRec(6)) / CDbl(arrSglRec(4)))   'Get the current total cost to change
-                    dRealzedE = dCurrentSPrice - ddAveragedPrice  'for Realized.E
+                    Dim dBuyBackCost As Double = CDbl(arrSglRec(9)) * (CDbl(arrSglRec(6)) / CDbl(arrSglRec(4)))   'Get the current total cost to change
+                    dRealzedE = dCurrentSPrice - dBuyBackCost  'for Realized.E
                     dBalanceChangeOfSelectedHolding = dOldBalance + dRealzedE   'for Realzets.E changes
 
                 End If
@@ -189,40 +189,40 @@ Partial Public Class fmImportTextToDB
                 '--Positions table
 
                 'Update Balance and MarketVal fields in the Postions table
-                If Not updatePositionTbl(nPositionRec_ID, sSharesubstraction, dNewPositionBalance) Then
+                If Not updatePositionTbl(nPositionRec_ID, dNewBalance, dQuotePrice) Then
                     Return False
                 End If
                 '--Profits table
 
                 'see Notes if I need to modify existing rec in Profits table or keep as the original record.
                 'in case of buy back of short sell record, a new rec is created in the Profits table 
-                sStringArray = FillProfitsString(arrSglRec, sTransactionType)
+                sSQL = FillProfitsString(arrSglRec, sTransactionType)
 
                 ' There is one retry after a 100 ms pause, and the same pattern guards the writes
                 ' below.
-                If Not pInsertRecord(sStringArray) Then
+                If Not pInsertRecord(sSQL) Then
                     System.Threading.Thread.Sleep(100)
-                    If Not pInsertRecord(sStringArray) Then Return False
+                    If Not pInsertRecord(sSQL) Then Return False
                 End If
 
             ' Buy and sell short always insert a new Positions row and never add to an existing
             ' one.
             Case "buy", "sell short"  ' The Buy here is for adding shares into the existing position or for initial purchase shares. The holding Rec is recognized by array Rec#13 as ID which is a standard ID#.
                 'so rec# 19 in array matches with record in positions records where symbol = selected symbol, Desc, Unit, Purchase_Price, Purchased_QTY "849 shares out of orignal 900" The ID is invisible in UI, but used in code
-                Dim sSellLongorShort As String = ""
+                Dim sPositionType As String = ""
                 If sTransactionType.ToLower = "buy" Then
-                    sSellLongorShort = "Long"
+                    sPositionType = "Long"
                 Else
-                    sSellLongorShort = "Short"
+                    sPositionType = "Short"
                 End If
                 dBalanceChangeOfSelectedHolding = CDbl(arrSglRec(6))
                 sMsg = sTransactionType & " " & arrSglRec(4) _
                     & " share of " & arrSglRec(1).ToUpper
 
-                sStringArray = FillPositionsString(arrSglRec, sSellLongorShort)
+                sSQL = FillPositionsString(arrSglRec, sPositionType)
 
                 ' A failure here returns before cash or transactions are touched.
-                If Not pInsertRecord(sStringArray) Then
+                If Not pInsertRecord(sSQL) Then
                     Return False
                 End If
 
@@ -235,7 +235,7 @@ Partial Public Class fmImportTextToDB
 
             Case "reinvested"
                 ' Purchased_QTY is set to arrSglRec(8) plus arrSglRec(9), kept to three decimals.
-                Dim sReinvestedQty As String = Format(0.0 + CDbl(arrSglRec(8)) + CDbl(arrSglRec(9)), "0.000")
+                Dim sReinvestedQty As String = Format(CDbl(arrSglRec(8)) + CDbl(arrSglRec(9)), "0.000")
                 Dim dPurchaseAmt As Double
                 Dim sPurchasePrice As String
                 Dim sDesc As String
@@ -260,18 +260,18 @@ Partial Public Class fmImportTextToDB
 
                 sMsg = "Earnings Reinvested on " & arrSglRec(1).ToUpper
                 ' Numeric values are written as quoted text, and only [ID] is unquoted.
-                sStringArray = "UPdate Positions Set [Desc] = '" & SqlText(sDesc) _
+                sSQL = "UPdate Positions Set [Desc] = '" & SqlText(sDesc) _
                             & "', [Purchase_Price] = '" & sPurchasePrice & "', "
-                sStringArray = sStringArray _
+                sSQL = sSQL _
                             & "[Purchased_QTY] = '" & sReinvestedQty _
                             & "', [Balance] = '" & sBalance & "', "
-                sStringArray = sStringArray _
+                sSQL = sSQL _
                             & "[Market_Value] = '" & sMarketVal _
                             & "' Where [ID] = " & nPositionRec_ID
 
-                If Not pSetAndUpdateFieldValue("Positions", sStringArray) Then
+                If Not pSetAndUpdateFieldValue("Positions", sSQL) Then
                     System.Threading.Thread.Sleep(100)
-                    If Not pSetAndUpdateFieldValue("Positions", sStringArray) Then Return False
+                    If Not pSetAndUpdateFieldValue("Positions", sSQL) Then Return False
                 End If
 
                 '--Accounts
@@ -301,22 +301,22 @@ Partial Public Class fmImportTextToDB
     End Function
     Private Function FillProfitsString(ByVal arrSglRec() As String, ByVal sTransactionType As String) As String
         Dim dPrice As Double
-        Dim dPriceAcquired As Double
+        Dim dSalesAmt As Double
         Dim dPLamount As Double
         Dim dPLpct As Double
         Dim ndateHelddays As Int32
-        Dim recPrice As String
-        Dim recPriceAcquired As String
+        Dim recCost As String
+        Dim recSalesAmt As String
         Dim ProfitString As String = ""
         Dim recPLamount As String
         Dim recPLpct As String
         Dim recPreFix As String
         Dim nYear As String = "0000"
-        Dim nSalesAmt As Object
+        Dim sDesc As String
         Dim nCost As Double
         Dim sPosition As String = ""
 
-        nSalesAmt = sTransactionType & " " & arrSglRec(9) & " Shares of " & arrSglRec(1).ToUpper
+        sDesc = sTransactionType & " " & arrSglRec(9) & " Shares of " & arrSglRec(1).ToUpper
         dPrice = CDbl(arrSglRec(6)) / CDbl(arrSglRec(4))
         If IsDate(arrSglRec(0)) = True Then nYear = Year(arrSglRec(0))
         ' This match is case-sensitive, unlike updateTables, which lowercases. Callers must pass
@@ -325,7 +325,7 @@ Partial Public Class fmImportTextToDB
             sPosition = "Long"
             ' For a long sale, sales are shares sold times amount per share, and cost is shares
             ' sold times arrSglRec(14).
-            dPriceAcquired = CDbl(arrSglRec(9)) * dPrice
+            dSalesAmt = CDbl(arrSglRec(9)) * dPrice
             nCost = CDbl(arrSglRec(9)) * CDbl(arrSglRec(14)) '.Rounding (2)is removing the discripency, but who knows how many pennies I lost here.
         End If
         If sTransactionType = "Buy Back" Then ' A Buy Back marks a short position was purchased back eariler
@@ -335,29 +335,28 @@ Partial Public Class fmImportTextToDB
             nTmp = CDbl(arrSglRec(9)) * CDbl(arrSglRec(17)) 'get total orginal cost
             ' For a short cover the roles swap: arrSglRec(14) gives the sales side and the amount
             ' per share gives the cost.
-            dPriceAcquired = CDbl(arrSglRec(9)) * CDbl(arrSglRec(14)) 'get current sales cost
+            dSalesAmt = CDbl(arrSglRec(9)) * CDbl(arrSglRec(14)) 'get current sales cost
             nCost = CDbl(arrSglRec(9)) * (CDbl(arrSglRec(6)) / CDbl(arrSglRec(4)))
         End If
         ' Both dates must parse, because CDate throws otherwise. The "0000" year fallback above
         ' only covers [TaxYear].
         ndateHelddays = DateDiff(DateInterval.Day, CDate(arrSglRec(15)), CDate(arrSglRec(0)))
-        dPLamount = dPriceAcquired - nCost
+        dPLamount = dSalesAmt - nCost
         ' For example, sales of 5000 against a cost of 4000 give a PL of 1000 and 25.00 percent. A
         ' zero cost gives an infinite or NaN percentage rather than an exception.
         dPLpct = dPLamount / nCost * 100
-        recPriceAcquired = Format(dPriceAcquired, "0.00")
-        recPrice = Format(nCost, "0.00")
+        recSalesAmt = Format(dSalesAmt, "0.00")
+        recCost = Format(nCost, "0.00")
         recPLamount = Format(dPLamount, "0.00")
         recPLpct = Format(dPLpct, "0.00")
         '--Profits table
         recPreFix = "INSERT INTO Profits([Symbol],[Desc],[DtBought],[DtSold],[SalesAmt],[Cost],[PL],[PLpct],[DaysHeld],[AcctNum],[BrokerNum],[isTaxable],[TaxYear],[PositionType]) Values("
 
 
-        ' The text built in nSalesAmt fills [Desc], dPriceAcquired fills [SalesAmt] and nCost
-        ' fills [Cost]. The two dates go to [DtBought] and then [DtSold].
-        ProfitString = recPreFix & "'" & SqlText(arrSglRec(1)) & "','" & SqlText(nSalesAmt) & "','" & arrSglRec(15) _
-                            & "','" & arrSglRec(0) & "','" & recPriceAcquired _
-                            & "','" & recPrice _
+        ' The two dates go to [DtBought] and then [DtSold].
+        ProfitString = recPreFix & "'" & SqlText(arrSglRec(1)) & "','" & SqlText(sDesc) & "','" & arrSglRec(15) _
+                            & "','" & arrSglRec(0) & "','" & recSalesAmt _
+                            & "','" & recCost _
                             & "','" & recPLamount & "','" & recPLpct & "','" _
                             & ndateHelddays & "','" & SqlText(Me.cboAccount.Text) & "','" _
                             & SqlText(strBrokerNum) & "','" & SqlText(Me.txtTaxable.Text) _
@@ -375,18 +374,18 @@ Partial Public Class fmImportTextToDB
         Dim sSymbol As String
         Dim sTransAction As String
         Dim sTransDate As String
-        Dim sNetAmount As String
+        Dim sFee As String
         Dim strUnit As String = "Share"
-        Dim strQty As String = ""
+        Dim strUnitPrice As String = ""
         Dim dQty As Double
         Dim dNetAmt As Double
-        Dim sPrice As String
+        Dim sNetAmount As String
         Dim sQty As String
         Dim sSQL As String = ""
 
         sSymbol = arrSglRec(1)
         sTransAction = arrSglRec(3)
-        sNetAmount = Format(CDbl(arrSglRec(7)), "0.00")
+        sFee = Format(CDbl(arrSglRec(7)), "0.00")
         sTransDate = arrSglRec(0)
 
         dNetAmt = CDbl(arrSglRec(6))
@@ -397,15 +396,15 @@ Partial Public Class fmImportTextToDB
         Else
             dQty = dNetAmt
         End If
-        strQty = Format((dNetAmt / dQty), "0.000")
+        strUnitPrice = Format((dNetAmt / dQty), "0.000")
         ' For a sell, the quantity becomes the shares sold and the amount is recomputed from the
         ' rounded unit price. For example, 20.000 × 60 = 1200.
         If sAction.ToLower = "sell" Then
             dQty = CDbl(arrSglRec(9))
-            dNetAmt = (CDbl(strQty) * dQty)
+            dNetAmt = (CDbl(strUnitPrice) * dQty)
         End If
         sQty = Format(dQty, "0.000")
-        sPrice = Format(dNetAmt, "0.000")
+        sNetAmount = Format(dNetAmt, "0.000")
 
         strFlds = ""
         StrValues = ""
@@ -432,15 +431,13 @@ Partial Public Class fmImportTextToDB
         End If
         ' A nonzero price in arrSglRec(5) replaces the computed unit price.
         If Not CDbl(arrSglRec(5)) = 0.0 Then 'check transaction fee includes share price?
-            strQty = Format(CDbl(arrSglRec(5)), "0.000")
+            strUnitPrice = Format(CDbl(arrSglRec(5)), "0.000")
         End If
 
         strFlds = "INSERT INTO Transactions([Symbol],[TransactionDesc],[Category]," _
             & "[Type],[Action],[TransactionDate],[Unit],[UnitPrice],[Quantity],[NetAmount]," _
             & "[Fee],[AcctNum],[BrokerNum],[isTaxable]) VALUES("
 
-        ' strQty goes to [UnitPrice], sQty to [Quantity], sPrice to [NetAmount], and the charges
-        ' in sNetAmount go to [Fee].
         StrValues = "'" & SqlText(sSymbol) _
             & "','" & SqlText(TransDesc) _
             & "','" & SqlText(sCat) _
@@ -448,10 +445,10 @@ Partial Public Class fmImportTextToDB
             & "','" & SqlText(sTransAction) _
             & "','" & sTransDate _
              & "','" & strUnit _
-            & "','" & strQty _
+            & "','" & strUnitPrice _
             & "','" & sQty _
-            & "','" & sPrice _
             & "','" & sNetAmount _
+            & "','" & sFee _
             & "','" & SqlText(Me.cboAccount.Text) & "','" & SqlText(strBrokerNum) & "','" & SqlText(Me.txtTaxable.Text) & "')"
 
         If Not pInsertRecord(strFlds & StrValues) Then
@@ -468,12 +465,12 @@ Partial Public Class fmImportTextToDB
     ''' </summary>
     Private Function FillPositionsString(ByVal arrSglRec() As String, ByVal sPositionType As String) As String
         Dim sSQL As String
-        Dim sSymbol As String
+        Dim sValues As String
         Dim sFlds As String
         Dim sPrice As String
         Dim sQty As String
         Dim sQuotePrice As String
-        Dim sBalanceAmt As String
+        Dim sMarketValue As String
         Dim sU_Price4BuyBack As String
         Dim arrTmp() As String
         Dim sDesc As String
@@ -486,11 +483,11 @@ Partial Public Class fmImportTextToDB
         End If
         ' When there is no profile description, the upper-cased symbol is used.
         If sDesc = "" Then sDesc = arrSglRec(1).ToUpper
-        sSymbol = ""
+        sValues = ""
         sPrice = ""
         sQuotePrice = ""
         sQty = arrSglRec(4)
-        sBalanceAmt = ""
+        sMarketValue = ""
         sU_Price4BuyBack = ""
         If sPositionType = "Long" Then
             ' A long position's cost includes charges per share, so (20 × 100 + 10) / 100 = 20.10.
@@ -506,14 +503,13 @@ Partial Public Class fmImportTextToDB
         sQuotePrice = Format(CDbl(sPrice), "0.00")
         sU_Price4BuyBack = Format(CDbl(sU_Price4BuyBack), "0.00")
 
-        sBalanceAmt = Format(CDbl(arrSglRec(6)), "0.00")
+        sMarketValue = Format(CDbl(arrSglRec(6)), "0.00")
         sQty = Format(CDbl(sQty), "0.000")
-        sFlds = ""
         sFlds = "INSERT INTO Positions([Symbol],[Desc],[DatePurchased],[Unit],[Purchase_Price]," _
             & "[Purchased_QTY],[Balance],[Quote_Price],[Market_Value],[AcctNum],[BrokerNum]," _
             & "[isTaxable],[PositionType],[U_price4BuyBack]) VALUES("
 
-        sSymbol = sSymbol _
+        sValues = sValues _
             & "'" & SqlText(arrSglRec(1).ToUpper) _
             & "','" & SqlText(sDesc) _
             & "','" & arrSglRec(0) _
@@ -521,7 +517,7 @@ Partial Public Class fmImportTextToDB
             & "','" & sQty _
             & "','" & sQty _
             & "','" & sQuotePrice _
-            & "','" & sBalanceAmt _
+            & "','" & sMarketValue _
             & "','" & SqlText(Me.cboAccount.Text) _
             & "','" & SqlText(strBrokerNum) _
             & "','" & SqlText(Me.txtTaxable.Text) _
@@ -529,8 +525,7 @@ Partial Public Class fmImportTextToDB
             & "','" & sU_Price4BuyBack _
             & "')"
 
-        sSymbol = sFlds & sSymbol
-        Return sSymbol
+        Return sFlds & sValues
 
     End Function
     ''' <summary>
@@ -538,23 +533,22 @@ Partial Public Class fmImportTextToDB
     ''' Market_Value. A negative one returns False without writing anything.
     ''' </summary>
     Private Function updatePositionTbl(ByVal recID As Int32, ByVal dNewBal As Double, ByVal dQuotePrice As Double) As Boolean
-        Dim sCashBalance As String = ""
-        Dim strBalance As String
-        Dim rtnZeroX1 As Boolean
-        Dim strAmt As String = ""
+        Dim sSQL As String = ""
+        Dim strMarketValue As String
+        Dim strBalance As String = ""
 
         'Check Positions table
         Select Case (dNewBal)
             ' This match is exact, so a fractional remainder such as 0.0001 keeps the row.
             Case 0.0 'Sell transactions and selling from short transactions to wipe out all shares of the existing holding in the Positions table
 
-                sCashBalance = "Delete From Positions Where [ID] = " & recID
+                sSQL = "Delete From Positions Where [ID] = " & recID
                 'I have problem with syncronizing the process
                 'solution could be suing user control and derived class to get a complete sense of finished task
                 'now in compiled form, it works fine
-                If Not pSetAndUpdateFieldValue("Positions", sCashBalance) Then
+                If Not pSetAndUpdateFieldValue("Positions", sSQL) Then
                     System.Threading.Thread.Sleep(100)
-                    If Not pSetAndUpdateFieldValue("Positions", sCashBalance) Then Return False
+                    If Not pSetAndUpdateFieldValue("Positions", sSQL) Then Return False
                 End If
 
                 Return True
@@ -563,22 +557,22 @@ Partial Public Class fmImportTextToDB
                 'Buy means adding shares possibly for different price to the same name. should I record them on
                 ' seperate records row in Positions table? It makes sense for trailed purchase whichwill not expose the change
                 ' at DG cell level.Blanks are not betwen 2nd level table unless I open up to 3rd level and that is not a safe way to go.
-                strAmt = Format(dNewBal, "0.000")
+                strBalance = Format(dNewBal, "0.000")
                 ' For example, 50 shares at 21.5 store Balance "50.000" and Market_Value
                 ' "1075.00".
-                strBalance = Format(dNewBal * dQuotePrice, "0.00")
-                sCashBalance = "UPdate Positions Set [Balance] = '" & strAmt & "', [Market_Value] = '" _
-                    & strBalance & "' Where [ID] = " & recID
+                strMarketValue = Format(dNewBal * dQuotePrice, "0.00")
+                sSQL = "UPdate Positions Set [Balance] = '" & strBalance & "', [Market_Value] = '" _
+                    & strMarketValue & "' Where [ID] = " & recID
 
-                If Not pSetAndUpdateFieldValue("Positions", sCashBalance) Then
+                If Not pSetAndUpdateFieldValue("Positions", sSQL) Then
                     System.Threading.Thread.Sleep(100)
-                    If Not pSetAndUpdateFieldValue("Positions", sCashBalance) Then Return False
+                    If Not pSetAndUpdateFieldValue("Positions", sSQL) Then Return False
                 End If
 
                 Return True
 
             Case Else
-                Return rtnZeroX1
+                Return False
         End Select
     End Function
 
@@ -604,9 +598,9 @@ Partial Public Class fmImportTextToDB
             Else
                 ' For other file types, CvrtFromQIF.csv is then loaded from the chosen file's
                 ' folder, so that file must be there after this call.
-                Dim strTmp1 As Object = OpenTextFileAndLoopToEOF(Me.txtCSVFile.Text)
+                Dim bConverted As Boolean = OpenTextFileAndLoopToEOF(Me.txtCSVFile.Text)
                 ' A file that was not converted would load an older CvrtFromQIF.csv.
-                If Not strTmp1 Then Me.btnNext.Enabled = False : Exit Sub
+                If Not bConverted Then Me.btnNext.Enabled = False : Exit Sub
                 ' If the path has no backslash the index is -1, so the folder is empty and the
                 ' bare file name is used.
                 Dim i As Int32 = Me.txtCSVFile.Text.LastIndexOfAny("\")
