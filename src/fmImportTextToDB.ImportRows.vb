@@ -12,19 +12,19 @@ Partial Public Class fmImportTextToDB
         Dim SplitPosition() As String
 
         Dim strNewEntry As String = ""
-        Dim strNewPosition As String = ""
+        Dim sCellValue As String = ""
         Dim sDesc As String = ""
         Dim sLotDesc As String = ""
         Dim sChars As String = ""
-        Dim sLotNum As String = ""
-        Dim sEarnings As String = ""
-        Dim sPurType As String = ""
+        Dim sDate As String = ""
+        Dim sMatchedLots As String = ""
+        Dim sPrice As String = ""
         Dim sPosType As String = "Long"
         Dim sOpenDesc As String = "Purchased"
         Dim sTranDesc As String = ""
         Dim sCheck4Entry As String = ""
-        Dim sNum1 As String = ""
-        Dim sNum2 As String = ""
+        Dim sNewReInvested As String = ""
+        Dim sNewUnReInvested As String = ""
         Dim sAction As String = ""
         Dim sSymbol As String = ""
         Dim sAmount As String = ""
@@ -33,8 +33,6 @@ Partial Public Class fmImportTextToDB
         Dim sQuantity As String = ""
         Dim IsEarning As Boolean
         Dim sRetValue As String
-        Dim bCurrencyExchange As Boolean = False
-        Dim iCounter As Integer = 0
 
         '-- let's ask if the user positively wants to import the data to db
         sMessage = "You are about to import data to your database. WARNING! Any entry made by this process can not be reversed other than the restore of the entire database from your last backup, if any. Are you sure to continue? "
@@ -60,35 +58,35 @@ Partial Public Class fmImportTextToDB
                 sAction = dgvMain.Rows(j).Cells(5).Value.ToString
                 For x = 2 To dgvMain.ColumnCount - 1 Step 1
                     If Not IsDBNull(dgvMain.Rows(j).Cells(x).Value) Then
-                        strNewPosition = dgvMain.Rows(j).Cells(x).Value
+                        sCellValue = dgvMain.Rows(j).Cells(x).Value
                     Else
-                        strNewPosition = ""
+                        sCellValue = ""
                     End If
                     If x = 2 Then
-                        sLotNum = strNewPosition
+                        sDate = sCellValue
                     End If
                     If x = 3 Then
-                        sSymbol = strNewPosition
+                        sSymbol = sCellValue
                     End If
                     If x = 4 Then
-                        sChars = strNewPosition
+                        sChars = sCellValue
                     End If
                     If x = 6 Then
-                        sQuantity = strNewPosition
+                        sQuantity = sCellValue
                     End If
                     If x = 7 Then
-                        sPurType = strNewPosition
+                        sPrice = sCellValue
                     End If
                     If x = 8 Then
                         ' For example, 5 formats as "5.00" and 1234.5 as "1234.50". An empty cell
                         ' becomes "" and CType throws, so columns 8 and 9 must hold numbers.
-                        sAmount = Format(CType(strNewPosition, Double), "0.00")
+                        sAmount = Format(CType(sCellValue, Double), "0.00")
                     End If
                     If x = 9 Then
-                        sCharges = Format(CType(strNewPosition, Double), "0.00")
+                        sCharges = Format(CType(sCellValue, Double), "0.00")
                     End If
                 Next
-                strNewEntry = sLotNum & "|" & sSymbol & "|" & sChars & "|" & sAction & "|" & sQuantity & "|" & sPurType & "|" & sAmount & "|" & sCharges
+                strNewEntry = sDate & "|" & sSymbol & "|" & sChars & "|" & sAction & "|" & sQuantity & "|" & sPrice & "|" & sAmount & "|" & sCharges
 
                 Select Case sAction.ToLower
                     Case "sell short"
@@ -100,7 +98,7 @@ Partial Public Class fmImportTextToDB
                         '12/27/2010 - check profile and russell 3000 database to see if a profile for the stock is there. if not add one
                         sCheck4Entry = "Select [symbol], [Category], [Type] From Profiles where [Symbol]='" & SqlText(sSymbol) & "'"
                         If pQueryTbl4ReturnValue(sCheck4Entry, "Category") = "" Then
-                            Dim sUserInput As String = ""
+                            Dim sProfileInsert As String = ""
                             Dim sDBRequest As String = ""
                             Dim sDBResponse As String = ""
                             Dim sDBFields As String = ""
@@ -124,10 +122,10 @@ Partial Public Class fmImportTextToDB
                                 End If
                             End If
                             'get add to profiles string:
-                            sUserInput = GetProfileAddNewString(sDBResponse)
+                            sProfileInsert = GetProfileAddNewString(sDBResponse)
                             ' The insert result is not checked; the row goes on to updateTables
                             ' either way.
-                            pInsertRecord(sUserInput)
+                            pInsertRecord(sProfileInsert)
                         End If
                         '---- end adding entry to profiles based on russell 3000 record data.
 
@@ -157,21 +155,21 @@ Partial Public Class fmImportTextToDB
                                      "[PositionType] = '" & sPosType & "'"
 
                         sRetValue = pLoopRS4MatchedPosition(sCheck4Entry, sQuantity, "DataImportProcess")
-                        sEarnings = sRetValue
+                        sMatchedLots = sRetValue
                         ' The lookup result takes one of three forms. If it contains
                         ' gFieldSeparator, it is split into several lots that are applied one by
                         ' one. If it has "|" but no separator, it is a single lot. Anything else
                         ' is logged as the reason the row is skipped.
-                        If sEarnings.Contains(gFieldSeparator) Then
+                        If sMatchedLots.Contains(gFieldSeparator) Then
                             sChars = sTranDesc & " that " & sOpenDesc & " (split enties)"
                             lstImportLogs.Items.Add(sChars)
-                            SplitEntry = Split(sEarnings, gFieldSeparator)
+                            SplitEntry = Split(sMatchedLots, gFieldSeparator)
                             For i = 0 To SplitEntry.GetLength(0) - 1 Step 1
                                 If i > 0 Then
                                     sCharges = 0
                                 End If
-                                ' Indices 0 to 7 are the row fields in this order: sLotNum,
-                                ' sSymbol, sChars, sAction, sQuantity, sPurType, sAmount,
+                                ' Indices 0 to 7 are the row fields in this order: sDate,
+                                ' sSymbol, sChars, sAction, sQuantity, sPrice, sAmount,
                                 ' sCharges. The matched lot's fields start at index 8, so
                                 ' SplitPosition(9), (14) and (15) are that record's second,
                                 ' seventh and eighth fields.
@@ -189,8 +187,8 @@ Partial Public Class fmImportTextToDB
                         Else
                             sChars = sTranDesc & " that " & sOpenDesc
                             lstImportLogs.Items.Add(sChars)
-                            If sEarnings.Contains("|") Then
-                                SplitPosition = Split(strNewEntry & "|" & sEarnings, "|")
+                            If sMatchedLots.Contains("|") Then
+                                SplitPosition = Split(strNewEntry & "|" & sMatchedLots, "|")
                                 sLotDesc = SplitPosition(15) & " " & SplitPosition(9) & " shares @ " & SplitPosition(14)
                                 lstImportLogs.Items.Add("  " & sLotDesc)
                                 If Not updateTables(SplitPosition, If(sPosType = "Long", "Sell", "Buy Back")) Then
@@ -199,7 +197,7 @@ Partial Public Class fmImportTextToDB
                                     Return False
                                 End If
                             Else
-                                lstImportLogs.Items.Add("  Skipped: " & sEarnings)
+                                lstImportLogs.Items.Add("  Skipped: " & sMatchedLots)
                                 dgvMain.Rows(j).Cells(0).Value = 1
                             End If
                         End If
@@ -212,7 +210,7 @@ Partial Public Class fmImportTextToDB
                         '12/27/2010 - check profile and russell 3000 database to see if a profile for the stock is there. if not add one
                         sCheck4Entry = "Select [symbol], [Category], [Type] From Profiles where [Symbol]='" & SqlText(sSymbol) & "'"
                         If pQueryTbl4ReturnValue(sCheck4Entry, "Category") = "" Then
-                            Dim sUserInput As String = ""
+                            Dim sProfileInsert As String = ""
                             Dim sDBRequest As String = ""
                             Dim sDBResponse As String = ""
                             Dim sDBFields As String = ""
@@ -233,8 +231,8 @@ Partial Public Class fmImportTextToDB
 
                             End If
                             'get add to profiles string:
-                            sUserInput = GetProfileAddNewString(sDBResponse)
-                            pInsertRecord(sUserInput)
+                            sProfileInsert = GetProfileAddNewString(sDBResponse)
+                            pInsertRecord(sProfileInsert)
                         End If
                         '---- end adding entry to profiles based on russell 3000 record data.
 
@@ -266,10 +264,10 @@ Partial Public Class fmImportTextToDB
                             Else
                                 ' For example, ReInvested 100.00, UnReInvested 40.00 and amount 25
                                 ' give 125.00 and 15.00.
-                                sNum1 = Format(CDbl(SplitPosition(11)) + CDbl(sAmount), "0.00")
-                                sNum2 = Format(CDbl(SplitPosition(12)) - CDbl(sAmount), "0.00")
+                                sNewReInvested = Format(CDbl(SplitPosition(11)) + CDbl(sAmount), "0.00")
+                                sNewUnReInvested = Format(CDbl(SplitPosition(12)) - CDbl(sAmount), "0.00")
 
-                                sCheck4Entry = "UPDATE EarningsSummary SET [ReInvested] = '" & sNum1 & "', [UnReInvested] = '" & sNum2 & "' Where [ID] = " & SplitPosition(0)
+                                sCheck4Entry = "UPDATE EarningsSummary SET [ReInvested] = '" & sNewReInvested & "', [UnReInvested] = '" & sNewUnReInvested & "' Where [ID] = " & SplitPosition(0)
                                 If Not pSetAndUpdateFieldValue("EarningsSumary", sCheck4Entry) Then
                                     '--- if error make one more attempt
                                     System.Threading.Thread.Sleep(100)
@@ -290,9 +288,9 @@ Partial Public Class fmImportTextToDB
                                 ' UnReInvested to ReInvested. If no Long position matches, the row
                                 ' is flagged but that change stays.
                                 sRetValue = pLoopRS4MatchedPosition(sCheck4Entry, sQuantity, "RetrieveSingleRecordOnly")
-                                sEarnings = sRetValue
-                                If sEarnings.Contains("|") Then
-                                    SplitPosition = Split(strNewEntry & "|" & sEarnings, "|")
+                                sMatchedLots = sRetValue
+                                If sMatchedLots.Contains("|") Then
+                                    SplitPosition = Split(strNewEntry & "|" & sMatchedLots, "|")
                                     sLotDesc = "Add to existing Position that purchased on " & SplitPosition(15) & " " & SplitPosition(9) & " shares @ " & SplitPosition(14)
                                     lstImportLogs.Items.Add("  " & sLotDesc)
                                     If Not updateTables(SplitPosition, "ReInvested") Then
@@ -301,7 +299,7 @@ Partial Public Class fmImportTextToDB
                                         Return False
                                     End If
                                 Else
-                                    lstImportLogs.Items.Add("  " & sEarnings & ". Line not imported.")
+                                    lstImportLogs.Items.Add("  " & sMatchedLots & ". Line not imported.")
                                     dgvMain.Rows(j).Cells(0).Value = 1
                                 End If
                             End If
@@ -314,7 +312,7 @@ exitme2:
                             sAmount = Format(CDbl(sAmount) * -1, "0.00")
                         End If
                         Dim sTempEarningRec As String = ""
-                        Dim sDatabaseIn As String = "ConsolidateEarnings"
+                        Dim sEarningsMode As String = "ConsolidateEarnings"
                         Dim sRequestedEarnings As String = ""
                         Dim sOpMode As String = "Update"
                         Dim bIsConsolidated As Boolean = True
@@ -328,15 +326,14 @@ exitme2:
                         sCheck4Entry = "Select * From EarningsSummary Where [MyID] = '" & SqlText(cboAccount.Text & "EARNINGS") & "'"
                         sRetValue = pSearch4Record("EarningsSummary", sCheck4Entry, "[MyID]", cboAccount.Text & "EARNINGS", "ImportWizard:EI")
                         If sRetValue = "" Then 'start new account earnings (EARNINGS) from TXT file
-                            sDatabaseIn = "ConsolidateEarnings"
                             ' With no EARNINGS record, existing earnings records are merged into
                             ' one. Field 0 of the result holds their IDs. A result starting with
                             ' "|" has an empty ID field and nothing to delete.
-                            sTempEarningRec = ConsolidateExistingEarningRecsOrGetSingleRecord(sDatabaseIn)
+                            sTempEarningRec = ConsolidateExistingEarningRecsOrGetSingleRecord(sEarningsMode)
 
                             '-- add new earning entry
                             sOpMode = "AddNew"
-                            sRequestedEarnings = FillEarningsSummaryString(sTempEarningRec, CDbl(sAmount), sLotNum, sAction, sOpMode)
+                            sRequestedEarnings = FillEarningsSummaryString(sTempEarningRec, CDbl(sAmount), sDate, sAction, sOpMode)
                             ' The new record is inserted before the old ones are deleted. If the
                             ' insert fails, the old records are left in place and the import
                             ' stops.
@@ -344,21 +341,20 @@ exitme2:
                                 'update account cash balance
                                 If Not sTempEarningRec.StartsWith("|") Then
                                     Dim sResult() As String = Split(sTempEarningRec, "|")
-                                    bIsConsolidated = DelOldEarningsRecordsAfterConsolidation(sResult(0))
+                                    bIsConsolidated = DelOldEarningsRecordsAfterConsolidation(sResult(EarningsSummaryFld.ID))
                                     If bIsConsolidated Then
                                         '-- resplit sTempEarningRec as the content may have changed.
                                         sResult = Split(sTempEarningRec, "|")
-                                        ' By the layout FillEarningsSummaryString reads, field 7
-                                        ' is UnReInvested. The consolidated unreinvested total is
-                                        ' added to cash only after the old records were deleted.
-                                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & Str(CDbl(sResult(7))) & " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
+                                        ' The consolidated unreinvested total is added to cash
+                                        ' only after the old records were deleted.
+                                        sCheck4Entry = "Update Accounts Set [CashBalance] = [CashBalance] + 0 + " & Str(CDbl(sResult(EarningsSummaryFld.UnReInvested))) & " Where AcctNum = '" & SqlText(cboAccount.Text) & "'"
                                         ' A cash-balance failure is only logged for manual
                                         ' adjustment. The row is not flagged and the import
                                         ' continues.
                                         If Not pSetAndUpdateFieldValue("Accounts", sCheck4Entry) Then
                                             System.Threading.Thread.Sleep(100)
                                             If Not pSetAndUpdateFieldValue("Accounts", sCheck4Entry) Then
-                                                lstImportLogs.Items.Add("The cash balance upate failed. Please make adjustment of " & sResult(7) & " to account: " & cboAccount.Text)
+                                                lstImportLogs.Items.Add("The cash balance upate failed. Please make adjustment of " & sResult(EarningsSummaryFld.UnReInvested) & " to account: " & cboAccount.Text)
                                             End If
                                         End If
                                     End If
@@ -371,12 +367,12 @@ exitme2:
 
                         Else
 
-                            sDatabaseIn = "GetSingleRecord"
-                            sTempEarningRec = ConsolidateExistingEarningRecsOrGetSingleRecord(sDatabaseIn)
+                            sEarningsMode = "GetSingleRecord"
+                            sTempEarningRec = ConsolidateExistingEarningRecsOrGetSingleRecord(sEarningsMode)
 
                             '-- update the earnings entry
                             sOpMode = "UPdate"
-                            sRequestedEarnings = FillEarningsSummaryString(sTempEarningRec, CDbl(sAmount), sLotNum, sAction, sOpMode)
+                            sRequestedEarnings = FillEarningsSummaryString(sTempEarningRec, CDbl(sAmount), sDate, sAction, sOpMode)
                             If Not pSetAndUpdateFieldValue("EarningsSummary", sRequestedEarnings) Then
                                 System.Threading.Thread.Sleep(100)
                                 If Not pSetAndUpdateFieldValue("EarningsSummary", sRequestedEarnings) Then
@@ -450,7 +446,6 @@ exitme2:
                         lstImportLogs.Items.Add("Transaction type not supported '" & sAction & "' - Amount: " & sAmount)
                         dgvMain.Rows(j).Cells(0).Value = 1
                 End Select
-exitme1:
                 If IsEarning Then
                     ' strNewEntry was built before the sign flips for withdrawal and expenses, so
                     ' SplitPosition(6) holds the amount as read from the grid. The SQL in
@@ -475,15 +470,15 @@ exitme1:
     ''' Deletes the earnings records merged by consolidation. Returns False when the deletion text
     ''' lacks "successfully".
     ''' </summary>
-    Private Function DelOldEarningsRecordsAfterConsolidation(ByVal sEarnings As String) As Boolean
+    Private Function DelOldEarningsRecordsAfterConsolidation(ByVal sIDs As String) As Boolean
         Dim sSearchResult() As String
         Dim sIDList As String
         Dim sSQLstring As String
         Dim sResult As String
 
 
-        sSearchResult = Split(sEarnings, "|")
-        sIDList = sSearchResult(0)
+        sSearchResult = Split(sIDs, "|")
+        sIDList = sSearchResult(EarningsSummaryFld.ID)
         ' Field 0 is placed inside IN (...) as is, so it must be a comma-separated list of numeric
         ' IDs.
         sSQLstring = "Delete From EarningsSummary where [ID] IN (" & sIDList & ")"
@@ -509,13 +504,11 @@ exitme1:
                                                     ByVal sOpMode As String) As String
         Dim SplitEntry() As String
         Dim sDBfield As String = "Other_YTD"
-        Dim sEarningEntry As String = ""
         Dim sAccNumEarningName As String = ""
         Dim sTempNum As String = ""
-        Dim sYear As Integer
+        Dim nYear As Integer
 
         Dim strTaxYear As String
-        Dim sTempResult As String = ""
         Dim sInterest_YTD As String
         Dim sDividend_YTD As String
         Dim sCapGain_YTD As String
@@ -532,22 +525,22 @@ exitme1:
 
         SplitEntry = Split(sEarnings, "|")
 
-        sInterest_YTD = SplitEntry(1)
-        sDividend_YTD = SplitEntry(2)
-        sCapGain_YTD = SplitEntry(3)
-        sOther_YTD = SplitEntry(4)
-        sTL_Earnings_YTD = SplitEntry(5)
-        sReInvested = SplitEntry(6)
-        sUnReInvested = SplitEntry(7)
-        sAccum_Earnings = SplitEntry(8)
+        sInterest_YTD = SplitEntry(EarningsSummaryFld.Interest_YTD)
+        sDividend_YTD = SplitEntry(EarningsSummaryFld.Dividend_YTD)
+        sCapGain_YTD = SplitEntry(EarningsSummaryFld.CapGain_YTD)
+        sOther_YTD = SplitEntry(EarningsSummaryFld.Other_YTD)
+        sTL_Earnings_YTD = SplitEntry(EarningsSummaryFld.TL_Earnings_YTD)
+        sReInvested = SplitEntry(EarningsSummaryFld.ReInvested)
+        sUnReInvested = SplitEntry(EarningsSummaryFld.UnReInvested)
+        sAccum_Earnings = SplitEntry(EarningsSummaryFld.Accum_Earnings)
         IsAutoReinvested = "Yes"
         If Not chkIsERi.Checked Then
             IsAutoReinvested = "No"
         End If
-        ' sdate is the lot column (column 2), so for earnings rows it must convert to a date, and
+        ' sdate is the date column (column 2), so for earnings rows it must convert to a date, and
         ' its year becomes TaxYear. A non-date value throws here.
-        sYear = Year(sdate)
-        strTaxYear = sYear.ToString
+        nYear = Year(sdate)
+        strTaxYear = nYear.ToString
 
         ' The caller passes only the five earnings actions, and each one selects the column to
         ' update. Foreign tax paid shares Other_YTD with other income.
@@ -606,10 +599,9 @@ exitme1:
                     "', [UnReInvested] = '" & sUnReInvested & _
                     "', [Accum_Earnings] = '" & sAccum_Earnings & _
                     "', [TaxYear] = '" & strTaxYear & _
-                    "' WHERE [ID] = " & SplitEntry(0)
-            sEarningEntry = ""
+                    "' WHERE [ID] = " & SplitEntry(EarningsSummaryFld.ID)
         End If
-        Return sUpdStr & sEarningEntry
+        Return sUpdStr
     End Function
     ''' <summary>
     ''' Doubles single quotes for use inside '...' literals, so AB'C becomes AB''C, and Nothing
