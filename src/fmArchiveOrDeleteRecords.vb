@@ -1,4 +1,3 @@
-Imports ADODB
 Public Class fmArchiveOrDeleteRecords
 
     ''' <summary>
@@ -131,20 +130,17 @@ Public Class fmArchiveOrDeleteRecords
     End Function
 
     Private Sub txtDateFrom_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDateFrom.TextChanged
-        Dim boxColor As System.Drawing.Color
-        ' A new Color is Color.Empty, which restores the default back color and clears the yellow
-        ' error mark once the user edits.
-        txtDateFrom.BackColor = boxColor
+        ' Color.Empty restores the default back color and clears the yellow error mark once the
+        ' user edits.
+        txtDateFrom.BackColor = Color.Empty
     End Sub
 
     Private Sub txtDateTo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDateTo.TextChanged
-        Dim boxColor As System.Drawing.Color
-        txtDateTo.BackColor = boxColor
+        txtDateTo.BackColor = Color.Empty
     End Sub
 
     Private Sub txtDateOlderThan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDateOlderThan.TextChanged
-        Dim boxColor As System.Drawing.Color
-        txtDateOlderThan.BackColor = boxColor
+        txtDateOlderThan.BackColor = Color.Empty
     End Sub
 
 End Class

@@ -1,8 +1,5 @@
 Imports System.IO
 
-Imports System.Data.OleDb
-Imports ADODB
-
 Partial Public Class fmImportTextToDB
     Inherits System.Windows.Forms.Form
 
@@ -14,8 +11,6 @@ Partial Public Class fmImportTextToDB
         For i = 1 To dgvMain.Columns().Count - 1
             Dim DGVcol As DataGridViewColumn = dgvMain.Columns(i)
             sHeaders = sHeaders & DGVcol.Name & "|"
-            DGVcol = Nothing
-            If sHeaders.EndsWith("|") Then sHeaders.TrimEnd("|")
         Next
 
         Return sHeaders
@@ -54,8 +49,7 @@ Partial Public Class fmImportTextToDB
 
     End Sub
     Private Function fieldMappingValidated() As Boolean
-        Dim n As New Integer
-        n = 0
+        Dim n As Integer = 0
         For Each gCtl In grpMatchField.Controls
             If gCtl.GetType().ToString.ToLower.Contains("combobox") Then
                 ' Yellow marks a box that is empty or whose text matches none of its items.
@@ -113,16 +107,14 @@ Partial Public Class fmImportTextToDB
         Else
             btnOpenTemplateFile.Enabled = False
             btnNext.Visible = True
-            Dim BackColor = Nothing
-            txtTemplateFile.BackColor = BackColor
+            txtTemplateFile.BackColor = Nothing
         End If
 
     End Sub
 #Region "OpenFileDialog"
     Private Sub openTextFileDialog(ByVal oTxtBox As System.Windows.Forms.TextBox)
         Try
-            Dim objOFD = Me.OpenFileDialog1
-            With objOFD
+            With Me.OpenFileDialog1
                 .CheckFileExists = True
                 .CheckPathExists = True
                 .InitialDirectory = gDBLocation & "userFiles"
@@ -192,7 +184,7 @@ Partial Public Class fmImportTextToDB
 
     Private Sub importCSVfileToDGV(ByVal sFile As String, ByVal Caller As String)
         Dim sSelect As String = ""
-        Dim sCaller As String = "FillDGV"
+        Dim sOpMode As String = "FillDGV"
         ' The result is -1 when there is no backslash. The whole string then becomes the table
         ' name and the path is empty.
         Dim ndx As Integer = sFile.LastIndexOfAny("\")
@@ -228,7 +220,7 @@ Partial Public Class fmImportTextToDB
         PathtoTextFile = Strings.Left(sFile, ndx + 1)
 
         Try
-            Dim DS As DataSet = openTextFileAsDataSet(sSelect, sTableName, sCaller)
+            Dim DS As DataSet = openTextFileAsDataSet(sSelect, sTableName, sOpMode)
             dgvMain.DataSource = DS.Tables.Item(sTableName).DefaultView
 
             If Caller = "NewDataGrid" Then
@@ -350,7 +342,7 @@ Partial Public Class fmImportTextToDB
         Dim iLineCount As Integer = 0
         Dim qifLine As String = ""
         Dim bIsError As Boolean = False
-        Dim fileAsciiType As String = ""
+        Dim qifAccountType As String = ""
 
         'Check that the first line of the data file is either !Type:Bank or !Type:Invst
         If Not aData(0).Contains("!Type") Then
@@ -359,19 +351,17 @@ Partial Public Class fmImportTextToDB
             ' file.
             Return ""
         End If
-        If aData(0).Contains("Invst") Then fileAsciiType = "Invst"
+        If aData(0).Contains("Invst") Then qifAccountType = "Invst"
         ' Bank is tested after Invst, so a first line containing both is treated as Bank.
-        If aData(0).Contains("Bank") Then fileAsciiType = "Bank"
-        If fileAsciiType = "" Then
+        If aData(0).Contains("Bank") Then qifAccountType = "Bank"
+        If qifAccountType = "" Then
             MsgBox("Currently, only Investment and Banking data can be imported from the Quicken file mormat.", MsgBoxStyle.Information, "Information")
             Return ""
         End If
 
         'determine current year
         Dim current_yr As Integer = Year(Now())
-        Dim num_digits_in_year As Integer = 0
         Dim year_str As String = ""
-        Dim g As Integer = 0
         Dim i As Integer = 0
         Dim aTx As String = ""
         Dim startIdx As Integer = 0

@@ -1,6 +1,4 @@
 Imports System.Data.OleDb
-Imports System.IO.StreamReader
-Imports System.IO.StreamWriter
 
 Partial Public Class fmImportTextToDB
     Inherits System.Windows.Forms.Form
@@ -73,7 +71,7 @@ Partial Public Class fmImportTextToDB
     End Function
 
     Private Sub FillAcctInfo()
-        Dim strAcctID As String
+        Dim strAcctInfo As String
         Dim arrData() As String
         Dim strQuery As String
         Dim strFields As String
@@ -84,12 +82,12 @@ Partial Public Class fmImportTextToDB
         ' The order of these names fixes the indices used below: 0 ID, 1 AcctDesc, 2 BrokerNum, 3
         ' Category, 4 isTaxableAcct.
         strFields = "ID|AcctDesc|BrokerNum|Category|isTaxableAcct"
-        strAcctID = pQueryTbl4ReturnValue(strQuery, strFields)
+        strAcctInfo = pQueryTbl4ReturnValue(strQuery, strFields)
 
         ' If no account matches, the labels and strBrokerNum keep whatever they held before.
-        If strAcctID <> "" Then
+        If strAcctInfo <> "" Then
 
-            arrData = Split(strAcctID, "|")
+            arrData = Split(strAcctInfo, "|")
 
             lblAccountCategory.Text = arrData(3).Trim
             lblBrokerNum.Text = arrData(2) & " - " & arrData(1)
@@ -119,23 +117,22 @@ Partial Public Class fmImportTextToDB
     Private Sub validateReArangedDataInDGV()
         ' To catch any invalid data in the datagrid cell
 
-        Dim intVal As Integer
+        Dim nRowErrors As Integer
         Dim strVal, strTrxCode As String
 
         Dim ColorReset As Color
         Dim nCntr As Integer
-        Dim DGVCnt As Integer = 0
 
         ColorReset = Nothing
         strVal = ""
-        intVal = 0
+        nRowErrors = 0
         strTrxCode = ""
 
         ' Stops one row short of RowCount, leaving out the last grid row, which is taken to be the
         ' new-row entry line.
-        For RowCntr = DGVCnt To dgvMain.RowCount - 2
+        For RowCntr = 0 To dgvMain.RowCount - 2
 
-            intVal = 0
+            nRowErrors = 0
             strTrxCode = dgvMain.Rows(RowCntr).Cells(1).Value.ToString.ToLower
 
             For nCntr = 2 To dgvMain.ColumnCount - 1
@@ -160,7 +157,7 @@ Partial Public Class fmImportTextToDB
                         ' validate date
                         If Not IsDate(strVal) Then
                             dgvMainCell.Style.BackColor = Color.Red
-                            intVal = intVal + 1
+                            nRowErrors = nRowErrors + 1
                         Else
                             dgvMainCell.Style.BackColor = ColorReset
                         End If
@@ -168,7 +165,7 @@ Partial Public Class fmImportTextToDB
                         ' validate investment name
                         If strVal = "NULLValue" Or strVal = "" Then
                             dgvMainCell.Style.BackColor = Color.Red
-                            intVal = intVal + 1
+                            nRowErrors = nRowErrors + 1
                         Else
                             dgvMainCell.Style.BackColor = ColorReset
                         End If
@@ -176,7 +173,7 @@ Partial Public Class fmImportTextToDB
                         ' validate Asset Category
                         If strVal = "NULLValue" Or strVal = "" Then
                             dgvMainCell.Style.BackColor = Color.Red
-                            intVal = intVal + 1
+                            nRowErrors = nRowErrors + 1
                         Else
                             dgvMainCell.Style.BackColor = ColorReset
                         End If
@@ -184,14 +181,14 @@ Partial Public Class fmImportTextToDB
                         ' validate transaction amount
                         If Not IsNumeric(strVal) Then
                             dgvMainCell.Style.BackColor = Color.Red
-                            intVal = intVal + 1
+                            nRowErrors = nRowErrors + 1
                         Else
                             dgvMainCell.Style.BackColor = ColorReset
                             ' Only zero is rejected, so negative amounts pass. For example -250 is
                             ' valid but 0 is flagged.
                             If CDbl(strVal) = 0 Then
                                 dgvMainCell.Style.BackColor = Color.Red
-                                intVal = intVal + 1
+                                nRowErrors = nRowErrors + 1
                             Else
                                 dgvMainCell.Style.BackColor = ColorReset
                             End If
@@ -207,14 +204,14 @@ Partial Public Class fmImportTextToDB
                             Case 6
                                 If Not IsNumeric(strVal) Then
                                     dgvMainCell.Style.BackColor = Color.Red
-                                    intVal = intVal + 1
+                                    nRowErrors = nRowErrors + 1
                                 Else
                                     dgvMainCell.Style.BackColor = ColorReset
                                     ' For trades column 6 must be strictly positive, so 0 or -5
                                     ' are flagged.
                                     If CDbl(strVal) <= 0 Then
                                         dgvMainCell.Style.BackColor = Color.Red
-                                        intVal = intVal + 1
+                                        nRowErrors = nRowErrors + 1
                                     Else
                                         dgvMainCell.Style.BackColor = ColorReset
                                     End If
@@ -223,12 +220,12 @@ Partial Public Class fmImportTextToDB
                                 ' validate unit price
                                 If Not IsNumeric(strVal) Then
                                     dgvMainCell.Style.BackColor = Color.Red
-                                    intVal = intVal + 1
+                                    nRowErrors = nRowErrors + 1
                                 Else
                                     dgvMainCell.Style.BackColor = ColorReset
                                     If CDbl(strVal) <= 0 Then
                                         dgvMainCell.Style.BackColor = Color.Red
-                                        intVal = intVal + 1
+                                        nRowErrors = nRowErrors + 1
                                     Else
                                         dgvMainCell.Style.BackColor = ColorReset
                                     End If
@@ -238,11 +235,10 @@ Partial Public Class fmImportTextToDB
                     Case Else
 
                 End Select
-                dgvMainCell = Nothing
             Next
 
             'Modify data grid view rows color to let user know something is wrong
-            If intVal > 0 Then
+            If nRowErrors > 0 Then
                 dgvMain.Rows(RowCntr).Cells(0).Value = 1
             Else
                 dgvMain.Rows(RowCntr).Cells(0).Value = 0
@@ -367,11 +363,11 @@ Partial Public Class fmImportTextToDB
                 Label1.Visible = False
                 cboFileType.Visible = False
                 chkTextFile.Text = "Edit Data Before Import"
-                Dim strFileName As String
+                Dim strTemplate As String
 
-                strFileName = reGroupDGVdata()
+                strTemplate = reGroupDGVdata()
 
-                If radSaveTemplate.Checked = True Then savingTextFileDialog(strFileName)
+                If radSaveTemplate.Checked = True Then savingTextFileDialog(strTemplate)
 
                 ' Step 3 continues only if dgvTempFile.csv exists in the current directory.
                 ' Otherwise Next is disabled and the wizard stops here.

@@ -12,12 +12,6 @@ Partial Public Class fmImportTextToDB
     Friend WithEvents myInvHelp As HelpProvider
     Friend WithEvents btnHelp As Button
 
-    ''' <summary>
-    ''' Created with the form, so cn and rs are never Nothing, but an ADODB connection stays closed
-    ''' until Open is called; one pair is shared by every wizard step of this form instance.
-    ''' </summary>
-    Dim cn As New ADODB.Connection
-    Dim rs As New ADODB.Recordset
     Dim PathtoTextFile As String
     ''' <summary>
     ''' Starts at 0 before any step has run.
