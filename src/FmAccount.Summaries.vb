@@ -1,4 +1,3 @@
-Imports ADODB
 Imports System.ComponentModel
 Imports myInvestments.InvestMain
 Imports System.Management

@@ -1,6 +1,3 @@
-Imports ADODB
-Imports System.Data.OleDb
-Imports DAO
 Partial Public Class FmAccount
     Inherits System.Windows.Forms.Form
 

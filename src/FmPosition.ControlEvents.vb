@@ -1,6 +1,3 @@
-Imports System.Data.OleDb
-Imports ADODB
-
 Partial Public Class FmPosition
     Inherits System.Windows.Forms.Form
 
