@@ -480,11 +480,11 @@ Public Class FmUsers
         End If
     End Sub
 
-    Private Sub btnAddDB_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddOrRemoveDB.MouseHover
+    Private Sub btnAddOrRemoveDB_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddOrRemoveDB.MouseHover
         lblFootNote.Text = "Create new or remove existing database"
     End Sub
 
-    Private Sub btnAddDB_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddOrRemoveDB.MouseLeave
+    Private Sub btnAddOrRemoveDB_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddOrRemoveDB.MouseLeave
         lblFootNote.Text = "Ready"
     End Sub
 
