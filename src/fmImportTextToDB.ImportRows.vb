@@ -478,7 +478,7 @@ exitme2:
 
 
         sSearchResult = Split(sIDs, "|")
-        sIDList = sSearchResult(EarningsSummaryFld.ID)
+        sIDList = sSearchResult(0)
         ' Field 0 is placed inside IN (...) as is, so it must be a comma-separated list of numeric
         ' IDs.
         sSQLstring = "Delete From EarningsSummary where [ID] IN (" & sIDList & ")"
