@@ -67,12 +67,9 @@ Public Class FmViewOrExportDBTbl
         iRow = dgvDBTbl.RowCount - 2
         For r = 0 To iRow
 
-            ' A value holding a comma, a quote or a line break is quoted, with its quotes doubled,
-            ' so that it stays one field of its row.
+            ' CsvField quotes a value that holds a comma, a quote or a line break.
             For iCol = 1 To (dgvDBTbl.ColumnCount - 1)
-                Dim sCell As String = "" & dgvDBTbl.Item(iCol, r).Value
-                If sCell.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then sCell = """" & sCell.Replace("""", """""") & """"
-                strAppended = strAppended & sCell & ","
+                strAppended = strAppended & CsvField(dgvDBTbl.Item(iCol, r).Value) & ","
             Next iCol
             ' Only the separator after the last cell is dropped, so empty last cells keep their fields.
             If strAppended.EndsWith(",") Then

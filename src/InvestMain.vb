@@ -514,6 +514,16 @@ Module InvestMain
         End Try
 
     End Function
+    ''' <summary>
+    ''' One value as a CSV field: empty for DBNull, in double quotes (inner ones doubled) when it
+    ''' holds a comma, a quote or a line break, so that it stays one field of its row.
+    ''' </summary>
+    Public Function CsvField(ByVal oValue As Object) As String
+        Dim sValue As String = ""
+        If Not (oValue Is Nothing OrElse IsDBNull(oValue)) Then sValue = CStr(oValue)
+        If sValue.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then sValue = """" & sValue.Replace("""", """""") & """"
+        Return sValue
+    End Function
     Public Function isMatchedRegExPattern(ByVal theTestString As String, ByVal sRegExPattern As String) As Boolean
         Return Regex.IsMatch(theTestString, sRegExPattern)
     End Function

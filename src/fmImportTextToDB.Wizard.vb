@@ -585,17 +585,6 @@ Partial Public Class fmImportTextToDB
     End Function
 
     ''' <summary>
-    ''' One value as a CSV field: empty for DBNull, in double quotes (inner ones doubled) when it
-    ''' holds a comma or a quote.
-    ''' </summary>
-    Private Function CsvField(ByVal oValue As Object) As String
-        Dim sValue As String = ""
-        If Not (oValue Is Nothing OrElse IsDBNull(oValue)) Then sValue = CStr(oValue)
-        If sValue.Contains(",") OrElse sValue.Contains("""") Then sValue = """" & sValue.Replace("""", """""") & """"
-        Return sValue
-    End Function
-
-    ''' <summary>
     ''' Saves the rows marked Skip, under the grid's header, to kSkippedDataFile, replacing the last
     ''' import's, then keeps the log.
     ''' </summary>
